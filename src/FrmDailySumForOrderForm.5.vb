@@ -8,7 +8,7 @@ Imports User
 
 Partial Public Class frmDailySumForOrderForm
     Inherits System.Windows.Forms.Form
-    Implements User.BraviLin.IPSRecordListForm
+    Implements User.PSNote.IPSRecordListForm
 
     Private WithEvents ReportFormat As ReportSetup.clsReportFormat
 
@@ -88,7 +88,7 @@ Partial Public Class frmDailySumForOrderForm
 
             Me.Text = Me.CaptionString
 
-            User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCardMaintain, Me.Title, "显示窗口", "成功")
+            User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Me.Title, "显示窗口", "成功")
             bFormLoading = False
         Catch ex As Exception
             AlertError(ex)
@@ -135,7 +135,7 @@ Partial Public Class frmDailySumForOrderForm
 
         Disp = Nothing
 
-        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCardMaintain, Me.Title, "关闭窗口", "")
+        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Me.Title, "关闭窗口", "")
     End Sub
 
     Private Sub vslst_AfterDragColumn(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.DragRowColEventArgs) Handles vslst.AfterDragColumn

@@ -162,7 +162,7 @@ Public Class clsDailySumForOrderReport
         AddProp("CustomerName", "")
         AddProp("SalesName", "")
         AddProp("TelSalesName", "")
-        AddProp("SalesType", Enum_SalesType.Enum_TelSales)
+        AddProp("SalesType", Enum_SalesType.TelSales)
         ' Must run after the AddProp calls, because it reads BeginDate and EndDate through
         ' PropertyValue. With both defaults set to today it adds exactly one day column.
         AddDayColumns(BeginDate, EndDate)

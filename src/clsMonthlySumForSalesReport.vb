@@ -160,7 +160,7 @@ Public Class clsMonthlySumForSalesReport
         AddProp("OrderBeginDate", Now.Date)
         AddProp("OrderEndDate", Now.Date)
 
-        AddProp("SalesType", Enum_SalesType.Enum_TelSales)
+        AddProp("SalesType", Enum_SalesType.TelSales)
 
         AddProp("TelSalesName", "")
 

@@ -113,7 +113,7 @@ Public Class clsPrepayCardIllegalConsume
 
         AddProp("TelCode", "")
         AddProp("SalesName", "")
-        AddProp("IllegalType", Enum_IllegalType.NoOrder)
+        AddProp("IllegalType", Enum_IllegalType.CallerIsNotRegisted)
     End Sub
 
     Public Overrides Sub InitialColumns()

@@ -122,7 +122,7 @@ Public Class clsPrepayCardSupplyEdit
         If ExecuteCommand(mCommand, True) Then
             ' The module name passed to the diary is the same string that InitialColumns sets
             ' as Title.
-            Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.illidity, "M_PrepayCardSupply", "删除", "成功" & " 单据ID：" & mID)
+            Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, "M_PrepayCardSupply", "删除", "成功" & " 单据ID：" & mID)
             Success = True
         Else
             Success = False
@@ -187,15 +187,15 @@ Public Class clsPrepayCardSupplyEdit
             ' not a join alias must exist on crPrepayCardSupply, because it arrives only
             ' through crPrepayCardSupply.*.
             .Add(1, "SupplyID", "充值记录编号", 100, , , , , , , , , )
-            .Add(2, "SupplyDate", "充值日期", 100, , ReportSetup.Enum_ColDataType.DateType, , , , , , , )
+            .Add(2, "SupplyDate", "充值日期", 100, , ReportSetup.Enum_ColDataType.Text_DateTime, , , , , , , )
 
             .Add(3, "BusiID", "业务代码", 100, , , , , , , , , )
             .Add(4, "BusiName", "业务名称", 100, , , , , , , , , )
             .Add(5, "PrepayCardNo", "预付费卡号", 100, , , , , , , , , )
             ' The three amount columns are right-aligned doubles shown with two decimals.
-            .Add(6, "EndAmount", "余额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
-            .Add(7, "ToSupplyAmount", "待充金额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
-            .Add(8, "SupplyAmount", "实充金额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
+            .Add(6, "EndAmount", "余额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
+            .Add(7, "ToSupplyAmount", "待充金额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
+            .Add(8, "SupplyAmount", "实充金额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
             .Add(9, "HandlerName", "充值人", 100, , , , , , , , , )
             .Add(10, "Remark", "备注", 100, , , , , , , , , )
             .Add(11, "PreparerID", "编制", 100, , , , , , , , , )
@@ -389,15 +389,15 @@ Public Class clsPrepayCardToSupplyEdit
             .Add(1, "BusiID", "业务代码", 100, , , , , , , , , )
             .Add(2, "BusiName", "业务名称", 100, , , , , , , , , )
             .Add(3, "CardID", "预付费卡号", 100, , , , , , , , , )
-            .Add(4, "BeginAvgAmount", "上月平均话费", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
+            .Add(4, "BeginAvgAmount", "上月平均话费", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
             .Add(5, "BeginConsumeDays", "上月使用天数", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.IntegerType, , "0", , , , , )
             .Add(5, "ConsumeDays", "本月使用天数", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.IntegerType, , "0", , , , , )
-            .Add(6, "MonthAvgAmount", "本月平均话费", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
-            .Add(7, "EndAmount", "当前帐期话费余额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
-            .Add(8, "ToSupplyAmount", "待充金额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
+            .Add(6, "MonthAvgAmount", "本月平均话费", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
+            .Add(7, "EndAmount", "当前帐期话费余额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
+            .Add(8, "ToSupplyAmount", "待充金额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
             .Add(9, "Card200", "200元卡张数", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.IntegerType, , "0", , , , , )
             .Add(10, "Card50", "50元卡张数", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.IntegerType, , "0", , , , , )
-            .Add(11, "CustomerValue", "客户价值", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
+            .Add(11, "CustomerValue", "客户价值", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
 
             .Add(12, "OrderID", "订单代码", 100, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter, , , , , , , , )
             .Add(13, "OrderDate", "订单日期", 100, C1.Win.C1FlexGrid.TextAlignEnum.LeftCenter, , , , , , , , )
@@ -631,12 +631,12 @@ Public Class clsPrepayCardToSupplyEdit2
             .Add(1, "BusiID", "业务代码", 100, , , , , , , , , )
             .Add(2, "BusiName", "业务名称", 100, , , , , , , , , )
             .Add(3, "CardID", "预付费卡号", 100, , , , , , , , , )
-            .Add(4, "BeginAvgAmount", "上月平均话费", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
+            .Add(4, "BeginAvgAmount", "上月平均话费", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
             .Add(5, "BeginConsumeDays", "上月使用天数", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.IntegerType, , "0", , , , , )
             .Add(6, "ConsumeDays", "本月使用天数", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.IntegerType, , "0", , , , , )
-            .Add(7, "MonthAvgAmount", "本月平均话费", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
-            .Add(8, "EndAmount", "当前帐期话费余额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
-            .Add(9, "ToSupplyAmount", "待充金额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.DoubleType, , "0.00", , , , , )
+            .Add(7, "MonthAvgAmount", "本月平均话费", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
+            .Add(8, "EndAmount", "当前帐期话费余额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
+            .Add(9, "ToSupplyAmount", "待充金额", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.Tel_MoneyShort, , "0.00", , , , , )
             .Add(10, "Card250", "250元卡张数", 100, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, ReportSetup.Enum_ColDataType.IntegerType, , "0", , , , , )
 
         End With

@@ -62,14 +62,14 @@ Partial Public Class frmDailySumForOrderForm
                 ' the selection was already at that end of the list, or the button is one this
                 ' form does not handle.
                 Select Case MoveButton
-                    Case Enum_MoveButton.Home
+                    Case Enum_MoveButton.First
                         If .Row = .Rows.Fixed Then
                             lNo = 0
                         Else
                             .Row = .Rows.Fixed
                             lNo = CInt(.Rows(.Row).UserData)
                         End If
-                    Case Enum_MoveButton.Prev
+                    Case Enum_MoveButton.Previous
                         If .Row > .Rows.Fixed Then
                             .Row -= 1
                             lNo = CInt(.Rows(.Row).UserData)
@@ -90,8 +90,8 @@ Partial Public Class frmDailySumForOrderForm
                             .Row = .Rows.Count - 1
                             lNo = CInt(.Rows(.Row).UserData)
                         End If
-                    Case Enum_MoveButton.Find
-                        ' Find scans column 0 from row 1, with no regard to case. If no row
+                    Case Enum_MoveButton.Specified
+                        ' Specified scans column 0 from row 1, with no regard to case. If no row
                         ' matches, both the selection and lNo stay as they were.
                         For J = 1 To .Rows.Count - 1
                             If StrComp(CStr(.Item(J, 0)), strID, CompareMethod.Text) = 0 Then
@@ -172,7 +172,7 @@ Partial Public Class frmDailySumForOrderForm
                 If Not .Rows(.Row).Visible Then .TopRow = .Row
             End If
             ' Column entries are 1-based (J + 1), while grid columns are 0-based (J). So entry
-            ' 1 fills grid column 0, the column that Find and OK read the ID from.
+            ' 1 fills grid column 0, the column that Specified and OK read the ID from.
             For J = 0 To Columns.Count - 1
                 .Item(.Row, J) = c.Properties(Columns.ItemByEntry(J + 1).ColName).PropertyValue
             Next J

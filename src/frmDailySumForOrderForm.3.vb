@@ -29,7 +29,7 @@ Partial Public Class frmDailySumForOrderForm
 
             Dim i As Integer = -1
             Dim startRow As Integer
-            If (ReportFormat.FindString.FindFrom = ReportSetup.Enum_FindFrom.EnmFindFromBegin) Then
+            If (ReportFormat.FindString.FindFrom = ReportSetup.Enum_FindFrom.FromFirst) Then
                 startRow = .Rows.Fixed
             Else
                 If LastFindRow >= .Rows.Count - 1 And LastFindCol >= .Cols.Count - 1 Then
@@ -95,7 +95,7 @@ Partial Public Class frmDailySumForOrderForm
         Dim bEnabled As Boolean
         'AddNew
         '新增
-        bEnabled = CurUser.HasRight(Enum_UserRight.AddNew, Title, -1, False)
+        bEnabled = CurUser.HasRight(Enum_UserRight.Add, Title, -1, False)
         '新增单子
         uMenu.Toolbars("Toolbar").Tools("AddNew").SharedProps.Enabled = bEnabled
         Dim tMenu As Infragistics.Win.UltraWinToolbars.PopupMenuTool
@@ -103,7 +103,7 @@ Partial Public Class frmDailySumForOrderForm
         tMenu.Tools("AddNew").SharedProps.Enabled = bEnabled
         'update
         '修改单子
-        bEnabled = CurUser.HasRight(Enum_UserRight.Update, Title, -1, False)
+        bEnabled = CurUser.HasRight(Enum_UserRight.Modify, Title, -1, False)
         '修改
         uMenu.Toolbars("Toolbar").Tools("Modify").SharedProps.Enabled = bEnabled
         '修改明细信息
@@ -253,7 +253,7 @@ Partial Public Class frmDailySumForOrderForm
                     sSql &= " Order By TelSalesName,OrderID "
                 Case Enum_SalesType.DocSales
                     sSql &= " Order By DocSalesName,OrderID "
-                Case Enum_SalesType.Sales, Enum_SalesType.HouseSales
+                Case Enum_SalesType.Sales
                     sSql &= " Order By SalesName,OrderID "
             End Select
         End If
@@ -263,7 +263,7 @@ Partial Public Class frmDailySumForOrderForm
                 sSql &= " Select IsNull(TelSalesName,'') As TelSalesName, "
             Case Enum_SalesType.DocSales
                 sSql &= " Select IsNull(DocSalesName,'') As DocSalesName, "
-            Case Enum_SalesType.Sales, Enum_SalesType.HouseSales
+            Case Enum_SalesType.Sales
                 sSql &= " Select IsNull(SalesName,'') As SalesName, "
         End Select
         sSql &= "TotalSum = Sum(TotalSum) "
@@ -284,7 +284,7 @@ Partial Public Class frmDailySumForOrderForm
                 sSql &= " Group By TelSalesName "
             Case Enum_SalesType.DocSales
                 sSql &= " Group By DocSalesName "
-            Case Enum_SalesType.Sales, Enum_SalesType.HouseSales
+            Case Enum_SalesType.Sales
                 sSql &= " Group By SalesName "
         End Select
         sSql &= " Select TotalSum=Sum(TotalSum)"
@@ -324,7 +324,7 @@ Partial Public Class frmDailySumForOrderForm
                         GroupColumn = "TelSalesName"
                     Case Enum_SalesType.DocSales
                         GroupColumn = "DocSalesName"
-                    Case Enum_SalesType.Sales, Enum_SalesType.HouseSales
+                    Case Enum_SalesType.Sales
                         GroupColumn = "SalesName"
                 End Select
 

@@ -81,7 +81,7 @@ Partial Public Class frmDailySumForOrderForm
         End If
         If CurUser.UserRight.IsRelativeToEmp And Not IsEmptyStr(CurUser.UserRight.EmpID) Then
             strPhase = ""
-            If (CurUser.UserRight.PartType And Enum_SalesType.SalesMan) = Enum_SalesType.SalesMan Then
+            If (CurUser.UserRight.PartType And Enum_SalesType.Sales) = Enum_SalesType.Sales Then
                 strPhase = strPhase & " (crOrder.SalesNo In " & CurUser.UserRight.GetRelativeEmpsRecNoList() & ") "
             End If
             If (CurUser.UserRight.PartType And Enum_SalesType.DocSales) = Enum_SalesType.DocSales Then
@@ -108,7 +108,7 @@ Partial Public Class frmDailySumForOrderForm
                     SQLstring = SQLstring & " Order By TelSalesName,OrderID "
                 Case Enum_SalesType.DocSales
                     SQLstring = SQLstring & " Order By DocSalesName,OrderID "
-                Case Enum_SalesType.SalesMan, Enum_SalesType.Sales
+                Case Enum_SalesType.Sales
                     SQLstring = SQLstring & " Order By SalesName,OrderID "
             End Select
         End If
@@ -119,7 +119,7 @@ Partial Public Class frmDailySumForOrderForm
                 SQLstring = SQLstring & " Select IsNull(TelSalesName,'') As TelSalesName, "
             Case Enum_SalesType.DocSales
                 SQLstring = SQLstring & " Select IsNull(DocSalesName,'') As DocSalesName, "
-            Case Enum_SalesType.SalesMan, Enum_SalesType.Sales
+            Case Enum_SalesType.Sales
                 SQLstring = SQLstring & " Select IsNull(SalesName,'') As SalesName, "
         End Select
         SQLstring = SQLstring & "TotalSum = Sum(TotalSum) "
@@ -138,7 +138,7 @@ Partial Public Class frmDailySumForOrderForm
                 SQLstring = SQLstring & " Group By TelSalesName "
             Case Enum_SalesType.DocSales
                 SQLstring = SQLstring & " Group By DocSalesName "
-            Case Enum_SalesType.SalesMan, Enum_SalesType.Sales
+            Case Enum_SalesType.Sales
                 SQLstring = SQLstring & " Group By SalesName "
         End Select
         SQLstring = SQLstring & " Select TotalSum=Sum(TotalSum)"
@@ -169,7 +169,7 @@ Partial Public Class frmDailySumForOrderForm
                         secondStr = "TelSalesName"
                     Case Enum_SalesType.DocSales
                         secondStr = "DocSalesName"
-                    Case Enum_SalesType.SalesMan, Enum_SalesType.Sales
+                    Case Enum_SalesType.Sales
                         secondStr = "SalesName"
                 End Select
 
@@ -247,7 +247,7 @@ Partial Public Class frmDailySumForOrderForm
         End If
         SQLstring = SQLstring & "。记录条数为：" & vslst.Rows.Count - vslst.Rows.Fixed
         SQLstring = SQLstring & " 其他条件为：" & mDisp.PropertiesListString
-        WriteDiary(Enum_SystemList.Report, Title, "刷新列表", SQLstring)
+        WriteDiary(Enum_SystemList.PrepayCard, Title, "刷新列表", SQLstring)
     End Function
 
     Private Function FillList() As Boolean
@@ -340,7 +340,7 @@ Partial Public Class frmDailySumForOrderForm
             SQLstring = "查看订单主叫日话费。"
             SQLstring = SQLstring & "记录条数为：" & .Rows.Count - .Rows.Fixed
             SQLstring = SQLstring & " 订单代码为：" & vslst.GetData(vslst.Row, "OrderID")
-            WriteDiary(Enum_SystemList.Report, Title, "刷新列表", SQLstring)
+            WriteDiary(Enum_SystemList.PrepayCard, Title, "刷新列表", SQLstring)
         End With
     End Sub
 

@@ -84,10 +84,10 @@ Partial Public Class frmDailySumForOrderForm
 #End Region
 
     ' Events
-    Public Event GetFindRecNoList As ComFun.GetFindStringEventHandler
-    Public Event GetTypeFilterString As ComFun.GetFilterStringEventHandler
-    Public Event RecordDoAction As ComFun.NoteActionEventHandler
-    Public Event RecordTypeDoAction As ComFun.NoteActionEventHandler
+    Public Event GetFindRecNoList As ComFun.GetFindStringEventHandler Implements IPSRecordListForm.GetFindRecNoList
+    Public Event GetTypeFilterString As ComFun.GetFilterStringEventHandler Implements IPSRecordListForm.GetTypeFilterString
+    Public Event RecordDoAction As ComFun.NoteActionEventHandler Implements IPSRecordListForm.RecordDoAction
+    Public Event RecordTypeDoAction As ComFun.NoteActionEventHandler Implements IPSRecordListForm.RecordTypeDoAction
 
 #Region "常规属性事件"
     Private mCaptionString As String

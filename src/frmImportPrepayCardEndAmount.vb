@@ -485,7 +485,7 @@ Public Class frmImportPrepayCardEndAmount
             End Select
             strDiary = strDiary & "数据共" & nTotalSucc & "条。"
             ' The diary entry is written even when nothing succeeded, with a count of 0.
-            UserDiary.WriteDiary(UserDiary.Enum_SystemList.System_Prepay, "M_PrepayCardImportData", "导入预付费卡数据", strDiary)
+            UserDiary.WriteDiary(UserDiary.Enum_SystemList.PrepayCard, "M_PrepayCardImportData", "导入预付费卡数据", strDiary)
         End With
     End Sub
     Private Sub chkIsSameAsLastDay_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkIsSameAsLastDay.CheckedChanged

@@ -479,7 +479,7 @@ NextLine:
 		End Select
 		logThis &= "数据共" & successRows & "条。"
 
-		User.UserDiary.UserDiary.WriteDiary(Enum_PrepayCard, "M_PrepayCardImportData200", "导入预付费卡数据", logThis)
+		User.UserDiary.UserDiary.WriteDiary(Enum_SystemList.PrepayCard, "M_PrepayCardImportData200", "导入预付费卡数据", logThis)
 	End Sub
 
 	Private Sub chkIsSameAsLastDay_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkIsSameAsLastDay.CheckedChanged

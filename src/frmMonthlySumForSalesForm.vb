@@ -17,10 +17,10 @@ Imports Maintain
 Public Class frmMonthlySumForSalesForm
     Implements IPSRecordListForm
 
-    Public Event GetFindRecNoList As ComFun.GetFindStringEventHandler
-    Public Event GetTypeFilterString As ComFun.GetFilterStringEventHandler
-    Public Event RecordDoAction As ComFun.NoteActionEventHandler
-    Public Event RecordTypeDoAction As ComFun.NoteActionEventHandler
+    Public Event GetFindRecNoList As ComFun.GetFindStringEventHandler Implements IPSRecordListForm.GetFindRecNoList
+    Public Event GetTypeFilterString As ComFun.GetFilterStringEventHandler Implements IPSRecordListForm.GetTypeFilterString
+    Public Event RecordDoAction As ComFun.NoteActionEventHandler Implements IPSRecordListForm.RecordDoAction
+    Public Event RecordTypeDoAction As ComFun.NoteActionEventHandler Implements IPSRecordListForm.RecordTypeDoAction
 
     Public Sub New()
         MyBase.New()
@@ -96,14 +96,14 @@ Public Class frmMonthlySumForSalesForm
 
             With vslstTemp
                 Select Case MoveButton
-                    Case Enum_MoveButton.Top
+                    Case Enum_MoveButton.First
                         If .Row = .Rows.Fixed Then
                             lNo = 0
                         Else
                             .Row = .Rows.Fixed
                             lNo = CInt(CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).UserData)
                         End If
-                    Case Enum_MoveButton.Prev
+                    Case Enum_MoveButton.Previous
                         If .Row > .Rows.Fixed Then
                             .Row = .Row - 1
                             lNo = CInt(CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).UserData)
@@ -117,14 +117,14 @@ Public Class frmMonthlySumForSalesForm
                         Else
                             lNo = 0
                         End If
-                    Case Enum_MoveButton.Bottom
+                    Case Enum_MoveButton.Last
                         If .Row = .Rows.Count - 1 Then
                             lNo = 0
                         Else
                             .Row = .Rows.Count - 1
                             lNo = CInt(CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).UserData)
                         End If
-                    Case Enum_MoveButton.Location
+                    Case Enum_MoveButton.Specified
                         For i = 1 To .Rows.Count - 1
                             If StrComp(CStr(.Item(i, 0)), strID, CompareMethod.Text) = 0 Then
                                 .Row = i
@@ -214,7 +214,7 @@ Public Class frmMonthlySumForSalesForm
     End Sub
 
     Private mSelectString As String
-    Public Property SelectString() As String
+    Public Property SelectString() As String Implements IPSRecordListForm.SelectString
         Get
             Return mSelectString
         End Get
@@ -317,10 +317,10 @@ Public Class frmMonthlySumForSalesForm
     Private Sub DoAction(ByVal strAction As String)
         Select Case strAction
             Case "Print"
-                WriteDiary(Enum_SystemList.BaseInfo, Me.Title, "打印")
+                WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "打印")
                 DoPrint()
             Case "Preview"
-                WriteDiary(Enum_SystemList.BaseInfo, Me.Title, "打印")
+                WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "打印")
                 DoPrintPreview()
             Case "AddNew"
                 RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(ComFun.Enum_Action.AddNew))
@@ -332,12 +332,12 @@ Public Class frmMonthlySumForSalesForm
                 If vslst.Row < vslst.Rows.Fixed Or vslst.Row > vslst.Rows.Count - 1 Then Exit Sub
                 RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(ComFun.Enum_Action.Delete, CInt(CType(vslst.Rows(vslst.Row), C1.Win.C1FlexGrid.RowCol).UserData)))
             Case "CopyVS"
-                WriteDiary(Enum_SystemList.BaseInfo, Me.Title, "复制")
+                WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "复制")
                 CopyVSToClipBoard(vslst)
             Case "SelectAll"
                 vslst.Select(0, 0, vslst.Rows.Count - 1, vslst.Cols.Count - 1)
             Case "ExportData"
-                If ExportVSToFile(vslst) Then WriteDiary(Enum_SystemList.BaseInfo, Me.Title, "把列表数据另存为文件", "成功")
+                If ExportVSToFile(vslst) Then WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "把列表数据另存为文件", "成功")
             Case "PageSetup"
                 If ReportFormat.DoPageSetup Then ReportFormat.SetupFlex(vslst)
             Case "View"
@@ -399,7 +399,7 @@ Public Class frmMonthlySumForSalesForm
 
             lRow = -1
 
-            If ReportFormat.FindString.FindFrom = ReportSetup.Enum_FindFrom.StartFromFirstRow Then
+            If ReportFormat.FindString.FindFrom = ReportSetup.Enum_FindFrom.FromFirst Then
                 lStartRow = .Rows.Fixed
             Else
                 'lastfind over the range
@@ -483,7 +483,7 @@ Public Class frmMonthlySumForSalesForm
         Me.uMenu.Toolbars("Toolbar").Tools("View").SharedProps.Enabled = bValid
         MainEditMenu.Tools("View").SharedProps.Enabled = bValid
 
-        bValid = CurUser.HasRight(Enum_UserRight.CopyVS, "M_PrepayCardImportData200")
+        bValid = CurUser.HasRight(Enum_UserRight.Copy, "M_PrepayCardImportData200")
         MainEditMenu.Tools("CopyVS").SharedProps.Enabled = bValid
 
         MainEditMenu = CType(Me.uMenu.Toolbars("MainMenu").Tools("MainFile"), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
@@ -618,7 +618,7 @@ Public Class frmMonthlySumForSalesForm
             strSql = strSql + " And crOrder.OrderDate > '" + Format(CurDataParam.ValidDataBeginDate, "yyyy-MM-dd") + "' "
 
             strSql = strSql + " Group By TelSales.EmpID, TelSales.EmpName "
-        ElseIf mDisp.SalesType = Enum_SalesType.ListSales Then
+        ElseIf mDisp.SalesType = Enum_SalesType.Sales Then
             strSql = "Select Sales.EmpID As SalesID,"
             strSql = strSql + "Sales.EmpName As SalesName,"
             strSql = strSql + "SalesType = '" + "业务员" + "',"
@@ -677,7 +677,7 @@ Public Class frmMonthlySumForSalesForm
                     If Not IsEmptyStr(strWhere) Then strWhere = strWhere & " Or "
                     strWhere = strWhere & " (crOrder.TelSalesNo In " & CurUser.UserRight.GetRelativeEmpsRecNoList & ") "
                 End If
-                If CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.ListSales) Then
+                If CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.Sales) Then
                     If Not IsEmptyStr(strWhere) Then strWhere = strWhere & " Or "
                     strWhere = strWhere & " (crOrder.SalesNo In " & CurUser.UserRight.GetRelativeEmpsRecNoList & ") "
                 End If
@@ -758,7 +758,7 @@ Public Class frmMonthlySumForSalesForm
                     If Not IsEmptyStr(strWhere2) Then strWhere2 = strWhere2 & " Or "
                     strWhere2 = strWhere2 & " (crOrder.TelSalesNo In " & CurUser.UserRight.GetRelativeEmpsRecNoList & ") "
                 End If
-                If CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.ListSales) Then
+                If CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.Sales) Then
                     If Not IsEmptyStr(strWhere2) Then strWhere2 = strWhere2 & " Or "
                     strWhere2 = strWhere2 & " (crOrder.SalesNo In " & CurUser.UserRight.GetRelativeEmpsRecNoList & ") "
                 End If
@@ -893,7 +893,7 @@ Public Class frmMonthlySumForSalesForm
         desc = IIf(FillList, "成功", "失败")
         desc = desc + "。记录条数为：" + CStr(vslst.Rows.Count - vslst.Rows.Fixed)
         desc = desc + " 其他条件为：" & mDisp.PropertiesListString
-        WriteDiary(Enum_SystemList.BaseInfo, Me.Title, "刷新列表", desc)
+        WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "刷新列表", desc)
 
     End Function
 
@@ -1009,16 +1009,16 @@ Public Class frmMonthlySumForSalesForm
                     mDisp.SalesType = Enum_SalesType.TelSales
                     SetUComboListIndex(ucmbSalesType, CInt(Enum_SalesType.TelSales))
                     'then the user can't change the sales flag
-                ElseIf CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.ListSales) Or CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.DocSales) Then
-                    od.Add(CInt(Enum_SalesType.ListSalesANDDocSales), "跟单员/业务员")
-                    mDisp.SalesType = Enum_SalesType.ListSalesANDDocSales
-                    SetUComboListIndex(ucmbSalesType, CInt(Enum_SalesType.ListSalesANDDocSales))
+                ElseIf CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.Sales) Or CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.DocSales) Then
+                    od.Add(CInt(Enum_SalesType.CustomerService), "跟单员/业务员")
+                    mDisp.SalesType = Enum_SalesType.CustomerService
+                    SetUComboListIndex(ucmbSalesType, CInt(Enum_SalesType.CustomerService))
                 End If
                 ucmbSalesType.Enabled = False
             Else
                 od.Add(CInt(Enum_SalesType.TelSales), "约恰员")
                 od.Add(CInt(Enum_SalesType.DocSales), "跟单员")
-                od.Add(CInt(Enum_SalesType.ListSales), "业务员")
+                od.Add(CInt(Enum_SalesType.Sales), "业务员")
                 SetUComboListIndex(ucmbSalesType, CInt(mDisp.SalesType))
                 ucmbSalesType.Enabled = True
             End If
@@ -1035,7 +1035,7 @@ Public Class frmMonthlySumForSalesForm
             txtTelSalesName.Text = mDisp.TelSalesName
             Me.Text = Me.CaptionString
 
-            WriteDiary(Enum_SystemList.BaseInfo, Me.Title, "显示窗口", "成功")
+            WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "显示窗口", "成功")
 
             bFormLoading = False
         Catch ex As Exception
@@ -1078,7 +1078,7 @@ Public Class frmMonthlySumForSalesForm
         Columns = Nothing
         Disp = Nothing
 
-        WriteDiary(Enum_SystemList.BaseInfo, Me.Title, "关闭窗口")
+        WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "关闭窗口")
     End Sub
 
     Private Sub vslst_AfterDragColumn(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.DragRowColEventArgs) Handles vslst.AfterDragColumn

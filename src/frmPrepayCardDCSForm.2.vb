@@ -75,35 +75,35 @@ Partial Public Class frmPrepayCardDCSForm
             Dim lngIndex As Integer
             With Me.vslst
                 Select Case MoveButton
-                    Case ComFun.Enum_MoveButton.MoveFirst
+                    Case ComFun.Enum_MoveButton.First
                         If .row = .Rows.Fixed Then
                             lNo = 0
                         Else
                             .row = .Rows.Fixed
                             lNo = CType(.Rows.Item(.row).UserData, Integer)
                         End If
-                    Case ComFun.Enum_MoveButton.MovePrevious
+                    Case ComFun.Enum_MoveButton.Previous
                         If .row > .Rows.Fixed Then
                             .row = .row - 1
                             lNo = CType(.Rows.Item(.row).UserData, Integer)
                         Else
                             lNo = 0
                         End If
-                    Case ComFun.Enum_MoveButton.MoveNext
+                    Case ComFun.Enum_MoveButton.Next
                         If .row < .Rows.Count - 1 Then
                             .row = .row + 1
                             lNo = CType(.Rows.Item(.row).UserData, Integer)
                         Else
                             lNo = 0
                         End If
-                    Case ComFun.Enum_MoveButton.MoveLast
+                    Case ComFun.Enum_MoveButton.Last
                         If .row = .Rows.Count - 1 Then
                             lNo = 0
                         Else
                             .row = .Rows.Count - 1
                             lNo = CType(.Rows.Item(.row).UserData, Integer)
                         End If
-                    Case ComFun.Enum_MoveButton.MoveSelect
+                    Case ComFun.Enum_MoveButton.Specified
                         ' Matches strID against column 0 without regard to case. When no row
                         ' matches, the current row stays where it was and lNo keeps the value the
                         ' caller passed in.
@@ -273,11 +273,11 @@ Partial Public Class frmPrepayCardDCSForm
     Private Sub DoAction(ByVal strAction As String)
         Select Case strAction
             Case "Print"
-                Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.报表, Me.Title, "打印", "")
+                Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Me.Title, "打印", "")
                 Call DoPrint()
             Case "Preview"
                 ' Preview is logged under the same "打印" action as Print.
-                Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.报表, Me.Title, "打印", "")
+                Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Me.Title, "打印", "")
                 Call DoPrintPreview()
             Case "AddNew"
                 ' A new record is requested with record number 0.
@@ -294,7 +294,7 @@ Partial Public Class frmPrepayCardDCSForm
                 If vslst.Row < vslst.Rows.Fixed Or vslst.Row > vslst.Rows.Count - 1 Then Return
                 RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(ComFun.Enum_Action.Delete, CInt(vslst.Rows.Item(vslst.Row).UserData)))
             Case "CopyVS"
-                Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.报表, Me.Title, "复制", "")
+                Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Me.Title, "复制", "")
                 ' The grid is picked by the focused control's Name. When focus is on any other
                 ' control, nothing is copied.
                 If Me.ActiveControl.Name = vslst.Name Then
@@ -315,7 +315,7 @@ Partial Public Class frmPrepayCardDCSForm
             Case "ExportData"
                 ' The diary entry is written only when ExportVSToFile returns True.
                 If ComFun.ModuleCommonFunction.ExportVSToFile(vslst) Then
-                    Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.报表, Me.Title, "把列表数据另存为文件", "成功")
+                    Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Me.Title, "把列表数据另存为文件", "成功")
                 End If
             Case "PageSetup"
                 ' The grid is reformatted only when page setup returns True.

@@ -81,33 +81,33 @@ Partial Public Class frmPrepayCardDCSForm
     End Sub
     Private Sub EnableActionTools()
         Dim bEnable As Boolean
-        bEnable = CurUser.HasRight(Enum_UserRight.读写权, Title)
+        bEnable = CurUser.HasRight(Enum_UserRight.Add, Title)
         With uMenu.Toolbars("MainMenu").Tools
             uMenu.Toolbars("Toolbar").Tools("AddNew").SharedProps.Enabled = bEnable
             CType(.Item("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("AddNew").SharedProps.Enabled = bEnable
         End With
-        bEnable = CurUser.HasRight(Enum_UserRight.修改权, Title)
+        bEnable = CurUser.HasRight(Enum_UserRight.Modify, Title)
         With uMenu.Toolbars("MainMenu").Tools
             uMenu.Toolbars("Toolbar").Tools("Modify").SharedProps.Enabled = bEnable
             CType(.Item("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("Modify").SharedProps.Enabled = bEnable
         End With
-        bEnable = CurUser.HasRight(Enum_UserRight.删除权, Title)
+        bEnable = CurUser.HasRight(Enum_UserRight.Delete, Title)
         With uMenu.Toolbars("MainMenu").Tools
             uMenu.Toolbars("Toolbar").Tools("Delete").SharedProps.Enabled = bEnable
             CType(.Item("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("Delete").SharedProps.Enabled = bEnable
         End With
-        bEnable = CurUser.HasRight(Enum_UserRight.查阅权, Title)
+        bEnable = CurUser.HasRight(Enum_UserRight.View, Title)
         With uMenu.Toolbars("MainMenu").Tools
             uMenu.Toolbars("Toolbar").Tools("View").SharedProps.Enabled = bEnable
             CType(.Item("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("View").SharedProps.Enabled = bEnable
         End With
-        bEnable = CurUser.HasRight(Enum_UserRight.导出权, Title)
+        bEnable = CurUser.HasRight(Enum_UserRight.Copy, Title)
         With uMenu.Toolbars("MainMenu").Tools
             CType(.Item("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("CopyVS").SharedProps.Enabled = bEnable
-            bEnable = CurUser.HasRight(Enum_UserRight.导入导出权, Title)
+            bEnable = CurUser.HasRight(Enum_UserRight.ExportData, Title)
             CType(.Item("MainFile"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("ExportData").SharedProps.Enabled = bEnable
         End With
-        bEnable = CurUser.HasRight(Enum_UserRight.打印权, Title)
+        bEnable = CurUser.HasRight(Enum_UserRight.Print, Title)
         With uMenu.Toolbars("MainMenu").Tools
             uMenu.Toolbars("Toolbar").Tools("Print").SharedProps.Enabled = bEnable
             uMenu.Toolbars("Toolbar").Tools("Preview").SharedProps.Enabled = bEnable
@@ -293,7 +293,7 @@ Partial Public Class frmPrepayCardDCSForm
         If FillList Then S = "成功" Else S = "失败"
         S = S & "。记录条数为：" & CStr(vslst.Rows.Count - vslst.Rows.Fixed)
         S = S & " 其他条件为：" & mDisp.PropertiesListString()
-        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.卡务系统, Title, "刷新列表", S)
+        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Title, "刷新列表", S)
     End Function
 
 End Class

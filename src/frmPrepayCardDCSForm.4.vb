@@ -281,7 +281,7 @@ Partial Public Class frmPrepayCardDCSForm
             Dim objBusiType As New Maintain.clsBusiType
             ' Users with the maintenance right on this key get the list built with -1. Others get
             ' it built with 32 in the same argument.
-            If CurUser.HasRight(User.Enum_UserRight.维护权, "M_PrepayCardImportData200", -1, False) Then
+            If CurUser.HasRight(User.Enum_UserRight.Modify, "M_PrepayCardImportData200", -1, False) Then
                 objBusiType.Fillucmb(ucmbBusiType, -1, True, -1, True, True)
             Else
                 objBusiType.Fillucmb(ucmbBusiType, -1, True, 32, True, True)
@@ -302,7 +302,7 @@ Partial Public Class frmPrepayCardDCSForm
             txtCustomerName.Text = mDisp.CustomerName
 
             Me.Text = CaptionString
-            User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.Report, Title, "显示窗口", "成功")
+            User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Title, "显示窗口", "成功")
 
             bFormLoading = False
         Catch ex As Exception
@@ -344,7 +344,7 @@ Partial Public Class frmPrepayCardDCSForm
         ReportFormat = Nothing
         Columns = Nothing
         Disp = Nothing
-        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.Report, Title, "关闭窗口", "")
+        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Title, "关闭窗口", "")
     End Sub
 #End Region
 

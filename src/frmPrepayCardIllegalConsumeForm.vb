@@ -17,10 +17,10 @@ Public Class frmPrepayCardIllegalConsumeForm
     End Sub
 
 #Region " Fields "
-    Event GetFindRecNoList As GetFindStringEventHandler
-    Event GetTypeFilterString As GetFilterStringEventHandler
-    Event RecordDoAction As NoteActionEventHandler
-    Event RecordTypeDoAction As NoteActionEventHandler
+    Event GetFindRecNoList As GetFindStringEventHandler Implements IPSRecordListForm.GetFindRecNoList
+    Event GetTypeFilterString As GetFilterStringEventHandler Implements IPSRecordListForm.GetTypeFilterString
+    Event RecordDoAction As NoteActionEventHandler Implements IPSRecordListForm.RecordDoAction
+    Event RecordTypeDoAction As NoteActionEventHandler Implements IPSRecordListForm.RecordTypeDoAction
 
     Private mCaptionString As String
 
@@ -99,7 +99,7 @@ Public Class frmPrepayCardIllegalConsumeForm
         Try
             With vslst
                 Select Case MoveButton
-                    Case Enum_MoveButton.FirstRec
+                    Case Enum_MoveButton.First
                         If .Row = .Rows.Fixed Then
                             lNo = 0
                             Exit Select
@@ -108,7 +108,7 @@ Public Class frmPrepayCardIllegalConsumeForm
                         End If
 
                         lNo = CType(.Rows(.Row).UserData, Integer)
-                    Case Enum_MoveButton.PreviousRec
+                    Case Enum_MoveButton.Previous
                         If .Row > .Rows.Fixed Then
                             .Row -= 1
                         Else
@@ -117,7 +117,7 @@ Public Class frmPrepayCardIllegalConsumeForm
                         End If
 
                         lNo = CType(.Rows(.Row).UserData, Integer)
-                    Case Enum_MoveButton.NextRec
+                    Case Enum_MoveButton.Next
                         If .Row < .Rows.Count - 1 Then
                             .Row += 1
                         Else
@@ -126,7 +126,7 @@ Public Class frmPrepayCardIllegalConsumeForm
                         End If
 
                         lNo = CType(.Rows(.Row).UserData, Integer)
-                    Case Enum_MoveButton.LastRec
+                    Case Enum_MoveButton.Last
                         If .Row = .Rows.Count - 1 Then
                             lNo = 0
                             Exit Select
@@ -135,7 +135,7 @@ Public Class frmPrepayCardIllegalConsumeForm
                         End If
 
                         lNo = CType(.Rows(.Row).UserData, Integer)
-                    Case Enum_MoveButton.Specifed
+                    Case Enum_MoveButton.Specified
                         Dim intRowNo As Integer
 
                         For intRowNo = 1 To .Rows.Count - 1
@@ -314,15 +314,15 @@ Public Class frmPrepayCardIllegalConsumeForm
             Case "Preview"
                 DoPrintPreview()
             Case "AddNew"
-                RaiseEvent RecordDoAction(Me, New NoteActionEventArgs(Enum_Action.AddNewNote, 0))
+                RaiseEvent RecordDoAction(Me, New NoteActionEventArgs(Enum_Action.AddNew, 0))
             Case "Modify"
                 If vslst.Row < vslst.Rows.Fixed Or vslst.Row > vslst.Rows.Count - 1 Then Exit Sub
 
-                RaiseEvent RecordDoAction(Me, New NoteActionEventArgs(Enum_Action.ModifyNote, CType(vslst.Rows(vslst.Row).UserData, Integer)))
+                RaiseEvent RecordDoAction(Me, New NoteActionEventArgs(Enum_Action.Modify, CType(vslst.Rows(vslst.Row).UserData, Integer)))
             Case "Delete"
                 If Not Confirm("是否删除指定的记录？", False) Then Exit Sub
                 If vslst.Row < vslst.Rows.Fixed Or vslst.Row > vslst.Rows.Count - 1 Then Exit Sub
-                RaiseEvent RecordDoAction(Me, New NoteActionEventArgs(Enum_Action.DeleteNote, CType(vslst.Rows(vslst.Row).UserData, Integer)))
+                RaiseEvent RecordDoAction(Me, New NoteActionEventArgs(Enum_Action.Delete, CType(vslst.Rows(vslst.Row).UserData, Integer)))
             Case "CopyVS"
                 CopyVSToClipBoard(vslst)
             Case "SelectAll"
@@ -335,7 +335,7 @@ Public Class frmPrepayCardIllegalConsumeForm
                 End If
             Case "View"
                 If vslst.Row < vslst.Rows.Fixed Or vslst.Row > vslst.Rows.Count - 1 Then Exit Sub
-                RaiseEvent RecordDoAction(Me, New NoteActionEventArgs(Enum_Action.ViewNote, CType(vslst.Rows(vslst.Row).UserData, Integer)))
+                RaiseEvent RecordDoAction(Me, New NoteActionEventArgs(Enum_Action.View, CType(vslst.Rows(vslst.Row).UserData, Integer)))
             Case "Find"
                 DoFind()
             Case "Refresh"
@@ -389,7 +389,7 @@ Public Class frmPrepayCardIllegalConsumeForm
             Dim lng_FindRow As Long
 
             lng_FindRow = -1
-            If ReportFormat.FindString().FindFrom = ReportSetup.Enum_FindFrom.FormFirst Then
+            If ReportFormat.FindString().FindFrom = ReportSetup.Enum_FindFrom.FromFirst Then
                 lng_row = .Rows.Fixed
             Else
                 If mLastFindRow >= .Rows.Count - 1 And _
@@ -468,29 +468,29 @@ Public Class frmPrepayCardIllegalConsumeForm
         Dim oMenu As Infragistics.Win.UltraWinToolbars.PopupMenuTool
 
         '编辑权限
-        bEnable = CurUser.HasRight(Enum_UserRight.RightEdit, Me.Title, -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.Add, Me.Title, -1, False)
         oMenu = CType(Me.uMenu.Toolbars("MainMenu").Tools("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
         Me.uMenu.Toolbars("Toolbar").Tools("AddNew").SharedProps.Enabled = bEnable
         oMenu.Tools("AddNew").SharedProps.Enabled = bEnable
 
         '修改权限
-        bEnable = CurUser.HasRight(Enum_UserRight.RightModify, Me.Title, -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.Modify, Me.Title, -1, False)
         Me.uMenu.Toolbars("Toolbar").Tools("Modify").SharedProps.Enabled = bEnable
         oMenu.Tools("Modify").SharedProps.Enabled = bEnable
 
         '删除权限
-        bEnable = CurUser.HasRight(Enum_UserRight.RightDelete, Me.Title, -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.Delete, Me.Title, -1, False)
         Me.uMenu.Toolbars("Toolbar").Tools("Delete").SharedProps.Enabled = bEnable
         oMenu.Tools("Delete").SharedProps.Enabled = bEnable
 
 
         '查看权限
-        bEnable = CurUser.HasRight(Enum_UserRight.RightView, Me.Title, -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.View, Me.Title, -1, False)
         Me.uMenu.Toolbars("Toolbar").Tools("View").SharedProps.Enabled = bEnable
         oMenu.Tools("View").SharedProps.Enabled = bEnable
 
         '复制权限
-        bEnable = CurUser.HasRight(Enum_UserRight.RightCopy, Me.Title, -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.Copy, Me.Title, -1, False)
         oMenu.Tools("CopyVS").SharedProps.Enabled = bEnable
 
         '文件菜单
@@ -499,7 +499,7 @@ Public Class frmPrepayCardIllegalConsumeForm
         oMenu.Tools("ExportData").SharedProps.Enabled = bEnable
 
         '打印权限
-        bEnable = CurUser.HasRight(Enum_UserRight.RightPrint, Me.Title, -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.Print, Me.Title, -1, False)
         Me.uMenu.Toolbars("Toolbar").Tools("Print").SharedProps.Enabled = bEnable
         oMenu.Tools("Print").SharedProps.Enabled = bEnable
         '打印预览权限
@@ -749,10 +749,10 @@ Public Class frmPrepayCardIllegalConsumeForm
 
             Dim oBusiType As New Maintain.clsBusiType
             '获取可以录入和建立新订单的业务
-            If CurUser.HasRight(Enum_UserRight.RightModify, "M_PrepayCardImportData200", -1, False) Then
+            If CurUser.HasRight(Enum_UserRight.Modify, "M_PrepayCardImportData200", -1, False) Then
                 oBusiType.Fillucmb(ucmbBusiType, -1, True, -1, True, True)
             Else
-                oBusiType.Fillucmb(ucmbBusiType, -1, True, Enum_BusiTypeRight.Modify, True, True)
+                oBusiType.Fillucmb(ucmbBusiType, -1, True, Enum_UserRight.Access_Select, True, True)
             End If
 
             ModuleCommonFunction.SetUComboListIndex(ucmbBusiType, mDisp.BusiNo)

@@ -82,7 +82,7 @@ Public Class frmPrepayCardSCEScheduleForm
 		Try
 			vslst = Me.vslst
 			Select Case MoveButton
-				Case Enum_MoveButton.Top
+				Case Enum_MoveButton.First
 					If vslst.Row = vslst.Rows.Fixed Then
 						lNo = 0
 					Else
@@ -103,14 +103,14 @@ Public Class frmPrepayCardSCEScheduleForm
 					Else
 						lNo = 0
 					End If
-				Case Enum_MoveButton.Bottom
+				Case Enum_MoveButton.Last
 					If vslst.Row = vslst.Rows.Count - 1 Then
 						lNo = 0
 					Else
 						vslst.Row = vslst.Rows.Count - 1
 						lNo = vslst.Rows(vslst.Row).UserData
 					End If
-				Case Enum_MoveButton.Locate
+				Case Enum_MoveButton.Specified
 					For i = 1 To vslst.Rows.Count - 1
 						If StrComp(vslst(i, Enum_StatusCol.OrderID), strID, vbTextCompare) = 0 Then
 							vslst.Row = i
@@ -296,11 +296,11 @@ Public Class frmPrepayCardSCEScheduleForm
 	Private Sub DoAction(ByVal strAction As String)
 		Select Case strAction
 			Case CN_Print
-				WriteDiary(Enum_SystemList.Business, Me.Title, "打印")
+				WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "打印")
 
 				DoPrint()
 			Case CN_Preview
-				WriteDiary(Enum_SystemList.Business, Me.Title, "打印")
+				WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "打印")
 
 				DoPrintPreview()
 			Case CN_AddNew
@@ -316,7 +316,7 @@ Public Class frmPrepayCardSCEScheduleForm
 				RaiseEvent RecordDoAction(Me, New NoteActionEventArgs(Enum_Action.Delete, vslst.Rows(vslst.Row).UserData))
 			Case CN_CopyVS
 
-				WriteDiary(Enum_SystemList.Business, Me.Title, "复制")
+				WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "复制")
 
 				Call CopyVSToClipBoard(vslst)
 			Case CN_SelectAll
@@ -324,7 +324,7 @@ Public Class frmPrepayCardSCEScheduleForm
 			Case CN_ExportData
 
 				If ExportVSToFile(vslst) Then
-					WriteDiary(Enum_SystemList.Business, Me.Title, "把列表数据另存为文件", "成功")
+					WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "把列表数据另存为文件", "成功")
 				End If
 			Case CN_PageSetup
 				If ReportFormat.DoPageSetup Then
@@ -386,7 +386,7 @@ Public Class frmPrepayCardSCEScheduleForm
 		rs = -1
 
 		Dim startrow As Integer
-		If ReportFormat.FindString().FindFrom = Enum_FindFrom.FromBegin Then
+		If ReportFormat.FindString().FindFrom = Enum_FindFrom.FromFirst Then
 			startrow = vslst.Rows.Fixed
 		Else
 			If LastFindRow >= vslst.Rows.Count - 1 And LastFindCol >= vslst.Cols.Count - 1 Then
@@ -539,7 +539,7 @@ Public Class frmPrepayCardSCEScheduleForm
 		Else
 			FunRight = CurUser.UserRight.FunRights.Item(Me.Title & vbTab & -1)
 			If Not FunRight Is Nothing Then
-				FunRightApply = FunRight.FunRightApplys(Enum_UserRight.Browse)
+				FunRightApply = FunRight.FunRightApplys(Enum_UserRight.Access_Select)
 
 				If Not FunRightApply Is Nothing Then
 					Select Case FunRightApply.UserRightApply
@@ -638,7 +638,7 @@ Public Class frmPrepayCardSCEScheduleForm
 		End If
 		fields &= "。记录条数为：" & Me.vslst.Rows.Count - Me.vslst.Rows.Fixed
 		fields &= " 其他条件为：" & mDisp.PropertiesListString()
-		WriteDiary(Enum_SystemList.Business, Me.Title, "刷新列表", fields)
+		WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "刷新列表", fields)
 		Return bRet
 	End Function
 
@@ -729,7 +729,7 @@ Public Class frmPrepayCardSCEScheduleForm
 			ueStartDay.Value = mDisp.BeginDay
 			ueEndDay.Value = mDisp.EndDay
 			Me.Text = Me.CaptionString
-			WriteDiary(Enum_SystemList.Business, Title, "显示窗口", "成功")
+			WriteDiary(Enum_SystemList.PrepayCard, Title, "显示窗口", "成功")
 
 			bFormLoading = False
 
@@ -765,7 +765,7 @@ Public Class frmPrepayCardSCEScheduleForm
 
 		Columns = Nothing
 		Disp = Nothing
-		WriteDiary(Enum_SystemList.Business, Title, "关闭窗口")
+		WriteDiary(Enum_SystemList.PrepayCard, Title, "关闭窗口")
 	End Sub
 
 	Private Sub vslst_AfterDragColumn(ByVal sender As Object, ByVal e As C1.Win.C1FlexGrid.DragRowColEventArgs) Handles vslst.AfterDragColumn

@@ -26,7 +26,7 @@ Public Class frmPrepayCardSupply
 
     Private mAction As ComFun.Enum_Action
     ''' <summary>
-    ''' When True, navigation stays enabled even in AddIn mode, and Load asks the host for the
+    ''' When True, navigation stays enabled even in AddNew mode, and Load asks the host for the
     ''' current record.
     ''' </summary>
     Public IsFromToSupplyList As Boolean
@@ -208,14 +208,14 @@ SkipToEnd:
 
 #Region "自定义事件，自定义属性"
 
-    Public Event RefreshClass As ComFun.RefreshClassEventHandler
+    Public Event RefreshClass As ComFun.RefreshClassEventHandler Implements User.PSNote.IPSNoteDlg.RefreshClass
 
     ''' <summary>
     ''' Setting Action resets the form to a fresh record every time. It creates a new "SP" ID and
     ''' sets the current user as preparer. Navigation is enabled unless adding, or always when
     ''' IsFromToSupplyList is set.
     ''' </summary>
-    Public Property Action() As ComFun.Enum_Action
+    Public Property Action() As ComFun.Enum_Action Implements User.PSNote.IPSNoteDlg.Action
         Get
             Action = mAction
         End Get
@@ -224,7 +224,7 @@ SkipToEnd:
             Dim thClearSupplys As System.Threading.Thread
 
             mAction = Value
-            Dim bBrowseStatus As Boolean = (mAction <> ComFun.Enum_Action.AddIn) Or IsFromToSupplyList
+            Dim bBrowseStatus As Boolean = (mAction <> ComFun.Enum_Action.AddNew) Or IsFromToSupplyList
             Dim toolMain As Infragistics.Win.UltraWinToolbars.PopupMenuTool
             toolMain = CType(uMenu.Toolbars("MainMenu").Tools("MainView"), Infragistics.Win.UltraWinToolbars.PopupMenuTool)
 
@@ -258,8 +258,8 @@ SkipToEnd:
             ' prompt.
             Supply.WholeModified = False
 
-            If mAction = ComFun.Enum_Action.AddIn Then
-                Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.Maintain, _
+            If mAction = ComFun.Enum_Action.AddNew Then
+                Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, _
                     "M_PrepayCardSupply", "新增", "成功")
             End If
 
@@ -306,10 +306,10 @@ SkipToEnd:
         Dim thClearSupplys As New System.Threading.Thread(AddressOf Fillvslst)
         thClearSupplys.Start()
 
-        ' Display is logged only outside AddIn mode. In AddIn mode the Action setter already
+        ' Display is logged only outside AddNew mode. In AddNew mode the Action setter already
         ' logged "新增".
-        If mAction <> ComFun.Enum_Action.AddIn Then
-            Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.Maintain, _
+        If mAction <> ComFun.Enum_Action.AddNew Then
+            Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, _
                 "M_PrepayCardSupply", User.UserDiary.UserDiary.ConvertActionEnumToActionDefines _
                     (Action), "数据显示成功 单据ID：" & Supply.SupplyID)
         End If
@@ -323,7 +323,7 @@ SkipToEnd:
     ''' record.
     ''' </summary>
     Public Function Save(ByVal bAsk As Boolean) As Boolean Implements User.PSNote.IPSNoteDlg.Save
-        If mAction <> ComFun.Enum_Action.AddIn And mAction <> ComFun.Enum_Action.Edit Then
+        If mAction <> ComFun.Enum_Action.AddNew And mAction <> ComFun.Enum_Action.Modify Then
             Save = True
             Exit Function
         End If
@@ -349,9 +349,9 @@ SkipToEnd:
         End If
 
         ' On failure the function returns False and nothing is logged or raised.
-        If Not Supply.Save(mAction = ComFun.Enum_Action.AddIn) Then Exit Function
+        If Not Supply.Save(mAction = ComFun.Enum_Action.AddNew) Then Exit Function
 
-        Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.Order, _
+        Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, _
             "M_PrepayCardSupply", User.UserDiary.UserDiary.ConvertActionEnumToActionDefines _
                 (Action), "成功 单据ID：" & Supply.SupplyID)
 
@@ -363,7 +363,7 @@ SkipToEnd:
 
         ' After adding, the form is cleared for the next entry. It keeps the business type, the
         ' handler and the day of the supply date.
-        If mAction = ComFun.Enum_Action.AddIn Then
+        If mAction = ComFun.Enum_Action.AddNew Then
             Supply = New clsPrepayCardSupply
 
             bFillingValue = True
@@ -573,13 +573,13 @@ SkipToEnd:
         If e.KeyCode = Keys.F3 Then
             Exit Sub
         ElseIf e.KeyCode = Keys.PageUp Then
-            Me.DoMoveToRecord(ComFun.Enum_MoveButton.PreviousRecord)
+            Me.DoMoveToRecord(ComFun.Enum_MoveButton.Previous)
         ElseIf e.KeyCode = Keys.PageDown Then
-            Me.DoMoveToRecord(ComFun.Enum_MoveButton.NextRecord)
+            Me.DoMoveToRecord(ComFun.Enum_MoveButton.Next)
         ElseIf e.KeyCode = Keys.Enter Then
             e.Handled = True
             SendKeys.SendWait("{TAB}")
-        ElseIf Action <> ComFun.Enum_Action.AddIn And Action <> ComFun.Enum_Action.Edit Then
+        ElseIf Action <> ComFun.Enum_Action.AddNew And Action <> ComFun.Enum_Action.Modify Then
             e.Handled = True
         End If
     End Sub
@@ -587,7 +587,7 @@ SkipToEnd:
     Private Sub frmPrepayCardSupply_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles Me.KeyPress
         ' Needed as well as KeyDown, because marking KeyDown handled does not stop the character
         ' in KeyPress.
-        If Action <> ComFun.Enum_Action.AddIn And Action <> ComFun.Enum_Action.Edit Then e.Handled = True
+        If Action <> ComFun.Enum_Action.AddNew And Action <> ComFun.Enum_Action.Modify Then e.Handled = True
     End Sub
 
     Private Sub frmPrepayCardSupply_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -600,7 +600,7 @@ SkipToEnd:
 
         ' Opened from the to-supply list: ask the host to show its current record.
         If Me.IsFromToSupplyList Then
-            RaiseEvent MoveToRecord(Me, New ComFun.MoveToRecordEventArgs(ComFun.Enum_MoveButton.CurrentRecord, 0, ""))
+            RaiseEvent MoveToRecord(Me, New ComFun.MoveToRecordEventArgs(ComFun.Enum_MoveButton.Current, 0, ""))
         End If
     End Sub
 
@@ -702,13 +702,13 @@ SkipToEnd:
             Case "Preview"
 
             Case "First"
-                Me.DoMoveToRecord(ComFun.Enum_MoveButton.FirstRecord)
+                Me.DoMoveToRecord(ComFun.Enum_MoveButton.First)
             Case "Previous"
-                Me.DoMoveToRecord(ComFun.Enum_MoveButton.PreviousRecord)
+                Me.DoMoveToRecord(ComFun.Enum_MoveButton.Previous)
             Case "Next"
-                Me.DoMoveToRecord(ComFun.Enum_MoveButton.NextRecord)
+                Me.DoMoveToRecord(ComFun.Enum_MoveButton.Next)
             Case "Last"
-                Me.DoMoveToRecord(ComFun.Enum_MoveButton.LastRecord)
+                Me.DoMoveToRecord(ComFun.Enum_MoveButton.Last)
             Case "Close"
                 Me.Close()
         End Select
@@ -728,7 +728,7 @@ SkipToEnd:
                         Exit Sub
                     End If
 
-                    Dim e2 As New ComFun.MoveToRecordEventArgs(ComFun.Enum_MoveButton.RecID, 0, Trim(txt.Text))
+                    Dim e2 As New ComFun.MoveToRecordEventArgs(ComFun.Enum_MoveButton.Specified, 0, Trim(txt.Text))
 
                     RaiseEvent MoveToRecord(Me, e2)
                     If e2.RecNo <> 0 Then

@@ -263,11 +263,11 @@ Partial Public Class frmPrepayCardSupplyListForm
     Private Sub DoAction(ByVal strAction As String)
         Select Case strAction
             Case "Print"
-                UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.报表, Title, "打印", "")
+                UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.PrepayCard, Title, "打印", "")
                 DoPrint()
             Case "Preview"
                 ' Preview is logged with the same action text as Print.
-                UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.报表, Title, "打印", "")
+                UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.PrepayCard, Title, "打印", "")
                 DoPrintPreview()
             Case "AddNew"
                 RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(Enum_Action.AddNew, 0))
@@ -287,7 +287,7 @@ Partial Public Class frmPrepayCardSupplyListForm
                 End If
                 RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(Enum_Action.Delete, vslst.Rows(vslst.Row).UserData))
             Case "CopyVS"
-                UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.报表, Title, "复制", "")
+                UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.PrepayCard, Title, "复制", "")
                 CopyVSToClipBoard(vslst)
             Case "SelectAll"
                 ' The selection starts at cell 0,0, so it includes the fixed rows and columns.
@@ -295,7 +295,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             Case "ExportData"
                 ' The export is logged only when ExportVSToFile reports success.
                 If ExportVSToFile(vslst) Then
-                    UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.报表, Title, "把列表数据另存为文件", "成功")
+                    UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.PrepayCard, Title, "把列表数据另存为文件", "成功")
                 End If
             Case "PageSetup"
                 ' Settings are applied to the grid only when page setup was accepted.

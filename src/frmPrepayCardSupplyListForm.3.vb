@@ -40,7 +40,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             bStatus = CurUser.HasRight(User.Enum_UserRight.View, Title)
             uMenu.Toolbars("Toolbar").Tools("View").SharedProps.Enabled = bStatus
             .Tools("View").SharedProps.Enabled = bStatus
-            bStatus = CurUser.HasRight(User.Enum_UserRight.CopyVS, Title)
+            bStatus = CurUser.HasRight(User.Enum_UserRight.Copy, Title)
             .Tools("CopyVS").SharedProps.Enabled = bStatus
 
         End With
@@ -81,7 +81,7 @@ Partial Public Class frmPrepayCardSupplyListForm
 #End Region
 
 #Region "  填充列表 "
-    Private Function FillList() As Boolean Implements User.PSNote.IPSRecordListForm.FillList
+    Private Function FillList() As Boolean
 
         SetStatusText("准备数据...")
 
@@ -155,12 +155,12 @@ Partial Public Class frmPrepayCardSupplyListForm
             Dim FunRightApply As User.clsFunRightApply
             FunRightApply = uRight.FunRightApplys(CType(32, User.Enum_UserRight))
             If Not FunRightApply Is Nothing Then
-                ' OperatorBy limits the list to records prepared by this user, and GroupDepartment
+                ' Self limits the list to records prepared by this user, and SameGroup
                 ' to those prepared by anyone in the user's group. Any other value adds no
                 ' restriction.
-                If FunRightApply.UserRightApply = User.Enum_UserRightApply.OperatorBy Then
+                If FunRightApply.UserRightApply = User.Enum_UserRightApply.Self Then
                     SQL &= "And PreparerNo = " & CurUser.UserNo
-                ElseIf FunRightApply.UserRightApply = User.Enum_UserRightApply.GroupDepartment Then
+                ElseIf FunRightApply.UserRightApply = User.Enum_UserRightApply.SameGroup Then
                     SQL &= " And PreparerNo In( Select UserNo From pbSysUsers Where UserGroup = " & CurUser.UserGroupNo & ") "
                 End If
             Else
@@ -256,7 +256,7 @@ Partial Public Class frmPrepayCardSupplyListForm
         End If
         SQL = SQL & "。记录条数为：" & (vslst.Rows.Count - vslst.Rows.Fixed)
         SQL = SQL & " 其他条件为：" & mDisp.PropertiesListString()
-        WriteDiary(Enum_SystemList.PrepayCardManagement, Title, "刷新列表", SQL)
+        WriteDiary(Enum_SystemList.PrepayCard, Title, "刷新列表", SQL)
 
     End Function
 #End Region

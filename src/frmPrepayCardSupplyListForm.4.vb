@@ -169,7 +169,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             Dim ts As New Maintain.clsBusiType()
             ' Users with this right get the full list (-1). Others get the list filtered by 32.
             ' The same rule is applied to all three business type combos.
-            If CurUser.HasRight(Enum_UserRight.BusinessHandle, "M_PrepayCardImportData200", -1, False) Then
+            If CurUser.HasRight(Enum_UserRight.Modify, "M_PrepayCardImportData200", -1, False) Then
                 ts.Fillucmb(ucmbBusiType, -1, True, -1, True, True)
             Else
                 ts.Fillucmb(ucmbBusiType, -1, True, 32, True, True)
@@ -182,7 +182,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             txtDocSalesName.Text = mDisp.DocSalesName
             txtTelSalesName.Text = mDisp.TelSalesName
 
-            If CurUser.HasRight(Enum_UserRight.BusinessHandle, "M_PrepayCardImportData200", -1, False) Then
+            If CurUser.HasRight(Enum_UserRight.Modify, "M_PrepayCardImportData200", -1, False) Then
                 ts.Fillucmb(ucmbBusiType2, -1, True, -1, True, True)
             Else
                 ts.Fillucmb(ucmbBusiType2, -1, True, 32, True, True)
@@ -204,7 +204,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             Me.ueToSupplyLower2.Enabled = mDisp.ToSupplyCriteria.IsLimitToSupplyAmount
             Me.ueToSupplyUpper2.Enabled = mDisp.ToSupplyCriteria.IsLimitToSupplyAmount
 
-            If CurUser.HasRight(Enum_UserRight.BusinessHandle, "M_PrepayCardImportData200", -1, False) Then
+            If CurUser.HasRight(Enum_UserRight.Modify, "M_PrepayCardImportData200", -1, False) Then
                 ts.Fillucmb(ucmbBusiType3, -1, True, -1, True, True)
             Else
                 ts.Fillucmb(ucmbBusiType3, -1, True, 32, True, True)
@@ -324,7 +324,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             End If
 
             Dim frmModi As New Order.frmOrder
-            frmModi.Action = Enum_Action.Display
+            frmModi.Action = Enum_Action.View
             ' The row's UserData is passed to the order form, which is shown modally and disposed
             ' on return.
             frmModi.Display(.Rows(.Row).UserData)

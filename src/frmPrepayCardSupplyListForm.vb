@@ -92,15 +92,6 @@ Partial Public Class frmPrepayCardSupplyListForm
     Friend WithEvents ueToSupplyUpper2 As Infragistics.Win.UltraWinEditors.UltraNumericEditor
     Friend WithEvents chkIsLimitToSupplyAmount As System.Windows.Forms.CheckBox
 
-    ''' <summary>
-    ''' These four events implement IPSRecordListForm, so their names and handler types must stay in
-    ''' step with that interface or the class will not compile.
-    ''' </summary>
-    Public Event GetFindRecNoList As ComFun.GetFindStringEventHandler Implements IPSRecordListForm.GetFindRecNoList
-    Public Event GetTypeFilterString As ComFun.GetFilterStringEventHandler Implements IPSRecordListForm.GetTypeFilterString
-    Public Event RecordDoAction As ComFun.NoteActionEventHandler Implements IPSRecordListForm.RecordDoAction
-    Public Event RecordTypeDoAction As ComFun.NoteActionEventHandler Implements IPSRecordListForm.RecordTypeDoAction
-
     Private mCaptionString As String
     Private mColumns As ReportSetup.clsColumns
     Private mDisp As clsPrepayCardSupplyEdit

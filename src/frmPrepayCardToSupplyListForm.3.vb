@@ -86,7 +86,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                         Else
                             lNo = 0
                         End If
-                    Case ComFun.Enum_MoveButton.Nexs
+                    Case ComFun.Enum_MoveButton.Next
                         If .Row < .Rows.Count - 1 Then
                             .Row = .Row + 1
                             lNo = .Rows(.Row).UserData
@@ -100,7 +100,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                             .Row = .Rows.Count - 1
                             lNo = .Rows(.Row).UserData
                         End If
-                    Case ComFun.Enum_MoveButton.GetAddress
+                    Case ComFun.Enum_MoveButton.Specified
                         ' The scan starts at row 1 and compares column 0 without regard to case.
                         ' If no row matches, lNo and the selection stay unchanged.
                         For i = 1 To .Rows.Count - 1
@@ -253,17 +253,17 @@ Partial Public Class frmPrepayCardToSupplyListForm
     Private Sub DoAction(ByVal strAction As String)
         Select Case strAction
             Case "Print"
-                UserDiary.WriteDiary(UserDiary.Enum_SystemList.报表打印, Title, "打印", "")
+                UserDiary.WriteDiary(UserDiary.Enum_SystemList.PrepayCard, Title, "打印", "")
                 DoPrint()
             Case "Preview"
                 ' Preview writes the same diary entry as Print.
-                UserDiary.WriteDiary(UserDiary.Enum_SystemList.报表打印, Title, "打印", "")
+                UserDiary.WriteDiary(UserDiary.Enum_SystemList.PrepayCard, Title, "打印", "")
                 DoPrintPreview()
             Case "AddNew"
             Case "Modify"
             Case "Delete"
             Case "CopyVS"
-                UserDiary.WriteDiary(UserDiary.Enum_SystemList.报表打印, Title, "复制", "")
+                UserDiary.WriteDiary(UserDiary.Enum_SystemList.PrepayCard, Title, "复制", "")
                 CopyVSToClipBoard(vslst)
             Case "SelectAll"
                 ' The selection starts at row 0 and column 0, so it includes the fixed header
@@ -272,7 +272,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
             Case "ExportData"
                 If ExportVSToFile(Me.vslst) Then
                     ' The diary entry is written only when ExportVSToFile returns True.
-                    UserDiary.WriteDiary(UserDiary.Enum_SystemList.报表打印, Title, "把列表数据另存为文件", "成功")
+                    UserDiary.WriteDiary(UserDiary.Enum_SystemList.PrepayCard, Title, "把列表数据另存为文件", "成功")
                 End If
             Case "PageSetup"
                 ' The grid layout is applied again only when DoPageSetup returns True.

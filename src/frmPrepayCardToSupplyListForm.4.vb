@@ -35,31 +35,31 @@ Partial Public Class frmPrepayCardToSupplyListForm
 
         ' Add, modify, delete and view rights are checked on the supply module. Each result sets
         ' both the toolbar button and the Edit menu item.
-        bEnable = CurUser.HasRight(Enum_UserRight.Right_Add, "M_PrepayCardSupply", -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.Add, "M_PrepayCardSupply", -1, False)
         uMenu.Toolbars("Toolbar").Tools("AddNew").SharedProps.Enabled = bEnable
         CType(uMenu.Toolbars("MainMenu").Tools("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("AddNew").SharedProps.Enabled = bEnable
 
-        bEnable = CurUser.HasRight(Enum_UserRight.Right_Modify, "M_PrepayCardSupply", -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.Modify, "M_PrepayCardSupply", -1, False)
         uMenu.Toolbars("Toolbar").Tools("Modify").SharedProps.Enabled = bEnable
         CType(uMenu.Toolbars("MainMenu").Tools("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("Modify").SharedProps.Enabled = bEnable
 
-        bEnable = CurUser.HasRight(Enum_UserRight.Right_Delete, "M_PrepayCardSupply", -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.Delete, "M_PrepayCardSupply", -1, False)
         uMenu.Toolbars("Toolbar").Tools("Delete").SharedProps.Enabled = bEnable
         CType(uMenu.Toolbars("MainMenu").Tools("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("Delete").SharedProps.Enabled = bEnable
 
-        bEnable = CurUser.HasRight(Enum_UserRight.Right_View, "M_PrepayCardSupply", -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.View, "M_PrepayCardSupply", -1, False)
         uMenu.Toolbars("Toolbar").Tools("View").SharedProps.Enabled = bEnable
         CType(uMenu.Toolbars("MainMenu").Tools("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("View").SharedProps.Enabled = bEnable
 
         ' 拷贝
-        bEnable = CurUser.HasRight(Enum_UserRight.Right_Copy, Title, -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.Copy, Title, -1, False)
         ' The copy right also controls data export. Copy and print rights are checked against this
         ' form's Title rather than the module.
         CType(uMenu.Toolbars("MainMenu").Tools("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("CopyVS").SharedProps.Enabled = bEnable
         CType(uMenu.Toolbars("MainMenu").Tools("MainFile"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("ExportData").SharedProps.Enabled = bEnable
 
         ' 打印
-        bEnable = CurUser.HasRight(Enum_UserRight.Right_Print, Title, -1, False)
+        bEnable = CurUser.HasRight(Enum_UserRight.Print, Title, -1, False)
         uMenu.Toolbars("Toolbar").Tools("Print").SharedProps.Enabled = bEnable
         CType(uMenu.Toolbars("MainMenu").Tools("MainFile"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("Print").SharedProps.Enabled = bEnable
         uMenu.Toolbars("Toolbar").Tools("Preview").SharedProps.Enabled = bEnable
@@ -258,7 +258,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
         ' The diary entry records the outcome, the row count and the criteria used.
         tmpResultString &= " 其他条件为：" & mDisp.PropertiesListString
 
-        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.COM_PrepayCard, Title, "刷新列表", tmpResultString)
+        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Title, "刷新列表", tmpResultString)
 
         Return bSuccess
 
@@ -441,7 +441,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
             '设置业务类型下拉菜单
             Dim bt As New Maintain.clsBusiType
             '录入卡200可录入所有业务卡
-            If CurUser.HasRight(User.Enum_UserRight.Right_Modify, "M_PrepayCardImportData200", -1, False) Then
+            If CurUser.HasRight(User.Enum_UserRight.Modify, "M_PrepayCardImportData200", -1, False) Then
                 bt.Fillucmb(ucmbBusiType, -1, True, -1, True, True)
             Else '非录入卡200只可录入cms业务卡
                 bt.Fillucmb(ucmbBusiType, -1, True, 32, True, True)
@@ -474,7 +474,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
 
             Me.Text = CaptionString
 
-            User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.COM_PrepayCard, Title, "显示窗口", "成功")
+            User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Title, "显示窗口", "成功")
 
             bFormLoading = False
         Catch ex As Exception

@@ -111,7 +111,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
             If .Row < .Rows.Fixed Or .Row > .Rows.Count - 1 Then Exit Sub
             Dim mfrmOrder As New frmOrder
 
-            mfrmOrder.Action = Enum_Action.Display
+            mfrmOrder.Action = Enum_Action.View
             ' Each status row's UserData holds the order key that frmOrder.Display expects.
             mfrmOrder.Display(.Rows(.Row).UserData)
             mfrmOrder.ShowDialog()
@@ -273,7 +273,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                     Else
                         .Row = .Rows.Count - 1
                     End If
-                Case Enum_MoveButton.Prev
+                Case Enum_MoveButton.Previous
                     If .Row < .Rows.Fixed Then
                         .Row = .Rows.Fixed
                     ElseIf .Row > .Rows.Fixed Then
@@ -287,7 +287,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                     If .Row < .Rows.Fixed Or .Row > .Rows.Count - 1 Then
                         .Row = .Rows.Fixed
                     End If
-                Case Enum_MoveButton.Other
+                Case Enum_MoveButton.Specified
                     ' Finds the card by a full, case-insensitive match that wraps around. If
                     ' nothing matches, Row becomes -1, and FillfrmSupply then leaves the supply
                     ' form unchanged.

@@ -26,35 +26,35 @@ Partial Public Class frmPrepayCardToSupplyListForm2
         With Me.uMenu
             ' Add, modify, delete and view rights are checked against M_PrepayCardSupply. Copy,
             ' export, print and preview are checked against this form's title.
-            bEnable = User.CurUser.HasRight(User.Enum_UserRight.新增权限, "M_PrepayCardSupply", -1, False)
+            bEnable = User.CurUser.HasRight(User.Enum_UserRight.Add, "M_PrepayCardSupply", -1, False)
             '主菜单与快捷工具条上的增加工具都与业务菜单是同步的
             DirectCast(.Toolbars("Toolbar").Tools("AddNew"), ButtonTool).SharedProps.Enabled = bEnable
             DirectCast(DirectCast(.Toolbars("MainMenu").Tools("MainEdit"), PopupMenuTool).Tools("AddNew"), _
                 ButtonTool).SharedProps.Enabled = bEnable
 
-            bEnable = User.CurUser.HasRight(User.Enum_UserRight.修改权限, "M_PrepayCardSupply", -1, False)
+            bEnable = User.CurUser.HasRight(User.Enum_UserRight.Modify, "M_PrepayCardSupply", -1, False)
             DirectCast(.Toolbars("Toolbar").Tools("Modify"), ButtonTool).SharedProps.Enabled = bEnable
             DirectCast(DirectCast(.Toolbars("MainMenu").Tools("MainEdit"), PopupMenuTool).Tools("Modify"), _
                 ButtonTool).SharedProps.Enabled = bEnable
 
-            bEnable = User.CurUser.HasRight(User.Enum_UserRight.删除权限, "M_PrepayCardSupply", -1, False)
+            bEnable = User.CurUser.HasRight(User.Enum_UserRight.Delete, "M_PrepayCardSupply", -1, False)
             DirectCast(.Toolbars("Toolbar").Tools("Delete"), ButtonTool).SharedProps.Enabled = bEnable
             DirectCast(DirectCast(.Toolbars("MainMenu").Tools("MainEdit"), PopupMenuTool).Tools("Delete"), _
                 ButtonTool).SharedProps.Enabled = bEnable
 
-            bEnable = User.CurUser.HasRight(User.Enum_UserRight.浏览权限, "M_PrepayCardSupply", -1, False)
+            bEnable = User.CurUser.HasRight(User.Enum_UserRight.View, "M_PrepayCardSupply", -1, False)
             DirectCast(.Toolbars("Toolbar").Tools("View"), ButtonTool).SharedProps.Enabled = bEnable
             DirectCast(DirectCast(.Toolbars("MainMenu").Tools("MainEdit"), PopupMenuTool).Tools("View"), _
                 ButtonTool).SharedProps.Enabled = bEnable
 
             ' The copy right also governs data export.
-            bEnable = User.CurUser.HasRight(User.Enum_UserRight.复制权限, Me.Title, -1, False)
+            bEnable = User.CurUser.HasRight(User.Enum_UserRight.Copy, Me.Title, -1, False)
             DirectCast(DirectCast(.Toolbars("MainMenu").Tools("MainEdit"), PopupMenuTool).Tools("CopyVS"), _
                 ButtonTool).SharedProps.Enabled = bEnable
             DirectCast(DirectCast(.Toolbars("MainMenu").Tools("MainFile"), PopupMenuTool).Tools("ExportData"), _
                 ButtonTool).SharedProps.Enabled = bEnable
 
-            bEnable = User.CurUser.HasRight(User.Enum_UserRight.打印权限, Me.Title, -1, False)
+            bEnable = User.CurUser.HasRight(User.Enum_UserRight.Print, Me.Title, -1, False)
             '预览和打印权限一致
             DirectCast(.Toolbars("Toolbar").Tools("Print"), ButtonTool).SharedProps.Enabled = bEnable
             DirectCast(.Toolbars("Toolbar").Tools("Preview"), ButtonTool).SharedProps.Enabled = bEnable
@@ -239,7 +239,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
         strLog = strLog & " 其他条件为：" & Me.mDisp.PropertiesListString()
         ' A log entry is written whether the fill succeeded or failed, along with the count and
         ' all filter criteria.
-        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.销售系统, Me.Title, "刷新列表", strLog)
+        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Me.Title, "刷新列表", strLog)
 
 
         Return bRtn
@@ -449,7 +449,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
             Dim clsBusi As New Maintain.clsBusiType
             ' Users with modify rights on M_PrepayCardImportData200 see every business type. Other
             ' users get the list built with a different fourth argument.
-            If User.CurUser.HasRight(User.Enum_UserRight.修改权限, "M_PrepayCardImportData200", -1, False) Then
+            If User.CurUser.HasRight(User.Enum_UserRight.Modify, "M_PrepayCardImportData200", -1, False) Then
                 clsBusi.Fillucmb(Me.ucmbBusiType, -1, True, -1, True, True)
             Else
                 clsBusi.Fillucmb(Me.ucmbBusiType, -1, True, 32, True, True)
@@ -479,7 +479,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
             Me.Text = CaptionString
 
             '写用户日志
-            User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.销售系统, Me.Title, "显示窗口", "成功")
+            User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Me.Title, "显示窗口", "成功")
 
             Me.bFormLoading = False
         Catch ex As Exception
@@ -527,7 +527,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
         Me.Disp = Nothing
 
         '写用户日志
-        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.销售系统, Me.Title, "关闭窗口", "")
+        User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Me.Title, "关闭窗口", "")
 
     End Sub
 

@@ -50,7 +50,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
         With vsStatus
             If .Row < .Rows.Fixed Or .Row > .Rows.Count - 1 Then Exit Sub
             Dim frm As New Order.frmOrder
-            frm.Action = ComFun.Enum_Action.Display
+            frm.Action = ComFun.Enum_Action.View
             frm.Display(.Rows(.Row).UserData)
             frm.ShowDialog()
             frm.Dispose()
@@ -181,10 +181,10 @@ Partial Public Class frmPrepayCardToSupplyListForm2
             ' An empty list (only fixed rows) does nothing and leaves the supply form unchanged.
             If .Rows.Fixed = .Rows.Count Then Exit Sub
             Select Case e.MoveButton
-                Case Enum_MoveButton.FirstRecord
+                Case Enum_MoveButton.First
                     .Row = .Rows.Fixed
                 ' At the last row Next stays there, and Previous stays on the first data row.
-                Case Enum_MoveButton.NextRecord
+                Case Enum_MoveButton.Next
                     If .Row < .Rows.Fixed Then
                         .Row = .Rows.Fixed
                     ElseIf .Row < .Rows.Count - 1 Then
@@ -192,7 +192,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
                     Else
                         .Row = .Rows.Count - 1
                     End If
-                Case Enum_MoveButton.PreviousRecord
+                Case Enum_MoveButton.Previous
                     If .Row < .Rows.Fixed Then
                         .Row = .Rows.Fixed
                     ElseIf .Row > .Rows.Fixed Then
@@ -200,11 +200,11 @@ Partial Public Class frmPrepayCardToSupplyListForm2
                     Else
                         .Row = .Rows.Fixed
                     End If
-                Case Enum_MoveButton.LastRecord
+                Case Enum_MoveButton.Last
                     .Row = .Rows.Count - 1
-                Case Enum_MoveButton.SpecifyRecord
+                Case Enum_MoveButton.Current
                     If .Row < .Rows.Fixed Or .Row > .Rows.Count - 1 Then .Row = .Rows.Fixed
-                Case Enum_MoveButton.SearchID
+                Case Enum_MoveButton.Specified
                     ' FindRow returns -1 when the card number is not found.
                     .Row = .FindRow(e.RecID, .Rows.Fixed, .Cols("PrepayCardNo").Index, False, True, True)
             End Select

@@ -80,7 +80,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
                         Else
                             lNo = 0
                         End If
-                    Case ComFun.Enum_MoveButton.Down
+                    Case ComFun.Enum_MoveButton.Next
                         If .Row < .Rows.Count - 1 Then
                             .Row += 1
                             lNo = .Rows(.Row).UserData
@@ -96,7 +96,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
                         End If
                     ' Compares column 0 case-insensitively, starting at row 1. With no match, lNo
                     ' and the current row keep their incoming values.
-                    Case ComFun.Enum_MoveButton.Find
+                    Case ComFun.Enum_MoveButton.Specified
                         Dim i As Integer
 
                         For i = 1 To .Rows.Count - 1
@@ -253,24 +253,24 @@ Partial Public Class frmPrepayCardToSupplyListForm2
     Private Sub DoAction(ByVal strAction As String)
         Select Case strAction
             Case "Print"
-                WriteDiary(Enum_SystemList.psPrepayCard, Me.Title, "打印")
+                WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "打印")
                 DoPrint()
             Case "Preview"
                 ' Preview is logged with the same diary text as Print.
-                WriteDiary(Enum_SystemList.psPrepayCard, Me.Title, "打印")
+                WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "打印")
                 DoPrintPreview()
             Case "AddNew"
             Case "Modify"
             Case "Delete"
             Case "CopyVS"
-                WriteDiary(Enum_SystemList.psPrepayCard, Me.Title, "复制")
+                WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "复制")
                 CopyVSToClipBoard(vslst)
             Case "SelectAll"
                 ' The selection starts at 0, 0, so fixed header rows and columns are included.
                 vslst.Select(0, 0, vslst.Rows.Count - 1, vslst.Cols.Count - 1)
             Case "ExportData"
                 ' The diary entry is written only when the export reports success.
-                If ExportVSToFile(vslst) Then WriteDiary(Enum_SystemList.psPrepayCard, Me.Title, "把列表数据另存为文件", "成功")
+                If ExportVSToFile(vslst) Then WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "把列表数据另存为文件", "成功")
             Case "PageSetup"
                 If ReportFormat.DoPageSetup Then
                     ReportFormat.SetupFlex(vslst)
@@ -355,9 +355,9 @@ Partial Public Class frmPrepayCardToSupplyListForm2
             ' first data row. FindRow returns -1 when nothing matches.
             For Col = LastFindCol To .Cols.Count - 1
                 If Col = LastFindCol Then
-                    iRow = .FindRow(Fr.FindString, FromRow, Col, Fr.IsCaseSensitive, Fr.IsFullMatch)
+                    iRow = .FindRow(Fr.FindString, FromRow, Col, Fr.IsCaseSensitive, Fr.IsFullMatch, False)
                 Else
-                    iRow = .FindRow(Fr.FindString, .Rows.Fixed, Col, Fr.IsCaseSensitive, Fr.IsFullMatch)
+                    iRow = .FindRow(Fr.FindString, .Rows.Fixed, Col, Fr.IsCaseSensitive, Fr.IsFullMatch, False)
                 End If
                 If iRow <> -1 Then
                     .Row = iRow

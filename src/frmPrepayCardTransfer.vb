@@ -52,7 +52,7 @@ Public Class frmPrepayCardTransfer
 
             ' Record navigation and the RecID box are disabled only while adding, so an
             ' unsaved new record cannot be left by browsing.
-            bDetailEditable = (mAction <> Enum_Action.Add)
+            bDetailEditable = (mAction <> Enum_Action.AddNew)
 
             With uMenu
                 Dim omnuMainView As PopupMenuTool
@@ -74,7 +74,7 @@ Public Class frmPrepayCardTransfer
                 '************************************************************************************************
             End With
 
-            ' Setting Action always starts a fresh record with a new "PT" ID, even in Edit
+            ' Setting Action always starts a fresh record with a new "PT" ID, even in Modify
             ' mode, until Display loads a saved one.
             Transfer = New clsPrepayCardTransfer
             Transfer.TransferID = clsPrepayCardTransfer.GetNewTransferID("PT")
@@ -91,8 +91,8 @@ Public Class frmPrepayCardTransfer
             ' through the change handlers, do not count as user edits. An untouched new record
             ' then closes without a save prompt.
             Transfer.WholeModified = False
-            If mAction = Enum_Action.Add Then
-                UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.Maintain, "M_PrepayCardTransfer", "新增", "成功")
+            If mAction = Enum_Action.AddNew Then
+                UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.PrepayCard, "M_PrepayCardTransfer", "新增", "成功")
             End If
         End Set
     End Property
@@ -130,8 +130,8 @@ Public Class frmPrepayCardTransfer
             lblTransferStatus.Text = IIf(Transfer.IsSuccess, "成功 -" & .SupplyID, "未成功")
             lblPreparer.Text = .PreparerID
         End With
-        If mAction <> Enum_Action.Add Then
-            UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.Maintain, "M_PrepayCardTransfer", UserDiary.UserDiary.ConvertActionEnumToActionDefines(Action), "数据显示成功 单据ID：" & Transfer.TransferID)
+        If mAction <> Enum_Action.AddNew Then
+            UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.PrepayCard, "M_PrepayCardTransfer", UserDiary.UserDiary.ConvertActionEnumToActionDefines(Action), "数据显示成功 单据ID：" & Transfer.TransferID)
         End If
         bFillingValue = False
     End Sub
@@ -143,11 +143,11 @@ Public Class frmPrepayCardTransfer
     Public Function Save(ByVal bAsk As Boolean) As Boolean Implements User.PSNote.IPSNoteDlg.Save
         ' A record whose transfer already succeeded is read-only. Reporting success lets
         ' navigation and closing go ahead without saving.
-        If Action = Enum_Action.Edit And Transfer.IsSuccess Then
+        If Action = Enum_Action.Modify And Transfer.IsSuccess Then
             Return True
         End If
 
-        If Action <> Enum_Action.Add And Action <> Enum_Action.Edit Then
+        If Action <> Enum_Action.AddNew And Action <> Enum_Action.Modify Then
             Return True
         End If
 
@@ -173,11 +173,11 @@ Public Class frmPrepayCardTransfer
 
         ' On failure the function returns its default, False, which cancels a pending move or
         ' close.
-        If Not Transfer.Save(Action = Enum_Action.Add) Then
+        If Not Transfer.Save(Action = Enum_Action.AddNew) Then
             Exit Function
         End If
 
-        UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.Order, "M_PrepayCardTransfer", UserDiary.UserDiary.ConvertActionEnumToActionDefines(Action), _
+        UserDiary.UserDiary.WriteDiary(UserDiary.UserDiary.Enum_SystemList.PrepayCard, "M_PrepayCardTransfer", UserDiary.UserDiary.ConvertActionEnumToActionDefines(Action), _
         "成功 单据ID：" & Transfer.TransferID)
 
         Save = True
@@ -187,7 +187,7 @@ Public Class frmPrepayCardTransfer
 
         ' After an add, the form is reset for the next entry. Business type and handler are
         ' carried over. Card numbers, amounts and remark are cleared.
-        If Action = Enum_Action.Add Then
+        If Action = Enum_Action.AddNew Then
             Transfer = New clsPrepayCardTransfer
 
             ' This suppresses the change handlers while the controls are cleared, so the
@@ -420,14 +420,14 @@ Public Class frmPrepayCardTransfer
             ' The form has KeyPreview on, so Enter is turned into Tab for every field.
             e.Handled = True
             SendKeys.SendWait("{TAB}")
-        ElseIf Action <> Enum_Action.Add And Action <> Enum_Action.Edit Or Action = Enum_Action.Edit And Transfer.IsSuccess Then
+        ElseIf Action <> Enum_Action.AddNew And Action <> Enum_Action.Modify Or Action = Enum_Action.Modify And Transfer.IsSuccess Then
             e.Handled = True
         End If
 
     End Sub
 
     Private Sub frmPrepayCardSupply_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles MyBase.KeyPress
-        If Action <> Enum_Action.Add And Action <> Enum_Action.Edit Or Action = Enum_Action.Edit And Transfer.IsSuccess Then
+        If Action <> Enum_Action.AddNew And Action <> Enum_Action.Modify Or Action = Enum_Action.Modify And Transfer.IsSuccess Then
             e.Handled = True
         End If
     End Sub
@@ -515,9 +515,9 @@ Public Class frmPrepayCardTransfer
                         oTextBox = DirectCast(e.Tool, Infragistics.Win.UltraWinToolbars.TextBoxTool)
                         If Not IsEmptyStr(oTextBox.Text) Then
                             If Not Save(True) Then Exit Sub
-                            ' Insert asks the parent to look up the typed record ID. A
+                            ' Specified asks the parent to look up the typed record ID. A
                             ' returned 0 leaves the current record displayed.
-                            Dim args As New MoveToRecordEventArgs(Enum_MoveButton.Insert, 0, Trim(oTextBox.Text))
+                            Dim args As New MoveToRecordEventArgs(Enum_MoveButton.Specified, 0, Trim(oTextBox.Text))
                             RaiseEvent MoveToRecord(Me, args)
                             If args.RecNo <> 0 Then
                                 Display(args.RecNo)
