@@ -99,3 +99,13 @@ Insert Into pbSystemParam(ParamName, ParamValue) Values('CR_Period', datetime(da
 Insert Into pbSystemParam(ParamName, ParamValue) Values('CompanyName', '公司名称');
 Insert Into pbSysUsers(UserNo, UserID, UserName, UserGroup, EmpNo, PartType, IsRelativeToEmp)
     Values(1, 'admin', '系统管理员', 1, 0, 0, 0);
+-- The rights of admin: every right (the bits of User.Enum_UserRight, 255) on every function of the module, reaching
+-- all records (RightApply 0 = Enum_UserRightApply.All); TypeNo -1 = the function as a whole.
+Insert Into pbUserRight(UserNo, FunctionName, TypeNo, UserRight, RightApply)
+    Select 1, FunctionName, -1, 255, 0 From (
+        Select 'M_PrepayCardSupply' As FunctionName Union All Select 'M_PrepayCardToSupply'
+        Union All Select 'M_PrepayCardToSupply2' Union All Select 'M_PrepayCardTransfer'
+        Union All Select 'M_DailySumForOrderReport' Union All Select 'M_DailySumForOrderReportC200'
+        Union All Select 'M_MonthlySumForTelSalesReport' Union All Select 'M_PrepayCardDCSReport'
+        Union All Select 'M_PrepayCardIllegalConsumeReport' Union All Select 'M_PrepayCardSCESchedule'
+        Union All Select 'M_PrepayCardImportData' Union All Select 'M_PrepayCardImportData200');
