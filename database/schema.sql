@@ -5,12 +5,35 @@
 -- System parameters, read by ComFun.ReadSystemParam (ParamName = the Enum_SystemParam member's name).
 Create Table pbSystemParam(ParamName text Collate NoCase Primary Key, ParamValue text Collate NoCase);
 
+-- Business types (Maintain.clsBusiType). BillDetailTableName: the table of the type's call records (crBillDetailNew when
+-- empty); CanImport*: the amounts that may be imported for it; IsImport: its bills come from outside (the 200 cards)
+-- rather than being entered here. BusiNo 3 is clsBusiType.BusiTypeEnum.Prepay200.
 Create Table pbBusiType(
     BusiNo int Primary Key, BusiID text Collate NoCase, BusiName text Collate NoCase,
     BillDetailTableName text Collate NoCase, CanImportEndAmount bit, CanImportSupply bit, CanImportConsume bit, IsImport bit);
+Insert Into pbBusiType Values(1, 'CMS', 'CMS预付费卡', 'crBillDetailNew', 1, 1, 0, 0);
+Insert Into pbBusiType Values(2, 'IP', 'IP长途预付费卡', 'crBillDetailNew', 1, 0, 0, 0);
+Insert Into pbBusiType Values(3, '200', '200预付费卡', 'crBillDetail200', 1, 1, 1, 1);
+
+-- Employees (Maintain.clsEmployee); PartType: their sales roles, the bits of User.PartType.
 Create Table pbEmployee(EmpNo int Primary Key, EmpID text Collate NoCase, EmpName text Collate NoCase, PartType int);
+Insert Into pbEmployee Values(1, 'E001', '张明', 1);
+Insert Into pbEmployee Values(2, 'E002', '李芳', 2);
+Insert Into pbEmployee Values(3, 'E003', '王强', 4);
+Insert Into pbEmployee Values(4, 'E004', '赵丽', 0);
+
+-- Billing periods (Maintain.clsBusiPeriod): each business type's months, five years either side of the year the
+-- database is made.
 Create Table pbBusiPeriod(
-    PeriodNo int Primary Key, BusiNo int, PeriodYear int, PeriodName text Collate NoCase, BeginDate datetime, EndDate datetime);
+    PeriodNo integer Primary Key, BusiNo int, PeriodYear int, PeriodName text Collate NoCase, BeginDate datetime,
+    EndDate datetime);
+Insert Into pbBusiPeriod(BusiNo, PeriodYear, PeriodName, BeginDate, EndDate)
+    With Recursive m(d) As (
+        Select date('now', 'localtime', 'start of year', '-5 years')
+        Union All Select date(d, '+1 month') From m Where d < date('now', 'localtime', 'start of year', '+5 years', '+11 months'))
+    Select BusiNo, Cast(strftime('%Y', d) As int), strftime('%Y', d) || '年' || strftime('%m', d) || '月',
+        d || ' 00:00:00', date(d, '+1 month', '-1 day') || ' 23:59:59'
+    From m, pbBusiType Order By BusiNo, d;
 
 Create Table pbSysUsers(
     UserNo int Primary Key, UserID text Collate NoCase, UserName text Collate NoCase, UserGroup int, EmpNo int, PartType int,
