@@ -5,7 +5,7 @@ Imports ComFun.ModuleEnum
 
 ''' <summary>
 ''' An order (crOrder) and its phone lines (crOrderTelCode), shown read-only: the lists open it
-''' with Action = Display, Display(OrderNo) and ShowDialog.
+''' with Action = View, Display(OrderNo) and ShowDialog.
 ''' </summary>
 Public Class frmOrder
     Inherits Form
@@ -51,7 +51,7 @@ Public Class frmOrder
     End Sub
 
     ''' <summary>
-    ''' What the window is opened for; the lists open it only to display.
+    ''' What the window is opened for; the lists open it only to view.
     ''' </summary>
     Public Property Action() As ComFun.Enum_Action
         Get
