@@ -203,7 +203,7 @@ Public Class clsPrepayCardSupply
         End If
 
         Dim vTDate As Date
-        vTDate = CType(ReadSystemParam(ComFun.Enum_SystemParam.Int32_PrepayCardDefaultSupplyDate), Date)
+        vTDate = CType(ReadSystemParam(ComFun.Enum_SystemParam.CR_Period), Date)
         ' Only the date part is compared, so the time stored in SupplyDate, which defaults to Now,
         ' does not matter.
         If SupplyDate.Date <> vTDate.Date Then
@@ -223,7 +223,7 @@ Public Class clsPrepayCardSupply
             Dim vExists As Integer = CInt(ExistsRecord2(sql))
 
             Select Case vExists
-                Case enum_ExistsRecord.ERR_Record
+                Case enum_ExistsRecord.Record
                     Alert("记录单编号：" & SupplyID & " 已存在。")
                     Return False
                 ' A query error rejects the save without a message here.
@@ -244,7 +244,7 @@ Public Class clsPrepayCardSupply
             sql = sql & " And crOrder.BusiNo = " & BusiNo & " "
             vExists = CInt(ExistsRecord2(sql))
             Select Case vExists
-                Case enum_ExistsRecord.ERR_NoRecord
+                Case enum_ExistsRecord.NoRecord
                     Alert("在业务：" & BusiName & " 的订单中没有编号为：" & CardID & " 的预付费卡。")
                     Exit Function
                 Case enum_ExistsRecord.ERR_SqlError
@@ -259,7 +259,7 @@ Public Class clsPrepayCardSupply
             sql = sql & " And crOrder.OrderStatus <> " & 2 & " "
             vExists = CInt(ExistsRecord2(sql))
             Select Case vExists
-                Case enum_ExistsRecord.ERR_Record
+                Case enum_ExistsRecord.Record
                     Alert("在预付费卡号：" & CardID & " 下存在没有开通的订单，不能对该卡进行充值。")
                     Exit Function
                 Case enum_ExistsRecord.ERR_SqlError
@@ -273,7 +273,7 @@ Public Class clsPrepayCardSupply
             vExists = CInt(ExistsRecord2(sql))
 
             Select Case vExists
-                Case enum_ExistsRecord.ERR_NoRecord
+                Case enum_ExistsRecord.NoRecord
                     Alert("预付费卡号：" & CardID & " 不存在或者不能被使用，不能对该卡进行充值。")
                     Exit Function
                 Case enum_ExistsRecord.ERR_SqlError

@@ -417,7 +417,7 @@ hError:
             ValidBeforeSave = False
         Else
             Dim dBaseDate As Date
-            dBaseDate = ReadSystemParam(Enum_SystemParam.P_BaseDate)
+            dBaseDate = ReadSystemParam(Enum_SystemParam.CR_Period)
             ' Only the date parts are compared. A record dated on any day other than the current
             ' ledger date cannot be saved, including a new record whose default date of today
             ' differs from the ledger date.

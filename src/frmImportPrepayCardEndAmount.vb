@@ -109,7 +109,7 @@ Public Class frmImportPrepayCardEndAmount
 
         ' Refreshes the shown period from the system parameter, so the check below uses the
         ' current value, not the one shown when the form opened.
-        dtPeriod = CType(ReadSystemParam(Enum_SystemParam.crsPeriod), Date)
+        dtPeriod = CType(ReadSystemParam(Enum_SystemParam.CR_Period), Date)
         udtPeriod.DateTime = dtPeriod
 
         If dtPeriod.Date <> udtImportDate.DateTime.Date Then
@@ -144,7 +144,7 @@ Public Class frmImportPrepayCardEndAmount
         End If
     End Sub
     Private Sub btnGetPeriod_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGetPeriod.Click
-        udtPeriod.DateTime = CType(ReadSystemParam(Enum_SystemParam.crsPeriod), Date)
+        udtPeriod.DateTime = CType(ReadSystemParam(Enum_SystemParam.CR_Period), Date)
     End Sub
     Private Sub btnOpenFile_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpenFile.Click
         DoOpenDataFile()
@@ -321,7 +321,7 @@ Public Class frmImportPrepayCardEndAmount
 
         nImportImportType = CType(uoptImportType.Value, Integer)
 
-        dtPeriod = CType(ReadSystemParam(Enum_SystemParam.crsPeriod), Date)
+        dtPeriod = CType(ReadSystemParam(Enum_SystemParam.CR_Period), Date)
         udtPeriod.DateTime = dtPeriod
 
         If dtPeriod.Date <> udtImportDate.DateTime.Date Then
@@ -498,7 +498,7 @@ Public Class frmImportPrepayCardEndAmount
         Dim iCol As Integer
 
         clsBusiness.Fillucmb(Me.ucmbBusiType, -1, False, 32, True, True)
-        udtPeriod.DateTime = CType(ReadSystemParam(Enum_SystemParam.crsPeriod), Date)
+        udtPeriod.DateTime = CType(ReadSystemParam(Enum_SystemParam.CR_Period), Date)
         For iCol = 0 To vsEnd.Cols.Count - 1
             vsEnd.Cols(iCol).AllowSorting = True
         Next iCol

@@ -35,7 +35,7 @@ Partial Public Class frmPrepayCardDCSForm
                     ReportFormat.TranslateSymbol
         Select Case e.Symbol
             Case "#CN"
-                e.Result = CStr(ReadSystemParam(Enum_SystemParam.PREPAYCARD_CONTACT))
+                e.Result = CStr(ReadSystemParam(Enum_SystemParam.CompanyName))
 
             Case "#T"
                 e.Result = Me.Text

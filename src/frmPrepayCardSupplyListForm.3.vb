@@ -270,7 +270,7 @@ Partial Public Class frmPrepayCardSupplyListForm
         Dim vDate As Date
         ' This conversion runs outside the Try, so a parameter value that is not a date reaches
         ' the caller.
-        vDate = CDate(ReadSystemParam(ComFun.Enum_SystemParam.PrepayCardCreateDate))
+        vDate = CDate(ReadSystemParam(ComFun.Enum_SystemParam.CR_Period))
         Dim vSqlCommand As New SqlClient.SqlCommand
         With vSqlCommand
             .CommandText = "spcr_CreateToSupplyCardList"

@@ -394,11 +394,11 @@ Partial Public Class frmPrepayCardSupplyListForm
     End Sub
 
     Private Sub Report_TranslateSymbol(ByVal sender As System.Object, ByVal e As ReportSetup.TranslateSymbolEventArgs) Handles ReportFormat.TranslateSymbol
-        ' These symbols are replaced in report text. #CN is the group name, #T is the window
+        ' These symbols are replaced in report text. #CN is the company name, #T is the window
         ' caption and #R is the login user ID. Any other symbol leaves e.Result unchanged.
         Select Case e.Symbol
             Case "#CN"
-                e.Result = ReadSystemParam(Enum_SystemParam.GroupName)
+                e.Result = ReadSystemParam(Enum_SystemParam.CompanyName)
             Case "#T"
                 e.Result = Me.Text
             Case "#R"

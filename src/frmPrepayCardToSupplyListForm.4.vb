@@ -90,7 +90,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
         SetStatusText("准备数据...")
         vslst.Rows.Count = vslst.Rows.Fixed
         '获取本期预收款卡金额
-        Dim tmpDate As Date = CDate(ReadSystemParam(Enum_SystemParam.PrepayCardPeriod))
+        Dim tmpDate As Date = CDate(ReadSystemParam(Enum_SystemParam.CR_Period))
         lblPrepayCardPeriod.Text = Format(tmpDate, "yyyy年MM月dd日")
 
         Dim SelOrderCMD As New SqlClient.SqlCommand
@@ -470,7 +470,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
             ueToSupplyUpper.Enabled = mDisp.IsLimitToSupplyAmount
 
             '获取本期预收款卡金额
-            lblPrepayCardPeriod.Text = Format(ReadSystemParam(Enum_SystemParam.PrepayCardPeriod), "yyyy年MM月dd日")
+            lblPrepayCardPeriod.Text = Format(ReadSystemParam(Enum_SystemParam.CR_Period), "yyyy年MM月dd日")
 
             Me.Text = CaptionString
 

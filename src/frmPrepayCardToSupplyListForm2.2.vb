@@ -97,7 +97,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
         Dim dtPeriod As Date
         ' The top-up date comes from a system parameter. It is read again on every refresh and
         ' passed to the procedure as separate year, month and day.
-        dtPeriod = CType(ReadSystemParam(Enum_SystemParam.代金券充值日), Date)
+        dtPeriod = CType(ReadSystemParam(Enum_SystemParam.CR_Period), Date)
         Me.lblPrepayCardPeriod.Text = Format(dtPeriod, "yyyy年MM月dd日")
         Dim cmdTmp As New SqlClient.SqlCommand
         With cmdTmp
@@ -473,7 +473,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
             ' The amount range can only be edited while the limit box is checked.
             Me.ueToSupplyLower.Enabled = mDisp.IsLimitToSupplyAmount
             Me.ueToSupplyUpper.Enabled = mDisp.IsLimitToSupplyAmount
-            Me.lblPrepayCardPeriod.Text = Format(ReadSystemParam(Enum_SystemParam.代金券充值日), "yyyy年MM月dd日")
+            Me.lblPrepayCardPeriod.Text = Format(ReadSystemParam(Enum_SystemParam.CR_Period), "yyyy年MM月dd日")
 
             '设置窗体标题
             Me.Text = CaptionString
