@@ -68,6 +68,7 @@ Friend NotInheritable Class Session
         Dim sFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, CStr(csb("Data Source")))
         If Not File.Exists(sFile) Then
             Dim sTemp As String = sFile & ".new"
+            File.Delete(sTemp)
             Using cn As New SqliteConnection("Data Source=" & sTemp), sr As New StreamReader(GetType(Session).Assembly.GetManifestResourceStream("schema.sql"))
                 cn.Open()
                 Using c As SqliteCommand = cn.CreateCommand()
