@@ -77,6 +77,7 @@ Namespace C1.Win.C1Command
         ''' <summary>Right-clicking the control shows the menu; its shortcuts work while the control has the focus.</summary>
         Public Sub SetC1ContextMenu(ctl As Control, menu As C1ContextMenu)
             ctl.ContextMenuStrip = menu.Strip
+            If menu.Font Is Nothing Then menu.Strip.Font = ctl.Font
             If Not mMenus.Contains(menu) Then mMenus.Add(menu)
             menu.Build()
         End Sub

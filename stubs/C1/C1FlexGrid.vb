@@ -469,7 +469,7 @@ Namespace C1.Win.C1FlexGrid
 
         Private ReadOnly vsb As New VScrollBar
         Private ReadOnly hsb As New HScrollBar
-        Private ReadOnly mEditor As New TextBox
+        Private ReadOnly mEditor As New CellEditor
         Private mEditRow, mEditCol As Integer
         Private mSettingScroll As Boolean
 
@@ -1422,6 +1422,17 @@ Namespace C1.Win.C1FlexGrid
 #End Region
 
 #Region "Editing"
+        ''' <summary>The cell editor keeps Enter, Tab and Escape from the form's default buttons.</summary>
+        Private Class CellEditor
+            Inherits TextBox
+            Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
+                Select Case keyData
+                    Case Keys.Enter, Keys.Tab, Keys.Escape : Return True
+                End Select
+                Return MyBase.IsInputKey(keyData)
+            End Function
+        End Class
+
         Private Function CanEdit(r As Integer, c As Integer) As Boolean
             Return AllowEditing AndAlso r >= mRows.Fixed AndAlso c >= mCols.Fixed AndAlso mCols(c).AllowEditing
         End Function
