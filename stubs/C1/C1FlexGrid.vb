@@ -1220,6 +1220,7 @@ Namespace C1.Win.C1FlexGrid
         Private mDragging As Boolean
         Private mDragCol, mDragTarget As Integer
         Private mDragStart As Point
+        Private mOwnCursor As Cursor
 
         ''' <summary>What the mouse is over: the cell (-1 outside), and whether it is on a resize edge or a freeze bar.</summary>
         Private Function HitTest(p As Point, ByRef row As Integer, ByRef col As Integer) As DragKind
@@ -1284,12 +1285,18 @@ Namespace C1.Win.C1FlexGrid
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
             MyBase.OnMouseMove(e)
             If mDragKind = DragKind.None Then
-                Dim r, c As Integer
+                ' Over an edge the cursor shows what a drag would do; elsewhere it is the grid's own again.
+                Dim r, c As Integer, edge As Cursor = Nothing
                 Select Case HitTest(e.Location, r, c)
-                    Case DragKind.ResizeColumn, DragKind.FreezeColumns : Cursor = Cursors.VSplit
-                    Case DragKind.FreezeRows : Cursor = Cursors.HSplit
-                    Case Else : Cursor = Cursors.Default
+                    Case DragKind.ResizeColumn, DragKind.FreezeColumns : edge = Cursors.VSplit
+                    Case DragKind.FreezeRows : edge = Cursors.HSplit
                 End Select
+                If edge IsNot Nothing AndAlso mOwnCursor Is Nothing Then mOwnCursor = Cursor
+                If edge IsNot Nothing Then
+                    Cursor = edge
+                ElseIf mOwnCursor IsNot Nothing Then
+                    Cursor = mOwnCursor : mOwnCursor = Nothing
+                End If
                 Return
             End If
             If Not mDragging AndAlso Math.Abs(e.X - mDragStart.X) + Math.Abs(e.Y - mDragStart.Y) < 4 Then Return
@@ -1332,23 +1339,19 @@ Namespace C1.Win.C1FlexGrid
                             RaiseEvent AfterDragColumn(Me, New DragRowColEventArgs(mDragCol, position))
                         End If
                     End If
-                Case DragKind.FreezeColumns
-                    If dragged Then
-                        Dim frozen As Integer = Math.Max(0, BoundaryAt(e.X) - mCols.Fixed)
-                        If frozen <> mCols.Frozen Then
-                            mCols.Frozen = frozen : mLeftCol = 0
-                            RaiseEvent AfterFreezeColumn(Me, New RowColEventArgs(-1, mCols.Fixed + frozen - 1))
-                        End If
-                    End If
-                Case DragKind.FreezeRows
-                    If dragged Then
-                        Dim r, c As Integer
-                        HitTest(New Point(mArea.Left + mFixedW + 1, Math.Min(e.Y, mArea.Bottom - 1)), r, c)
-                        Dim frozen As Integer = If(r < 0, mRows.Frozen, Math.Max(0, r + 1 - mRows.Fixed))
-                        If frozen <> mRows.Frozen Then
-                            mRows.Frozen = frozen : mTopRow = 0
-                            RaiseEvent AfterFreezeRow(Me, New RowColEventArgs(mRows.Fixed + frozen - 1, -1))
-                        End If
+                Case DragKind.FreezeColumns, DragKind.FreezeRows
+                    ' The rows (columns) in view before the drop point become the frozen ones, and
+                    ' the grid scrolls back to the first scrollable one.
+                    If Not dragged Then Exit Select
+                    Dim forRows As Boolean = kind = DragKind.FreezeRows
+                    Dim fixedCount As Integer = If(forRows, mRows.Fixed, mCols.Fixed)
+                    Dim frozen As Integer = Spans(forRows).Where(Function(sp) sp(0) >= fixedCount AndAlso sp(1) + sp(2) \ 2 <= If(forRows, e.Y, e.X)).Count()
+                    If forRows AndAlso frozen <> mRows.Frozen Then
+                        mRows.Frozen = frozen : mTopRow = 0
+                        RaiseEvent AfterFreezeRow(Me, New RowColEventArgs(fixedCount + frozen - 1, -1))
+                    ElseIf Not forRows AndAlso frozen <> mCols.Frozen Then
+                        mCols.Frozen = frozen : mLeftCol = 0
+                        RaiseEvent AfterFreezeColumn(Me, New RowColEventArgs(-1, fixedCount + frozen - 1))
                     End If
             End Select
             Changed()
