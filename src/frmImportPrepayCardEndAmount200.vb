@@ -3,7 +3,6 @@ Imports ComFun.ModuleBillExpImp
 Imports Maintain
 Imports Maintain.clsBusiType
 Imports ComFun.clsCommonFunc
-Imports C1.Win.C1FlexGrid.FileFormatEnum
 Imports User.UserDiary.UserDiary.Enum_SystemList
 Imports User.UserDiary.UserDiary
 Imports System.IO
