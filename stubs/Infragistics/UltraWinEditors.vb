@@ -243,13 +243,10 @@ Namespace Infragistics.Win.UltraWinEditors
             End Set
         End Property
 
-        Public Shadows Property SelectedItem As ValueListItem
+        Public Shadows ReadOnly Property SelectedItem As ValueListItem
             Get
                 Return TryCast(MyBase.SelectedItem, ValueListItem)
             End Get
-            Set(ByVal value As ValueListItem)
-                SelectedIndex = mItems.IndexOf(value)
-            End Set
         End Property
 
         ''' <summary>The DataValue of the chosen item; setting it chooses the item with that DataValue.</summary>
@@ -360,14 +357,11 @@ Namespace Infragistics.Win.UltraWinEditors
             End Set
         End Property
 
-        Public Property CheckedItem As ValueListItem
+        Public ReadOnly Property CheckedItem As ValueListItem
             Get
                 If mCheckedIndex < 0 Then Return Nothing
                 Return mItems(mCheckedIndex)
             End Get
-            Set(ByVal value As ValueListItem)
-                CheckedIndex = mItems.IndexOf(value)
-            End Set
         End Property
 
         ''' <summary>The DataValue of the checked item; setting it checks the item whose DataValue equals it.</summary>
@@ -408,7 +402,7 @@ Namespace Infragistics.Win.UltraWinEditors
             Dim x As Integer = mItemOrigin.X
             Dim y As Integer = mItemOrigin.Y
             For Each rb As RadioButton In mButtons
-                Dim sz As Size = rb.GetPreferredSize(Size.Empty)
+                Dim sz As New Size(rb.GetPreferredSize(Size.Empty).Width, Font.Height + 2)
                 If x > mItemOrigin.X AndAlso x + sz.Width > ClientSize.Width Then
                     x = mItemOrigin.X
                     y += sz.Height + mSpacingV

@@ -15,7 +15,6 @@ Namespace Infragistics.Win.UltraWinStatusBar
     End Enum
 
     Public Enum PanelSizingMode
-        Fixed = 0
         Spring = 3
     End Enum
 

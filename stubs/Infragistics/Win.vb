@@ -13,8 +13,6 @@ Namespace Infragistics.Win
 
     Public Enum EmbeddableElementDisplayStyle
         [Default] = 0
-        Standard = 1
-        Office2000 = 2
         OfficeXP = 3
         Office2003 = 4
     End Enum
@@ -31,7 +29,7 @@ Namespace Infragistics.Win
     End Enum
 
     Public Enum GradientStyle
-        None = 0
+        [Default] = 0
         Vertical = 1
         ForwardDiagonal = 3
         BackwardDiagonal = 4
@@ -54,16 +52,12 @@ Namespace Infragistics.Win
 
     Public Enum HAlign
         [Default] = 0
-        Left = 1
         Center = 2
-        Right = 3
     End Enum
 
     Public Enum VAlign
         [Default] = 0
-        Top = 1
         Middle = 2
-        Bottom = 3
     End Enum
 
     ''' <summary>How an element looks. Only Image is shown (on tools); the rest is kept for the designers.</summary>
@@ -150,10 +144,6 @@ Namespace Infragistics.Win
             End Get
         End Property
 
-        Public Function IndexOf(ByVal item As ValueListItem) As Integer
-            Return mItems.IndexOf(item)
-        End Function
-
         Public Function GetEnumerator() As IEnumerator(Of ValueListItem) Implements IEnumerable(Of ValueListItem).GetEnumerator
             Return mItems.GetEnumerator()
         End Function
@@ -179,9 +169,6 @@ End Namespace
 Namespace Infragistics.Win.UltraWinMaskedEdit
 
     Public Enum MaskMode
-        Raw = 0
-        IncludeLiterals = 1
-        IncludePromptChars = 2
         IncludeBoth = 3
     End Enum
 
