@@ -20,7 +20,7 @@ Public Class frmMDIMain
         pnlStatus.Text = "就绪"
         Dim pnlProgress As New Infragistics.Win.UltraWinStatusBar.UltraStatusPanel
         pnlProgress.Key = "Progress"
-        pnlProgress.Style = Infragistics.Win.UltraWinStatusBar.PanelStyle.Progress
+        pnlProgress.Style = Infragistics.Win.UltraWinStatusBar.PanelStyle.ProgressBar
         pnlProgress.Visible = False
         uStatusBar.Panels.AddRange(New Infragistics.Win.UltraWinStatusBar.UltraStatusPanel() {pnlStatus, pnlProgress})
         uStatusBar.Dock = DockStyle.Bottom

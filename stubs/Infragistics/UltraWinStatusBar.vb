@@ -10,7 +10,6 @@ Namespace Infragistics.Win.UltraWinStatusBar
         [Date] = 5
         ''' <summary>The same style as Progress.</summary>
         ProgressBar = 9
-        Progress = 9
         Time = 12
     End Enum
 
