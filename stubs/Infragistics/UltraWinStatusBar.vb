@@ -8,7 +8,6 @@ Namespace Infragistics.Win.UltraWinStatusBar
     Public Enum PanelStyle
         [Default] = 0
         [Date] = 5
-        ''' <summary>The same style as Progress.</summary>
         ProgressBar = 9
         Time = 12
     End Enum
