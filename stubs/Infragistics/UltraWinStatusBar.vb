@@ -8,14 +8,11 @@ Namespace Infragistics.Win.UltraWinStatusBar
     Public Enum PanelStyle
         [Default] = 0
         [Date] = 5
-        ''' <summary>The same style as Progress.</summary>
         ProgressBar = 9
-        Progress = 9
         Time = 12
     End Enum
 
     Public Enum PanelSizingMode
-        Fixed = 0
         Spring = 3
     End Enum
 
