@@ -26,7 +26,7 @@ Public Class clsDailySumForOrderReport
                 iCol = .EntryCount + 1
                 ' The field name keeps the full eight-digit year, month and day, so the same month
                 ' and day in different years stay distinct. The caption shows only month and day.
-                .Add(iCol, "Consume" & Format(dDate, "yyyyMMdd"), Format(dDate, "MM-dd"), 50, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
+                .Add(iCol, "Consume" & Format(dDate, "yyyyMMdd"), Format(dDate, "MM-dd"), 50, , Enum_ColDataType.DoubleType, , "0.00")
             End With
             dDate = dDate.AddDays(1)
         End While
@@ -184,7 +184,7 @@ Public Class clsDailySumForOrderReport
             .Add(3, "SalesName", "业务员", 100, , Enum_ColDataType.Text_Normal)
             .Add(4, "OrderID", "订单号", 100, , Enum_ColDataType.Text_Normal)
             .Add(5, "CustomerName", "客户名称", 100, , Enum_ColDataType.Text_Normal)
-            .Add(6, "TotalSum", "合计", 50, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
+            .Add(6, "TotalSum", "合计", 50, , Enum_ColDataType.DoubleType, , "0.00")
         End With
     End Sub
 

@@ -25,9 +25,9 @@ Public Class clsMonthlySumForSalesReport
                 ' The Chinese character in the format string is not a date pattern, so it is
                 ' copied into the caption as written and only month and day are filled in. The
                 ' field names still carry the full year, month and day.
-                .Add(iCol, "NewConsume" & Format(dDate, "yyyyMMdd"), Format(dDate, "新MM-dd"), 60, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
-                .Add(iCol + 1, "OldConsume" & Format(dDate, "yyyyMMdd"), Format(dDate, "旧MM-dd"), 60, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
-                .Add(iCol + 2, "Consume" & Format(dDate, "yyyyMMdd"), Format(dDate, "MM-dd"), 60, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
+                .Add(iCol, "NewConsume" & Format(dDate, "yyyyMMdd"), Format(dDate, "新MM-dd"), 60, , Enum_ColDataType.DoubleType, , "0.00")
+                .Add(iCol + 1, "OldConsume" & Format(dDate, "yyyyMMdd"), Format(dDate, "旧MM-dd"), 60, , Enum_ColDataType.DoubleType, , "0.00")
+                .Add(iCol + 2, "Consume" & Format(dDate, "yyyyMMdd"), Format(dDate, "MM-dd"), 60, , Enum_ColDataType.DoubleType, , "0.00")
             End With
             dDate = dDate.AddDays(1)
         End While
@@ -185,9 +185,9 @@ Public Class clsMonthlySumForSalesReport
             ' The three period totals mirror the per-day split of new, old and combined. They are
             ' right-aligned like the other money columns, and day columns are numbered after these
             ' six.
-            .Add(4, "NewTotalSum", "新本期合计", 80, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, Enum_ColDataType.Tel_MoneyShort, , "0.00")
-            .Add(5, "OldTotalSum", "旧本期合计", 80, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, Enum_ColDataType.Tel_MoneyShort, , "0.00")
-            .Add(6, "TotalSum", "本期合计", 80, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, Enum_ColDataType.Tel_MoneyShort, , "0.00")
+            .Add(4, "NewTotalSum", "新本期合计", 80, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, Enum_ColDataType.DoubleType, , "0.00")
+            .Add(5, "OldTotalSum", "旧本期合计", 80, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, Enum_ColDataType.DoubleType, , "0.00")
+            .Add(6, "TotalSum", "本期合计", 80, C1.Win.C1FlexGrid.TextAlignEnum.RightCenter, Enum_ColDataType.DoubleType, , "0.00")
         End With
     End Sub
 

@@ -22,7 +22,7 @@ Public Class clsPrepayCardDCSReport
                 iCol = .EntryCount + 1
                 ' The field name keeps the full year, month and day, so days in different months
                 ' or years stay apart. The caption shows only month and day.
-                .Add(iCol, "Consume" & Format(dDate, "yyyyMMdd"), Format(dDate, "MM-dd"), 50, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
+                .Add(iCol, "Consume" & Format(dDate, "yyyyMMdd"), Format(dDate, "MM-dd"), 50, , Enum_ColDataType.DoubleType, , "0.00")
             End With
             dDate = dDate.AddDays(1)
         End While
@@ -178,7 +178,7 @@ Public Class clsPrepayCardDCSReport
             .Add(1, "CardID", "预付费卡号", 100, , Enum_ColDataType.Text_Normal)
             .Add(2, "BusiID", "业务代码", 100, , Enum_ColDataType.Text_Normal)
             .Add(3, "BusiName", "业务名称", 100, , Enum_ColDataType.Text_Normal)
-            .Add(4, "TotalSum", "合计", 50, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
+            .Add(4, "TotalSum", "合计", 50, , Enum_ColDataType.DoubleType, , "0.00")
         End With
     End Sub
 

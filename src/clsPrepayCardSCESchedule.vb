@@ -35,8 +35,8 @@ Public Class clsPrepayCardSCESchedule
 		With mColumns
 			.Add(1, "CardID", "预付费卡号", 100)
 			.Add(2, "SalesName", "业务员", 100)
-			.Add(3, "BeginAmount", "月初余额", 80, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
-			.Add(4, "BeginAvgAmount", "上月平均消费", 100, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
+			.Add(3, "BeginAmount", "月初余额", 80, , Enum_ColDataType.DoubleType, , "0.00")
+			.Add(4, "BeginAvgAmount", "上月平均消费", 100, , Enum_ColDataType.DoubleType, , "0.00")
 		End With
 	End Sub
 
@@ -56,11 +56,11 @@ Public Class clsPrepayCardSCESchedule
 				New_Index = .EntryCount + 1
 				' Field names join the day number to a prefix, as in Supply12; vbCr puts the
 				' header on two lines.
-				.Add(New_Index, "Supply" & CStr(Index), CStr(Index) & "日" & vbCr & "充值", 50, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
+				.Add(New_Index, "Supply" & CStr(Index), CStr(Index) & "日" & vbCr & "充值", 50, , Enum_ColDataType.DoubleType, , "0.00")
 				New_Index = .EntryCount + 1
-				.Add(New_Index, "Consume" & CStr(Index), CStr(Index) & "日" & vbCr & "消费", 50, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
+				.Add(New_Index, "Consume" & CStr(Index), CStr(Index) & "日" & vbCr & "消费", 50, , Enum_ColDataType.DoubleType, , "0.00")
 				New_Index = .EntryCount + 1
-				.Add(New_Index, "EndAmount" & CStr(Index), CStr(Index) & "日" & vbCr & "余额", 50, , Enum_ColDataType.Tel_MoneyShort, , "0.00")
+				.Add(New_Index, "EndAmount" & CStr(Index), CStr(Index) & "日" & vbCr & "余额", 50, , Enum_ColDataType.DoubleType, , "0.00")
 			End With
 		Next Index
 	End Sub

@@ -631,16 +631,16 @@ Public Class clsPrepayCardTransferEdit : Inherits clsPSNoteEdit
         ListFormCaption = "预费卡转卡记录维护"
         With mColumns
             .Add(1, "TransferID", "转卡记录编号", 100, TextAlignEnum.LeftTop, Enum_ColDataType.Text_Normal, Enum_ColApplyFor.List, "", False, "", False, False, "")
-            .Add(2, "TransferDate", "转卡日期", 100, TextAlignEnum.LeftTop, Enum_ColDataType.Text_DateTime, Enum_ColApplyFor.List, "", False, "", False, False, "")
+            .Add(2, "TransferDate", "转卡日期", 100, TextAlignEnum.LeftTop, Enum_ColDataType.DateType, Enum_ColApplyFor.List, "", False, "", False, False, "")
 
             .Add(3, "BusiID", "业务代码", 100, TextAlignEnum.LeftTop, Enum_ColDataType.Text_Normal, Enum_ColApplyFor.List, "", False, "", False, False, "")
             .Add(4, "BusiName", "业务名称", 100, TextAlignEnum.LeftTop, Enum_ColDataType.Text_Normal, Enum_ColApplyFor.List, "", False, "", False, False, "")
 
             .Add(5, "PrepayCardNo", "原卡号", 100, TextAlignEnum.LeftTop, Enum_ColDataType.Text_Normal, Enum_ColApplyFor.List, "", False, "", False, False, "")
-            .Add(6, "EndAmount", "原卡号余额", 100, TextAlignEnum.RightCenter, Enum_ColDataType.Tel_MoneyShort, Enum_ColApplyFor.List, "0.00", False, "", False, False, "")
+            .Add(6, "EndAmount", "原卡号余额", 100, TextAlignEnum.RightCenter, Enum_ColDataType.DoubleType, Enum_ColApplyFor.List, "0.00", False, "", False, False, "")
 
             .Add(7, "NewPrepayCardNo", "新卡号", 100, TextAlignEnum.LeftTop, Enum_ColDataType.Text_Normal, Enum_ColApplyFor.List, "", False, "", False, False, "")
-            .Add(8, "NewEndAmount", "新卡号余额", 100, TextAlignEnum.RightCenter, Enum_ColDataType.Tel_MoneyShort, Enum_ColApplyFor.List, "0.00", False, "", False, False, "")
+            .Add(8, "NewEndAmount", "新卡号余额", 100, TextAlignEnum.RightCenter, Enum_ColDataType.DoubleType, Enum_ColApplyFor.List, "0.00", False, "", False, False, "")
 
             .Add(9, "HandlerName", "转卡人", 100, TextAlignEnum.LeftTop, Enum_ColDataType.Text_Normal, Enum_ColApplyFor.List, "", False, "", False, False, "")
             .Add(10, "Remark", "备注", 100, TextAlignEnum.LeftTop, Enum_ColDataType.Text_Normal, Enum_ColApplyFor.List, "", False, "", False, False, "")
