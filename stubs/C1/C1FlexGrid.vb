@@ -857,6 +857,22 @@ Namespace C1.Win.C1FlexGrid
             Changed()
         End Sub
 
+        ''' <summary>The selected cells as shown: a tab between cells, a carriage return between rows.</summary>
+        Public ReadOnly Property Clip As String
+            Get
+                Dim s As New StringBuilder
+                If mRow < 0 OrElse mCol < 0 Then Return ""
+                For r As Integer = Math.Min(mRow, mRowSel) To Math.Max(mRow, mRowSel)
+                    If r > Math.Min(mRow, mRowSel) Then s.Append(ControlChars.Cr)
+                    For c As Integer = Math.Min(mCol, mColSel) To Math.Max(mCol, mColSel)
+                        If c > Math.Min(mCol, mColSel) Then s.Append(ControlChars.Tab)
+                        s.Append(GetDataDisplay(r, c))
+                    Next
+                Next
+                Return s.ToString()
+            End Get
+        End Property
+
         ''' <summary>Sets the row's height to fit the wrapped text of its cells.</summary>
         Public Sub AutoSizeRow(row As Integer)
             Dim h As Integer = 0
