@@ -469,7 +469,7 @@ Namespace C1.Win.C1FlexGrid
 
         Private ReadOnly vsb As New VScrollBar
         Private ReadOnly hsb As New HScrollBar
-        Private ReadOnly mEditor As New TextBox
+        Private ReadOnly mEditor As New CellEditor
         Private mEditRow, mEditCol As Integer
         Private mSettingScroll As Boolean
 
@@ -1236,6 +1236,7 @@ Namespace C1.Win.C1FlexGrid
         Private mDragging As Boolean
         Private mDragCol, mDragTarget As Integer
         Private mDragStart As Point
+        Private mOwnCursor As Cursor
 
         ''' <summary>What the mouse is over: the cell (-1 outside), and whether it is on a resize edge or a freeze bar.</summary>
         Private Function HitTest(p As Point, ByRef row As Integer, ByRef col As Integer) As DragKind
@@ -1300,12 +1301,18 @@ Namespace C1.Win.C1FlexGrid
         Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
             MyBase.OnMouseMove(e)
             If mDragKind = DragKind.None Then
-                Dim r, c As Integer
+                ' Over an edge the cursor shows what a drag would do; elsewhere it is the grid's own again.
+                Dim r, c As Integer, edge As Cursor = Nothing
                 Select Case HitTest(e.Location, r, c)
-                    Case DragKind.ResizeColumn, DragKind.FreezeColumns : Cursor = Cursors.VSplit
-                    Case DragKind.FreezeRows : Cursor = Cursors.HSplit
-                    Case Else : Cursor = Cursors.Default
+                    Case DragKind.ResizeColumn, DragKind.FreezeColumns : edge = Cursors.VSplit
+                    Case DragKind.FreezeRows : edge = Cursors.HSplit
                 End Select
+                If edge IsNot Nothing AndAlso mOwnCursor Is Nothing Then mOwnCursor = Cursor
+                If edge IsNot Nothing Then
+                    Cursor = edge
+                ElseIf mOwnCursor IsNot Nothing Then
+                    Cursor = mOwnCursor : mOwnCursor = Nothing
+                End If
                 Return
             End If
             If Not mDragging AndAlso Math.Abs(e.X - mDragStart.X) + Math.Abs(e.Y - mDragStart.Y) < 4 Then Return
@@ -1348,23 +1355,19 @@ Namespace C1.Win.C1FlexGrid
                             RaiseEvent AfterDragColumn(Me, New DragRowColEventArgs(mDragCol, position))
                         End If
                     End If
-                Case DragKind.FreezeColumns
-                    If dragged Then
-                        Dim frozen As Integer = Math.Max(0, BoundaryAt(e.X) - mCols.Fixed)
-                        If frozen <> mCols.Frozen Then
-                            mCols.Frozen = frozen : mLeftCol = 0
-                            RaiseEvent AfterFreezeColumn(Me, New RowColEventArgs(-1, mCols.Fixed + frozen - 1))
-                        End If
-                    End If
-                Case DragKind.FreezeRows
-                    If dragged Then
-                        Dim r, c As Integer
-                        HitTest(New Point(mArea.Left + mFixedW + 1, Math.Min(e.Y, mArea.Bottom - 1)), r, c)
-                        Dim frozen As Integer = If(r < 0, mRows.Frozen, Math.Max(0, r + 1 - mRows.Fixed))
-                        If frozen <> mRows.Frozen Then
-                            mRows.Frozen = frozen : mTopRow = 0
-                            RaiseEvent AfterFreezeRow(Me, New RowColEventArgs(mRows.Fixed + frozen - 1, -1))
-                        End If
+                Case DragKind.FreezeColumns, DragKind.FreezeRows
+                    ' The rows (columns) in view before the drop point become the frozen ones, and
+                    ' the grid scrolls back to the first scrollable one.
+                    If Not dragged Then Exit Select
+                    Dim forRows As Boolean = kind = DragKind.FreezeRows
+                    Dim fixedCount As Integer = If(forRows, mRows.Fixed, mCols.Fixed)
+                    Dim frozen As Integer = Spans(forRows).Where(Function(sp) sp(0) >= fixedCount AndAlso sp(1) + sp(2) \ 2 <= If(forRows, e.Y, e.X)).Count()
+                    If forRows AndAlso frozen <> mRows.Frozen Then
+                        mRows.Frozen = frozen : mTopRow = 0
+                        RaiseEvent AfterFreezeRow(Me, New RowColEventArgs(fixedCount + frozen - 1, -1))
+                    ElseIf Not forRows AndAlso frozen <> mCols.Frozen Then
+                        mCols.Frozen = frozen : mLeftCol = 0
+                        RaiseEvent AfterFreezeColumn(Me, New RowColEventArgs(-1, fixedCount + frozen - 1))
                     End If
             End Select
             Changed()
@@ -1438,6 +1441,17 @@ Namespace C1.Win.C1FlexGrid
 #End Region
 
 #Region "Editing"
+        ''' <summary>The cell editor keeps Enter, Tab and Escape from the form's default buttons.</summary>
+        Private Class CellEditor
+            Inherits TextBox
+            Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
+                Select Case keyData
+                    Case Keys.Enter, Keys.Tab, Keys.Escape : Return True
+                End Select
+                Return MyBase.IsInputKey(keyData)
+            End Function
+        End Class
+
         Private Function CanEdit(r As Integer, c As Integer) As Boolean
             Return AllowEditing AndAlso r >= mRows.Fixed AndAlso c >= mCols.Fixed AndAlso mCols(c).AllowEditing
         End Function
