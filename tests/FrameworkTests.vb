@@ -104,21 +104,21 @@ Public Class FrameworkTests
 
     <Fact>
     Public Sub Note_LooksUpAndDeletesByNumberIdAndName()
-        Exec("Insert Into pbEmployee(EmpNo, EmpID, EmpName, PartType) Values(3, 'E03', '张三', 1)")
-        Exec("Insert Into pbEmployee(EmpNo, EmpID, EmpName, PartType) Values(7, 'E07', 'O''Brien', 4)")
+        Exec("Insert Into pbEmployee(EmpNo, EmpID, EmpName, PartType) Values(13, 'E13', '张三', 1)")
+        Exec("Insert Into pbEmployee(EmpNo, EmpID, EmpName, PartType) Values(17, 'E17', 'O''Brien', 4)")
         Dim n As New EmpNote
-        Assert.Equal("E07", n.GetRecIDFromNo(7))
-        Assert.Equal(3, n.GetRecNoFromID("e03"))
-        Assert.Equal("O'Brien", n.GetRecNameFromID(7))
-        Assert.Equal("E03", n.GetRecIDFromName("张三"))
-        Assert.True(n.ValidRecord("E07"))
-        Assert.False(n.ValidRecord(9))
-        Assert.Equal("", n.GetRecIDFromNo(9))
-        Assert.Equal(0, n.GetRecNoFromID("E09"))
+        Assert.Equal("E17", n.GetRecIDFromNo(17))
+        Assert.Equal(13, n.GetRecNoFromID("e13"))
+        Assert.Equal("O'Brien", n.GetRecNameFromID(17))
+        Assert.Equal("E13", n.GetRecIDFromName("张三"))
+        Assert.True(n.ValidRecord("E17"))
+        Assert.False(n.ValidRecord(19))
+        Assert.Equal("", n.GetRecIDFromNo(19))
+        Assert.Equal(0, n.GetRecNoFromID("E19"))
 
-        Assert.True(New EmpEdit().Delete(3))
-        Assert.False(n.ValidRecord(3))
-        Assert.True(n.ValidRecord(7))
+        Assert.True(New EmpEdit().Delete(13))
+        Assert.False(n.ValidRecord(13))
+        Assert.True(n.ValidRecord(17))
     End Sub
 
     <Fact>
@@ -131,11 +131,11 @@ Public Class FrameworkTests
         Assert.True(CurUser.HasRight(Enum_UserRight.Access_Select, "M_PrepayCardImportData200", -1, False))
         Assert.Equal(Enum_UserRightApply.All, CurUser.UserRight.FunRights("M_PrepayCardSCESchedule" & vbTab & "-1").FunRightApplys(Enum_UserRight.Access_Select).UserRightApply)
 
-        Exec("Insert Into pbEmployee(EmpNo, EmpID, EmpName, PartType) Values(3, 'E03', '张三', 4)")
-        Exec("Insert Into pbEmployee(EmpNo, EmpID, EmpName, PartType) Values(7, 'E07', '李四', 4)")
-        Exec("Insert Into pbSysUsers(UserNo, UserID, UserName, UserGroup, EmpNo, PartType, IsRelativeToEmp) Values(2, 'clerk', '录入员', 2, 3, 4, 1)")
+        Exec("Insert Into pbEmployee(EmpNo, EmpID, EmpName, PartType) Values(13, 'E13', '张三', 4)")
+        Exec("Insert Into pbEmployee(EmpNo, EmpID, EmpName, PartType) Values(17, 'E17', '李四', 4)")
+        Exec("Insert Into pbSysUsers(UserNo, UserID, UserName, UserGroup, EmpNo, PartType, IsRelativeToEmp) Values(2, 'clerk', '录入员', 2, 13, 4, 1)")
         Exec("Insert Into pbUserRight(UserNo, FunctionName, TypeNo, UserRight, RightApply) Values(2, 'M_PrepayCardSupply', -1, 8, 1)")
-        Exec("Insert Into pbUserRelativeEmp(UserNo, EmpNo) Values(2, 7)")
+        Exec("Insert Into pbUserRelativeEmp(UserNo, EmpNo) Values(2, 17)")
 
         Assert.True(ModulePublic.SignIn("clerk"))
         Assert.Equal("clerk", CurDataParam.LoginUserID)
@@ -148,9 +148,9 @@ Public Class FrameworkTests
 
         With CurUser.UserRight
             Assert.True(.IsRelativeToEmp)
-            Assert.Equal("E03", .EmpID)
+            Assert.Equal("E13", .EmpID)
             Assert.Equal(CInt(PartType.Part_TelSales), .PartType And ModuleEnum.Enum_SalesType.TelSales)
-            Assert.Equal("(3,7)", .GetRelativeEmpsRecNoList())
+            Assert.Equal("(13,17)", .GetRelativeEmpsRecNoList())
             Assert.Equal("('张三','李四')", .GetRelativeEmpsRecNameList())
         End With
     End Sub
