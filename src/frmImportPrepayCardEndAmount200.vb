@@ -3,7 +3,6 @@ Imports ComFun.ModuleBillExpImp
 Imports Maintain
 Imports Maintain.clsBusiType
 Imports ComFun.clsCommonFunc
-Imports User.UserDiary.UserDiary.Enum_SystemList
 Imports User.UserDiary.UserDiary
 Imports System.IO
 Imports System.Text
