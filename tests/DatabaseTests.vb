@@ -12,9 +12,8 @@ Public Class DatabaseTests
 
     Public Sub New()
         ConnectionString = "Data Source=" & DbFile
-        ' Business 3; card C001 is in order O1 (phone 1381), C002 is unused and in no order.
-        Seed("Insert Into pbBusiType(BusiNo, BusiID, BusiName, BillDetailTableName) Values(3, 'B3', '业务3', 'crBillDetailNew')",
-             "Insert Into crPrepayCard(CardNo, CardID, Password, IsUsed, BusiNo) Values(1, 'C001', '1111', 1, 3)",
+        ' Business 3 (a seed row of the schema); card C001 is in order O1 (phone 1381), C002 is unused and in no order.
+        Seed("Insert Into crPrepayCard(CardNo, CardID, Password, IsUsed, BusiNo) Values(1, 'C001', '1111', 1, 3)",
              "Insert Into crPrepayCard(CardNo, CardID, Password, IsUsed, BusiNo) Values(2, 'C002', '2222', 0, 3)",
              "Insert Into crOrder(OrderNo, OrderID, OrderDate, OrderStatus, CustomerName, BusiNo) Values(1, 'O1', '2024-01-02 00:00:00', 2, '客户1', 3)",
              "Insert Into crOrderTelCode(OrderNo, EntryNo, TelCode, CardNo, CardID) Values(1, 1, '1381', 1, 'C001')")
