@@ -122,7 +122,7 @@ Public Class clsPrepayCardSupplyEdit
         If ExecuteCommand(mCommand, True) Then
             ' The module name passed to the diary is the same string that InitialColumns sets
             ' as Title.
-            Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.illidity, "M_PrepayCardSupply", "删除", "成功" & " 单据ID：" & mID)
+            Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, "M_PrepayCardSupply", "删除", "成功" & " 单据ID：" & mID)
             Success = True
         Else
             Success = False

@@ -3,7 +3,6 @@ Imports ComFun.ModuleBillExpImp
 Imports Maintain
 Imports Maintain.clsBusiType
 Imports ComFun.clsCommonFunc
-Imports User.UserDiary.UserDiary.Enum_SystemList
 Imports User.UserDiary.UserDiary
 Imports System.IO
 Imports System.Text
@@ -478,7 +477,7 @@ NextLine:
 		End Select
 		logThis &= "数据共" & successRows & "条。"
 
-		User.UserDiary.UserDiary.WriteDiary(Enum_PrepayCard, "M_PrepayCardImportData200", "导入预付费卡数据", logThis)
+		User.UserDiary.UserDiary.WriteDiary(Enum_SystemList.PrepayCard, "M_PrepayCardImportData200", "导入预付费卡数据", logThis)
 	End Sub
 
 	Private Sub chkIsSameAsLastDay_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkIsSameAsLastDay.CheckedChanged
