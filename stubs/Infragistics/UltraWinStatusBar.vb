@@ -90,7 +90,7 @@ Namespace Infragistics.Win.UltraWinStatusBar
                 Dim r As New Rectangle(x + 1, 2, w - 2, ClientSize.Height - 4)
                 ControlPaint.DrawBorder3D(g, r, Border3DStyle.SunkenOuter)
                 r.Inflate(-2, -2)
-                If p.Style = PanelStyle.Progress Then
+                If p.Style = PanelStyle.ProgressBar Then
                     Dim info As ProgressBarInfo = p.ProgressBarInfo
                     Dim range As Integer = info.Maximum - info.Minimum
                     Dim part As Double = If(range <= 0, 0, Math.Min(1, Math.Max(0, (info.Value - info.Minimum) / range)))
