@@ -34,6 +34,7 @@ Public Class frmMDIMain
         ComFun.ModuleMDIForm.StatusBar = uStatusBar
         AddForm("预付费卡余额导入", GetType(frmImportPrepayCardEndAmount))
         AddForm("预付费卡余额导入(200)", GetType(frmImportPrepayCardEndAmount200))
+        AddList(GetType(clsPrepayCardSupplyEdit))
     End Sub
 
     ''' <summary>A menu item that opens the list of an entry class the way the framework opens it.</summary>
