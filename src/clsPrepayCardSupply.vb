@@ -29,7 +29,7 @@ Public Class clsPrepayCardSupply
 
         sql = "Select crPrepayCardSupply.*,"
         sql = sql & "crPrepayCard.CardID,"
-        sql = sql & "crPrepayCard.Password As PrepayCardPwd,"
+        sql = sql & "crPrepayCard.Password As CardPassword,"
         sql = sql & "pbBusiType.BusiID,"
         sql = sql & "pbBusiType.BusiName,"
         sql = sql & "Handler.EmpID as HandlerID,"
@@ -377,6 +377,7 @@ Public Class clsPrepayCardSupply
             If Value.Equals(Me.CardID) Then Exit Property
 
             Me.PropertyValue("CardID") = Value
+            Me.PropertyValue("PrepayCardNo") = Value
             Me.Modified = True
         End Set
     End Property

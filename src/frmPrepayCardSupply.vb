@@ -303,6 +303,7 @@ SkipToEnd:
         lblHandler.Text = Supply.HandlerName
         lblPreparer.Text = Supply.PreparerID
 
+        bFillingValue = False
         Dim thClearSupplys As New System.Threading.Thread(AddressOf Fillvslst)
         thClearSupplys.Start()
 
@@ -313,8 +314,6 @@ SkipToEnd:
                 "M_PrepayCardSupply", User.UserDiary.UserDiary.ConvertActionEnumToActionDefines _
                     (Action), "数据显示成功 单据ID：" & Supply.SupplyID)
         End If
-
-        bFillingValue = False
     End Sub
 
     ''' <summary>

@@ -284,7 +284,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             .Parameters.AddWithValue("@TelCode", mDisp.ToSupplyCriteria.TelCode)
             .Parameters.AddWithValue("@PrepayCardNo", mDisp.ToSupplyCriteria.PrepayCardNo)
             .Parameters.AddWithValue("@CustomerName", mDisp.ToSupplyCriteria.CustomerName)
-            .Parameters.AddWithValue("@SalesName", mDisp.SalesName)
+            .Parameters.AddWithValue("@SalesName", mDisp.ToSupplyCriteria.SalesName)
             .Parameters.AddWithValue("@DocSalesName", mDisp.ToSupplyCriteria.DocSalesName)
             .Parameters.AddWithValue("@TelSalesName", mDisp.ToSupplyCriteria.TelSalesName)
             .Parameters.AddWithValue("@IsLimitToSupplyAmount", mDisp.ToSupplyCriteria.IsLimitToSupplyAmount)

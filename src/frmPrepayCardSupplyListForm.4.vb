@@ -316,7 +316,7 @@ Partial Public Class frmPrepayCardSupplyListForm
 
 #End Region
 
-    Private Sub vsCard_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub vsCard_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles vsCard.DoubleClick
         With Me.vsCard
             ' Double-clicks on the header rows or outside the rows are ignored.
             If .Row < .Rows.Fixed Or .Row > .Rows.Count - 1 Then
@@ -408,7 +408,7 @@ Partial Public Class frmPrepayCardSupplyListForm
 
 #End Region
 
-    Private Sub btnEndToDay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnEndToDay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEndToDay.Click
         Dim frmA As frmPrepayCardEndToNextDay
         frmA = New frmPrepayCardEndToNextDay
         ' The form is shown modeless with this form as its owner.
@@ -416,26 +416,26 @@ Partial Public Class frmPrepayCardSupplyListForm
         frmA.Show()
     End Sub
 
-    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefresh.Click
         DoAction("Refresh")
     End Sub
 
-    Private Sub btnImportEndAmount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnImportEndAmount_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImportEndAmount.Click
         Dim frmA As frmImportPrepayCardEndAmount
         frmA = New frmImportPrepayCardEndAmount
         frmA.Owner = Me
         frmA.Show()
     End Sub
 
-    Private Sub btnRefreshToSupply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRefreshToSupply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshToSupply.Click
         FillvsCard()
     End Sub
 
-    Private Sub btnRefreshvsEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnRefreshvsEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRefreshvsEnd.Click
         FillvsEnd()
     End Sub
 
-    Private Sub chkIsLimitToSupplyAmount_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub chkIsLimitToSupplyAmount_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkIsLimitToSupplyAmount.CheckedChanged
         If bFormLoading Or mDisp Is Nothing Then
             Exit Sub
         End If
@@ -444,7 +444,7 @@ Partial Public Class frmPrepayCardSupplyListForm
         Me.ueToSupplyLower2.Enabled = mDisp.ToSupplyCriteria.IsLimitToSupplyAmount
     End Sub
 
-    Private Sub txtTelCode_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTelCode.ValueChanged, txtSalesName.ValueChanged, txtDocSalesName.ValueChanged, txtTelSalesName.ValueChanged, txtOrderID.ValueChanged
+    Private Sub txtTelCode_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTelCode.ValueChanged, txtCustomerName.ValueChanged, txtSalesName.ValueChanged, txtDocSalesName.ValueChanged, txtTelSalesName.ValueChanged, txtOrderID.ValueChanged
         Dim sName As String
         If bFormLoading Or mDisp Is Nothing Then
             Exit Sub
@@ -466,7 +466,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             mDisp.TelSalesName = txtTelSalesName.Text
         End If
     End Sub
-    Private Sub txtTelCode2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub txtTelCode2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTelCode2.ValueChanged, txtOrderID2.ValueChanged, txtCustomerName2.ValueChanged, txtSalesName2.ValueChanged, txtDocSalesName2.ValueChanged, txtTelSalesName2.ValueChanged, txtPrepayCardNo2.ValueChanged, ueSupplyForDays2.ValueChanged
         Dim sName As String
         If bFormLoading Or mDisp Is Nothing Then
             Exit Sub
@@ -491,7 +491,7 @@ Partial Public Class frmPrepayCardSupplyListForm
         End If
     End Sub
 
-    Private Sub udtDispDate3_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub udtDispDate3_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles udtDispDate3.ValueChanged, ueStartDay3.ValueChanged, ueEndDay3.ValueChanged, txtPrepayCardNo3.ValueChanged
         Dim sName As String
         If bFormLoading Or mDisp Is Nothing Then
             Exit Sub
@@ -521,7 +521,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             End If
         End With
     End Sub
-    Private Sub ucmbBusiType2_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ucmbBusiType2_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ucmbBusiType2.SelectionChanged
         If bFormLoading Or mDisp Is Nothing Then
             Exit Sub
         End If

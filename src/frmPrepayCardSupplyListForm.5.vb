@@ -31,7 +31,7 @@ Partial Public Class frmPrepayCardSupplyListForm
     End Enum
 
 
-    Private Sub ucmbBusiType3_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ucmbBusiType3_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ucmbBusiType3.SelectionChanged
         ' Changes made while the form is filling its controls, or before the edit object
         ' exists, are not copied into the search settings.
         If bFormLoading Or mDisp Is Nothing Then Exit Sub
@@ -46,7 +46,7 @@ Partial Public Class frmPrepayCardSupplyListForm
         End With
     End Sub
 
-    Private Sub ueToSupplyLower2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ueToSupplyLower2_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ueToSupplyLower2.ValueChanged, ueToSupplyUpper2.ValueChanged
         If bFormLoading Or mDisp Is Nothing Then Exit Sub
 
         ' Both numeric editors share this handler, and the sender's name decides which bound
