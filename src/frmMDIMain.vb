@@ -32,6 +32,7 @@ Public Class frmMDIMain
 
         ComFun.ModuleMDIForm.MDIForm = Me
         ComFun.ModuleMDIForm.StatusBar = uStatusBar
+        AddList(GetType(clsPrepayCardTransferEdit))
     End Sub
 
     ''' <summary>A menu item that opens the list of an entry class the way the framework opens it.</summary>

@@ -199,7 +199,7 @@ Public Class frmPrepayCardTransfer
             If ucmbBusiType.SelectedIndex >= 0 Then
                 Transfer.BusiNo = CType(ucmbBusiType.SelectedItem.DataValue, Integer)
                 Transfer.BusiName = ucmbBusiType.SelectedItem.DisplayText
-                Transfer.BusiID = (New Maintain.clsBusiType).GetRecNameFromID(Transfer.BusiNo)
+                Transfer.BusiID = (New Maintain.clsBusiType).GetRecIDFromNo(Transfer.BusiNo)
             End If
             txtPrepayCardNo.Text = ""
             ueEndAmount.Value = 0
@@ -479,7 +479,7 @@ Public Class frmPrepayCardTransfer
             Else
                 Transfer.BusiNo = CType(.SelectedItem.DataValue, Integer)
                 Transfer.BusiName = .SelectedItem.DisplayText
-                Transfer.BusiID = (New Maintain.clsBusiType).GetRecNameFromID(Transfer.BusiNo)
+                Transfer.BusiID = (New Maintain.clsBusiType).GetRecIDFromNo(Transfer.BusiNo)
             End If
         End With
     End Sub
