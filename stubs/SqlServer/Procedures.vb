@@ -98,9 +98,10 @@ Friend Module Procedures
 
     ''' <summary>
     ''' Carries out a saved transfer: the old card's balance (EndAmount) becomes a top-up of the new card, whose ID
-    ''' the transfer keeps in SupplyID; the phone numbers the old card served in orders of the business are bound to
-    ''' the new card as well, the new card is in use and the old one is not. A transfer that is missing, already
-    ''' done, or between cards that don't qualify is refused with an error.
+    ''' the transfer keeps in SupplyID, and moves in the ledger on the transfer day: the old card's balance is 0, the
+    ''' new card's its own (NewEndAmount) plus the old one's, topped up that day; the phone numbers the old card served
+    ''' in orders of the business are bound to the new card as well, the new card is in use and the old one is not. A
+    ''' transfer that is missing, already done, or between cards that don't qualify is refused with an error.
     ''' </summary>
     Private Function TransferPrepayCard(ByVal s As Session) As Integer
         Dim t As DataTable = s.Query("Select * From crPrepayCardTransfer Where TransferNo = @TransferNo")
@@ -134,6 +135,15 @@ Friend Module Procedures
                       " Select @Order, Max(EntryNo) + 1, @Tel, @New, @NewID From crOrderTelCode Where OrderNo = @Order",
                       "@Order", line("OrderNo"), "@Tel", line("TelCode"), "@New", iNew, "@NewID", sNewID)
         Next
+        Dim dDate As Date = CDate(r("TransferDate")), sDay As String = CStr(dDate.Day)
+        Const Row As String = " Where [Year] = @Y And [Month] = @M And CardNo = @Card And BusiNo = @Busi"
+        s.Execute("Update crDailyExpenditure Set EndAmount" & sDay & " = 0" & Row, "@Y", dDate.Year, "@M", dDate.Month, "@Card", oOld, "@Busi", oBusiNo)
+        If s.Scalar("Select CardNo From crDailyExpenditure" & Row, "@Y", dDate.Year, "@M", dDate.Month, "@Card", iNew, "@Busi", oBusiNo) Is Nothing Then
+            s.Execute("Insert Into crDailyExpenditure([Year], [Month], CardNo, PrepayCardNo, BusiNo) Values(@Y, @M, @Card, @ID, @Busi)",
+                      "@Y", dDate.Year, "@M", dDate.Month, "@Card", iNew, "@ID", sNewID, "@Busi", oBusiNo)
+        End If
+        s.Execute("Update crDailyExpenditure Set Supply" & sDay & " = IfNull(Supply" & sDay & ", 0) + @Amount, EndAmount" & sDay & " = @NewEnd + @Amount" & Row,
+                  "@Y", dDate.Year, "@M", dDate.Month, "@Card", iNew, "@Busi", oBusiNo, "@Amount", r("EndAmount"), "@NewEnd", r("NewEndAmount"))
         s.Execute("Update crPrepayCard Set IsUsed = (CardNo = @New) Where CardNo In (@Old, @New)", "@Old", oOld, "@New", iNew)
         s.Execute("Update crPrepayCardTransfer Set IsSuccess = 1, SupplyID = @SupplyID Where TransferNo = @TransferNo", "@SupplyID", sSupplyID)
         Return 0
