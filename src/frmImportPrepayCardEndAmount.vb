@@ -10,8 +10,8 @@ Imports ComFun.ModuleCommonFunction
 ''' </summary>
 Public Class frmImportPrepayCardEndAmount
     ''' <summary>
-    ''' Grid column order. Pasted or loaded text must follow it, with a leading column that
-    ''' FillvsEndEntryNo overwrites and the card ID in the second column.
+    ''' Grid column order. Pasted or loaded text fills the columns after the fixed EntryNo column,
+    ''' which FillvsEndEntryNo numbers, so the card ID is the text's first column.
     ''' </summary>
     Private Enum Enum_Col
         EntryNo
@@ -173,7 +173,7 @@ Public Class frmImportPrepayCardEndAmount
         fs.Close()
 
         vsEnd.LoadGrid(strFile, C1.Win.C1FlexGrid.FileFormatEnum.TextTab, C1.Win.C1FlexGrid.FileFlags.None)
-        ' Column 0 of the pasted text is overwritten with sequence numbers, whatever it held.
+        ' The fixed column 0 gets sequence numbers.
         FillvsEndEntryNo()
     End Sub
     Private Sub btnReadFromBillDetail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadFromBillDetail.Click
