@@ -40,6 +40,11 @@ Public Class ReportSetupTests
         cmb.SelectedIndex = cmb.FindStringExact(text)
     End Sub
 
+    Private Shared Sub UseNewDatabase()
+        ComFun.ModuleCommonFunction.ConnectionString = "Data Source=" & IO.Path.Combine(IO.Path.GetTempPath(), "rs" & Guid.NewGuid().ToString("N") & ".db")
+        ComFun.ModuleCommonFunction.CurDataParam.LoginUserNo = 1
+    End Sub
+
     <Fact>
     Public Sub FilterAndSortPanes_GiveTheSqlTheFormsAppend()
         Dim tm As UltraToolbarsManager = Nothing
@@ -73,6 +78,12 @@ Public Class ReportSetupTests
             Click(sort, "应用")
             Assert.Equal("BusiID, SupplyDate", fmt.SortString())
             Assert.Equal(11, applied)
+            ' Appended as the forms do, they run on the database, And binding before Or.
+            UseNewDatabase()
+            Dim ds As DataSet = ComFun.ModuleCommonFunction.GetDataSet("Select * From (Select '01' As BusiID, 200.0 As EndAmount, '2024-02-01 00:00:00' As SupplyDate" & _
+                " Union All Select '0''1', 1.0, '2024-05-01 00:00:00' Union All Select '02', 300.0, '2024-04-02 00:00:00') As t Where 1 = 1" & _
+                " And (" & fmt.FilterString() & ") Order By " & fmt.SortString())
+            Assert.Equal({"0'1", "01"}, ds.Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CStr(r("BusiID"))))
 
             ' Conditions and keys on a column the list no longer shows are left out.
             Dim cols As clsColumns = NewColumns()
@@ -89,8 +100,7 @@ Public Class ReportSetupTests
 
     <Fact>
     Public Sub SavedFormat_ReadsBackForItsUserAndName()
-        ComFun.ModuleCommonFunction.ConnectionString = "Data Source=" & IO.Path.Combine(IO.Path.GetTempPath(), "rs" & Guid.NewGuid().ToString("N") & ".db")
-        ComFun.ModuleCommonFunction.CurDataParam.LoginUserNo = 1
+        UseNewDatabase()
         Dim fmt As New clsReportFormat
         fmt.Title = "M_PrepayCardSupply"
         fmt.InitialColumns(NewColumns())

@@ -62,16 +62,14 @@ Friend Module ModPane
         Return New ColumnItem(col).Caption
     End Function
 
-    ''' <summary>Closes the popup the pane is shown in, if it is in one.</summary>
+    ''' <summary>Closes the popup window the pane is shown in (a drop-down, or a window the list form owns).</summary>
     Public Sub ClosePopup(ByVal pane As Control)
-        Dim p As Control = pane.Parent
-        Do While Not p Is Nothing
-            If TypeOf p Is ToolStripDropDown Then
-                CType(p, ToolStripDropDown).Close()
-                Exit Sub
-            End If
-            p = p.Parent
-        Loop
+        Dim top As Control = pane.TopLevelControl
+        If TypeOf top Is ToolStripDropDown Then
+            CType(top, ToolStripDropDown).Close()
+        ElseIf TypeOf top Is Form AndAlso Not CType(top, Form).Owner Is Nothing Then
+            top.Hide()
+        End If
     End Sub
 End Module
 

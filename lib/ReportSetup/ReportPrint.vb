@@ -171,11 +171,11 @@ Friend Class GridPrintDocument
             If head Then
                 sf.Alignment = StringAlignment.Center
             Else
-                Select Case mGrid.Cols(c).TextAlign
-                    Case TextAlignEnum.RightCenter, TextAlignEnum.RightTop
-                        sf.Alignment = StringAlignment.Far
-                    Case TextAlignEnum.CenterCenter
-                        sf.Alignment = StringAlignment.Center
+                ' Left, centre, right by the column's alignment; General puts numbers right.
+                Select Case CInt(mGrid.Cols(c).TextAlign) \ 3
+                    Case 1 : sf.Alignment = StringAlignment.Center
+                    Case 2 : sf.Alignment = StringAlignment.Far
+                    Case 3 : If IsNumeric(mGrid.GetData(r, c)) And Not TypeOf mGrid.GetData(r, c) Is String Then sf.Alignment = StringAlignment.Far
                 End Select
             End If
             cell.Inflate(-2, -1)
@@ -200,6 +200,8 @@ Friend Class frmPrintPreview
     Public Sub New(ByVal doc As GridPrintDocument)
         mPages = doc.RenderPages()
         Text = "打印预览 - " & doc.DocumentName
+        StartPosition = FormStartPosition.CenterScreen
+        Size = New Size(Screen.PrimaryScreen.WorkingArea.Width * 3 \ 4, Screen.PrimaryScreen.WorkingArea.Height * 9 \ 10)
         WindowState = FormWindowState.Maximized
         picPage.Dock = DockStyle.Fill
         picPage.SizeMode = PictureBoxSizeMode.Zoom

@@ -23,7 +23,7 @@ Public Class clsColumn
     Private mColName As String = ""
     Private mCaption As String = ""
     Private mWidth As Integer
-    Private mAlign As TextAlignEnum = TextAlignEnum.LeftCenter
+    Private mAlign As TextAlignEnum = TextAlignEnum.GeneralCenter
     Private mDataType As Enum_ColDataType = Enum_ColDataType.Text_Normal
     Private mApplyFor As Enum_ColApplyFor = Enum_ColApplyFor.List
     Private mFormat As String = ""
@@ -143,10 +143,11 @@ Public Class clsColumns
 
     ''' <summary>
     ''' Adds a column at entry Index; the columns from that entry on move one place on. An Index
-    ''' past the end appends. The last five arguments are given by no caller and are not used.
+    ''' past the end appends. Without Align the grid's general alignment holds (numbers right,
+    ''' text left). The last five arguments are given by no caller and are not used.
     ''' </summary>
     Public Sub Add(ByVal Index As Integer, ByVal ColName As String, ByVal Caption As String, ByVal Width As Integer, _
-                   Optional ByVal Align As TextAlignEnum = TextAlignEnum.LeftCenter, _
+                   Optional ByVal Align As TextAlignEnum = TextAlignEnum.GeneralCenter, _
                    Optional ByVal DataType As Enum_ColDataType = Enum_ColDataType.Text_Normal, _
                    Optional ByVal ApplyFor As Enum_ColApplyFor = Enum_ColApplyFor.List, _
                    Optional ByVal Format As String = "", _
