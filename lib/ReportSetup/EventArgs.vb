@@ -5,7 +5,7 @@ Public Class ApplyFormatEventArgs
     Private mFormatNo As Integer
     Private mFormatName As String = ""
 
-    Public Sub New(ByVal FormatNo As Integer, ByVal FormatName As String)
+    Friend Sub New(ByVal FormatNo As Integer, ByVal FormatName As String)
         mFormatNo = FormatNo
         mFormatName = FormatName
     End Sub
@@ -36,7 +36,7 @@ Public Class TranslateSymbolEventArgs
     Private mSymbol As String
     Private mResult As String
 
-    Public Sub New(ByVal Symbol As String, ByVal Result As String)
+    Friend Sub New(ByVal Symbol As String, ByVal Result As String)
         mSymbol = Symbol
         mResult = Result
     End Sub

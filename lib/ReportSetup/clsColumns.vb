@@ -39,7 +39,7 @@ Public Class clsColumn
         End Set
     End Property
 
-    Public Property Caption() As String
+    Friend Property Caption() As String
         Get
             Return mCaption
         End Get
@@ -57,7 +57,7 @@ Public Class clsColumn
         End Set
     End Property
 
-    Public Property Align() As TextAlignEnum
+    Friend Property Align() As TextAlignEnum
         Get
             Return mAlign
         End Get
@@ -66,7 +66,7 @@ Public Class clsColumn
         End Set
     End Property
 
-    Public Property DataType() As Enum_ColDataType
+    Friend Property DataType() As Enum_ColDataType
         Get
             Return mDataType
         End Get
@@ -75,7 +75,7 @@ Public Class clsColumn
         End Set
     End Property
 
-    Public Property ApplyFor() As Enum_ColApplyFor
+    Friend Property ApplyFor() As Enum_ColApplyFor
         Get
             Return mApplyFor
         End Get
@@ -85,7 +85,7 @@ Public Class clsColumn
     End Property
 
     ''' <summary>Display format as given by the definition ("" = the data type's format).</summary>
-    Public Property Format() As String
+    Friend Property Format() As String
         Get
             Return mFormat
         End Get
@@ -95,7 +95,7 @@ Public Class clsColumn
     End Property
 
     ''' <summary>False for a column the list keeps but does not show (an export-only column).</summary>
-    Public Property Visible() As Boolean
+    Friend Property Visible() As Boolean
         Get
             Return mVisible
         End Get
@@ -105,7 +105,7 @@ Public Class clsColumn
     End Property
 
     ''' <summary>The format the column is shown with: its own, else the one of its data type.</summary>
-    Public ReadOnly Property DisplayFormat() As String
+    Friend ReadOnly Property DisplayFormat() As String
         Get
             If mFormat <> "" Then Return mFormat
             Select Case mDataType
@@ -123,13 +123,13 @@ Public Class clsColumn
         End Get
     End Property
 
-    Public ReadOnly Property IsNumber() As Boolean
+    Friend ReadOnly Property IsNumber() As Boolean
         Get
             Return mDataType = Enum_ColDataType.IntegerType Or mDataType = Enum_ColDataType.DoubleType
         End Get
     End Property
 
-    Public Function Clone() As clsColumn
+    Friend Function Clone() As clsColumn
         Return CType(MemberwiseClone(), clsColumn)
     End Function
 End Class

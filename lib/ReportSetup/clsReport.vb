@@ -124,7 +124,7 @@ Public Class clsPageSetup
     End Property
 
     ''' <summary>Title printed large above the list on every page; may hold symbols.</summary>
-    Public Property Title() As String
+    Friend Property Title() As String
         Get
             Return mTitle
         End Get
@@ -133,7 +133,7 @@ Public Class clsPageSetup
         End Set
     End Property
 
-    Public Property Header() As String
+    Friend Property Header() As String
         Get
             Return mHeader
         End Get
@@ -142,7 +142,7 @@ Public Class clsPageSetup
         End Set
     End Property
 
-    Public Property Footer() As String
+    Friend Property Footer() As String
         Get
             Return mFooter
         End Get
@@ -151,7 +151,7 @@ Public Class clsPageSetup
         End Set
     End Property
 
-    Public Property Landscape() As Boolean
+    Friend Property Landscape() As Boolean
         Get
             Return mLandscape
         End Get
@@ -161,7 +161,7 @@ Public Class clsPageSetup
     End Property
 
     ''' <summary>Page margins in hundredths of an inch.</summary>
-    Public Property Margins() As System.Drawing.Printing.Margins
+    Friend Property Margins() As System.Drawing.Printing.Margins
         Get
             Return mMargins
         End Get
@@ -171,7 +171,7 @@ Public Class clsPageSetup
     End Property
 
     ''' <summary>The symbols the page setup offers for insertion into the texts: {symbol, meaning}.</summary>
-    Public ReadOnly Property InsertSymbols() As List(Of String())
+    Friend ReadOnly Property InsertSymbols() As List(Of String())
         Get
             Return mInsertSymbols
         End Get
@@ -203,13 +203,10 @@ Public Class clsReport
     End Property
 
     ''' <summary>The grid layout; the same object as PageSetup.FlexFormat, so a new one put there resets it.</summary>
-    Public Property FlexFormat() As clsFlexFormat
+    Public ReadOnly Property FlexFormat() As clsFlexFormat
         Get
             Return mPageSetup.FlexFormat
         End Get
-        Set(ByVal Value As clsFlexFormat)
-            mPageSetup.FlexFormat = Value
-        End Set
     End Property
 
     Public ReadOnly Property DispColumns() As clsColumns
