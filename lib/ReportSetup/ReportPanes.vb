@@ -43,15 +43,17 @@ Friend Module ModPane
         Return btn
     End Function
 
-    ''' <summary>Fills a combo with the displayed columns, keeping the chosen one where it still is.</summary>
+    ''' <summary>Fills a combo with the shown columns, keeping the chosen one where it still is.</summary>
     Public Sub FillColumns(ByVal cmb As ComboBox, ByVal cols As clsColumns)
         Dim sel As String = Nothing
         If Not cmb.SelectedItem Is Nothing Then sel = CType(cmb.SelectedItem, ColumnItem).ColName
         cmb.Items.Clear()
         Dim i As Integer
         For i = 1 To cols.Count
-            cmb.Items.Add(New ColumnItem(cols.ItemByEntry(i)))
-            If cols.ItemByEntry(i).ColName = sel Then cmb.SelectedIndex = i - 1
+            If cols.ItemByEntry(i).Visible Then
+                cmb.Items.Add(New ColumnItem(cols.ItemByEntry(i)))
+                If cols.ItemByEntry(i).ColName = sel Then cmb.SelectedIndex = cmb.Items.Count - 1
+            End If
         Next
         If cmb.SelectedIndex < 0 And cmb.Items.Count > 0 Then cmb.SelectedIndex = 0
     End Sub
