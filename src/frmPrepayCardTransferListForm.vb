@@ -443,8 +443,6 @@ Public Class frmPrepayCardTransferListForm
             ReportFormat = New clsReportFormat()
             ReportFormat.Title = Title
             ReportFormat.InitialColumns(Columns, False, False)
-            ReportFormat.Report.FlexFormat.FixedRows = 1
-            ReportFormat.Report.FlexFormat.FixedCols = 0
             ReportFormat.Report.PageSetup.InitialInsertSymbols()
             ReportFormat.DockToForm(Me)
             ReportFormat.SetupFlex(vslst)
