@@ -120,7 +120,9 @@ Public Class SupplyTests
     <Fact>
     Public Sub TopUpIsSavedListedMovedThroughAndDeleted()
         Dim lf As frmPrepayCardSupplyListForm = OpenList()
-        Assert.True(NewSupply("SP24030001").Save(True))
+        Dim oFirst As clsPrepayCardSupply = NewSupply("SP24030001")
+        oFirst.PreparerNo = 2
+        Assert.True(oFirst.Save(True))
 
         ' The dialog, wired to the list as the framework wires it: a new top-up of C1001 on the ledger date.
         Dim dlg As New frmPrepayCardSupply
@@ -168,6 +170,13 @@ Public Class SupplyTests
         Filled(dlg, Sub() Run(dlg, "DoMoveToRecord", Enum_MoveButton.Previous))
         Assert.Equal("SP24030001", CType(Ctl(dlg, "txtSupplyID"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text)
         dlg.Dispose()
+
+        ' A user whose right reaches only the top-ups he prepared lists only those.
+        Assert.True(ExecuteCommand("Insert Into pbSysUsers(UserNo, UserID, UserName, UserGroup, EmpNo, PartType, IsRelativeToEmp) Values(2, 'clerk', 'clerk', 2, 0, 0, 0)", True))
+        Assert.True(ExecuteCommand("Insert Into pbUserRight(UserNo, FunctionName, TypeNo, UserRight, RightApply) Values(2, 'M_PrepayCardSupply', -1, 255, 1)", True))
+        Assert.True(User.ModulePublic.SignIn("clerk"))
+        Run(lf, "DoAction", "Refresh")
+        Assert.Equal({2, 1}, {vs.Rows.Count, CInt(vs.Rows(1).UserData)})
 
         Assert.True(New clsPrepayCardSupplyEdit().Delete(iNo))
         Assert.False(oRead.FillValue(iNo))
