@@ -123,6 +123,20 @@ Public Class clsColumn
         End Get
     End Property
 
+    ''' <summary>The type the grid column holds, so that the text a list adds is shown with DisplayFormat.</summary>
+    Friend ReadOnly Property GridDataType() As Type
+        Get
+            Select Case mDataType
+                Case Enum_ColDataType.IntegerType, Enum_ColDataType.DoubleType
+                    Return GetType(Decimal)
+                Case Enum_ColDataType.DateType, Enum_ColDataType.Text_DateTime
+                    Return GetType(Date)
+                Case Else
+                    Return Nothing
+            End Select
+        End Get
+    End Property
+
     Friend ReadOnly Property IsNumber() As Boolean
         Get
             Return mDataType = Enum_ColDataType.IntegerType Or mDataType = Enum_ColDataType.DoubleType

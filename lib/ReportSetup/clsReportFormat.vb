@@ -255,6 +255,7 @@ Public Class clsReportFormat
                     .Name = col.ColName
                     .Width = col.Width
                     .Format = col.DisplayFormat
+                    .DataType = col.GridDataType
                     .TextAlign = col.Align
                     .Visible = col.Visible
                     .AllowMerging = (i - 1 >= ff.MergeStartCol And i - 1 <= ff.MergeEndCol)
