@@ -32,6 +32,8 @@ Public Class frmMDIMain
 
         ComFun.ModuleMDIForm.MDIForm = Me
         ComFun.ModuleMDIForm.StatusBar = uStatusBar
+        AddList(GetType(clsDailySumForOrderReport))
+        AddList(GetType(clsPrepayCardDCSReport))
     End Sub
 
     ''' <summary>A menu item that opens the list of an entry class the way the framework opens it.</summary>
