@@ -28,7 +28,7 @@ Partial Public Class frmPrepayCardDCSForm
                 Else
                     If LastFindRow >= .Rows.Count - 1 And LastFindCol >= .Cols.Count - 1 Then
                         iStartRow = .Rows.Fixed
-                        LastFindCol = .Rows.Fixed
+                        LastFindCol = .Cols.Fixed
                     ElseIf LastFindCol = -1 Or LastFindRow = -1 Then
                         iStartRow = .Rows.Fixed
                         LastFindCol = .Cols.Fixed
@@ -111,8 +111,8 @@ Partial Public Class frmPrepayCardDCSForm
         With uMenu.Toolbars("MainMenu").Tools
             uMenu.Toolbars("Toolbar").Tools("Print").SharedProps.Enabled = bEnable
             uMenu.Toolbars("Toolbar").Tools("Preview").SharedProps.Enabled = bEnable
-            CType(.Item("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("Print").SharedProps.Enabled = bEnable
-            CType(.Item("MainEdit"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("Preview").SharedProps.Enabled = bEnable
+            CType(.Item("MainFile"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("Print").SharedProps.Enabled = bEnable
+            CType(.Item("MainFile"), Infragistics.Win.UltraWinToolbars.PopupMenuTool).Tools("Preview").SharedProps.Enabled = bEnable
         End With
     End Sub
     Private Sub PrintOrPreview(ByVal bPreview As Long, ByVal bChoose As Boolean)
@@ -159,7 +159,7 @@ Partial Public Class frmPrepayCardDCSForm
             Sql = Sql & "Where EndTime Between '" & Format(mDisp.BeginDate, "yyyy-MM-dd") & "' " _
                 & "And '" & Format(mDisp.EndDate, "yyyy-MM-dd") & " " _
                 & Format(TimeSerial(23, 59, 59), "HH:mm:ss") & "' "
-            Sql = Sql & " And crPrepayCard.BusiNo = " & CStr(mDisp.BusiNo) & " "
+            If mDisp.BusiNo > 0 Then Sql = Sql & " And crPrepayCard.BusiNo = " & CStr(mDisp.BusiNo) & " "
             If Not IsEmptyStr(mDisp.CardID) Then
                 Sql = Sql & " And crPrepayCard.CardID Like '%" & Replace(mDisp.CardID, "'", "''") & "%' "
             End If
