@@ -32,6 +32,9 @@ Public Class frmMDIMain
 
         ComFun.ModuleMDIForm.MDIForm = Me
         ComFun.ModuleMDIForm.StatusBar = uStatusBar
+        AddForm("预付费卡余额导入", GetType(frmImportPrepayCardEndAmount))
+        AddForm("预付费卡余额导入(200)", GetType(frmImportPrepayCardEndAmount200))
+        AddList(GetType(clsPrepayCardTransferEdit))
         AddList(GetType(clsDailySumForOrderReport))
         AddList(GetType(clsPrepayCardDCSReport))
     End Sub

@@ -43,15 +43,17 @@ Friend Module ModPane
         Return btn
     End Function
 
-    ''' <summary>Fills a combo with the displayed columns, keeping the chosen one where it still is.</summary>
+    ''' <summary>Fills a combo with the shown columns, keeping the chosen one where it still is.</summary>
     Public Sub FillColumns(ByVal cmb As ComboBox, ByVal cols As clsColumns)
         Dim sel As String = Nothing
         If Not cmb.SelectedItem Is Nothing Then sel = CType(cmb.SelectedItem, ColumnItem).ColName
         cmb.Items.Clear()
         Dim i As Integer
         For i = 1 To cols.Count
-            cmb.Items.Add(New ColumnItem(cols.ItemByEntry(i)))
-            If cols.ItemByEntry(i).ColName = sel Then cmb.SelectedIndex = i - 1
+            If cols.ItemByEntry(i).Visible Then
+                cmb.Items.Add(New ColumnItem(cols.ItemByEntry(i)))
+                If cols.ItemByEntry(i).ColName = sel Then cmb.SelectedIndex = cmb.Items.Count - 1
+            End If
         Next
         If cmb.SelectedIndex < 0 And cmb.Items.Count > 0 Then cmb.SelectedIndex = 0
     End Sub
@@ -62,16 +64,14 @@ Friend Module ModPane
         Return New ColumnItem(col).Caption
     End Function
 
-    ''' <summary>Closes the popup the pane is shown in, if it is in one.</summary>
+    ''' <summary>Closes the popup window the pane is shown in (a drop-down, or a window the list form owns).</summary>
     Public Sub ClosePopup(ByVal pane As Control)
-        Dim p As Control = pane.Parent
-        Do While Not p Is Nothing
-            If TypeOf p Is ToolStripDropDown Then
-                CType(p, ToolStripDropDown).Close()
-                Exit Sub
-            End If
-            p = p.Parent
-        Loop
+        Dim top As Control = pane.TopLevelControl
+        If TypeOf top Is ToolStripDropDown Then
+            CType(top, ToolStripDropDown).Close()
+        ElseIf TypeOf top Is Form AndAlso Not CType(top, Form).Owner Is Nothing Then
+            top.Hide()
+        End If
     End Sub
 End Module
 
