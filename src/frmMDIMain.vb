@@ -36,6 +36,8 @@ Public Class frmMDIMain
         AddForm("预付费卡余额导入(200)", GetType(frmImportPrepayCardEndAmount200))
         AddList(GetType(clsPrepayCardSupplyEdit))
         AddList(GetType(clsPrepayCardTransferEdit))
+        AddList(GetType(clsDailySumForOrderReport))
+        AddList(GetType(clsPrepayCardDCSReport))
     End Sub
 
     ''' <summary>A menu item that opens the list of an entry class the way the framework opens it.</summary>
