@@ -260,6 +260,12 @@ Partial Public Class frmPrepayCardToSupplyListForm
                 UserDiary.WriteDiary(UserDiary.Enum_SystemList.PrepayCard, Title, "打印", "")
                 DoPrintPreview()
             Case "AddNew"
+                Dim frmSupply As New frmPrepayCardSupply
+                frmSupply.IsFromToSupplyList = True
+                AddHandler frmSupply.MoveToRecord, AddressOf frmSupply_MoveToRecord
+                frmSupply.Action = ComFun.Enum_Action.AddNew
+                frmSupply.ShowDlg()
+                frmSupply.DisposeDlg()
             Case "Modify"
             Case "Delete"
             Case "CopyVS"

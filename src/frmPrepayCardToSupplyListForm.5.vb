@@ -211,7 +211,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
     ''' <summary>
     ''' One handler serves several controls and tells them apart by control name.
     ''' </summary>
-    Private Sub txtTelCode_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ueSupplyForDays.ValueChanged, txtPrepayCardNo.ValueChanged, txtTelCode.ValueChanged, txtSalesName.ValueChanged, txtDocSalesName.ValueChanged, txtTelSalesName.ValueChanged, txtOrderID.ValueChanged, ueToSupplyLower.ValueChanged, ueToSupplyUpper.ValueChanged
+    Private Sub txtTelCode_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ueSupplyForDays.ValueChanged, txtPrepayCardNo.ValueChanged, txtTelCode.ValueChanged, txtSalesName.ValueChanged, txtDocSalesName.ValueChanged, txtTelSalesName.ValueChanged, txtOrderID.ValueChanged, txtCustomerName.ValueChanged, ueToSupplyLower.ValueChanged, ueToSupplyUpper.ValueChanged
         If bFormLoading Or mDisp Is Nothing Then Exit Sub
 
         Select Case sender.Name
@@ -291,7 +291,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                     ' Finds the card by a full, case-insensitive match that wraps around. If
                     ' nothing matches, Row becomes -1, and FillfrmSupply then leaves the supply
                     ' form unchanged.
-                    .Row = .FindRow(e.RecID, .Rows.Fixed, .Cols("PrepayCardNo").Index, False, True, True)
+                    .Row = .FindRow(e.RecID, .Rows.Fixed, .Cols("CardID").Index, False, True, True)
             End Select
 
             FillfrmSupply(sender)
@@ -303,7 +303,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
             If .Row < .Rows.Fixed Or .Row > .Rows.Count - 1 Then Exit Sub
             ' The card number is filled first because the password lookup below reads it back from
             ' this text box.
-            frmSupply.txtPrepayCardNo.Text = .GetData(.Row, .Cols("PrepayCardNo").Index)
+            frmSupply.txtPrepayCardNo.Text = .GetData(.Row, .Cols("CardID").Index)
 
             Dim CurBusiType As New clsBusiType
             ' The grid holds the business type ID, but the combo is keyed by record number, so the

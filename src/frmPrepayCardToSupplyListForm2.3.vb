@@ -136,7 +136,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
 
     Private Sub txtTelCode_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTelCode.ValueChanged, txtPrepayCardNo.ValueChanged, ueToSupplyUpper.ValueChanged, _
          ueToSupplyLower.ValueChanged, ueSupplyForDays.ValueChanged, txtDocSalesName.ValueChanged, txtOrderID.ValueChanged, _
-         txtSalesName.ValueChanged, txtTelSalesName.ValueChanged
+         txtSalesName.ValueChanged, txtTelSalesName.ValueChanged, txtCustomerName.ValueChanged
         If bFormLoading Or mDisp Is Nothing Then Exit Sub
         ' One handler serves many editors, so the target field is chosen by the sender's control
         ' name.
@@ -206,7 +206,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
                     If .Row < .Rows.Fixed Or .Row > .Rows.Count - 1 Then .Row = .Rows.Fixed
                 Case Enum_MoveButton.Specified
                     ' FindRow returns -1 when the card number is not found.
-                    .Row = .FindRow(e.RecID, .Rows.Fixed, .Cols("PrepayCardNo").Index, False, True, True)
+                    .Row = .FindRow(e.RecID, .Rows.Fixed, .Cols("CardID").Index, False, True, True)
             End Select
             ' The sender must be a frmPrepayCardSupply, because it is passed on as that type.
             FillfrmSupply(sender)
@@ -218,7 +218,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
             ' Shared by the record navigation, so a row of -1 left by a failed search fills
             ' nothing.
             If .Row < .Rows.Fixed Or .Row > .Rows.Count - 1 Then Exit Sub
-            frmSupply.txtPrepayCardNo.Text = .GetData(.Row, .Cols("PrepayCardNo").Index)
+            frmSupply.txtPrepayCardNo.Text = .GetData(.Row, .Cols("CardID").Index)
             Dim o As New clsBusiType
             ' The combo is set by record number, so the grid's BusiID is converted first.
             o.BusiNo = o.GetRecNoFromID(.GetData(.Row, .Cols("BusiID").Index))

@@ -260,6 +260,12 @@ Partial Public Class frmPrepayCardToSupplyListForm2
                 WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "打印")
                 DoPrintPreview()
             Case "AddNew"
+                Dim frmSupply As New frmPrepayCardSupply
+                frmSupply.IsFromToSupplyList = True
+                AddHandler frmSupply.MoveToRecord, AddressOf frmSupply_MoveToRecord
+                frmSupply.Action = ComFun.Enum_Action.AddNew
+                frmSupply.ShowDlg()
+                frmSupply.DisposeDlg()
             Case "Modify"
             Case "Delete"
             Case "CopyVS"

@@ -228,7 +228,7 @@ Friend Module Procedures
 
         Dim iForDays As Integer = CInt(s.P("@SupplyForDays"))
         For Each r As DataRow In t.Rows
-            Dim iConsumeDays, iPrevDays As Integer, dConsume As Decimal
+            Dim iConsumeDays As Integer = 0, iPrevDays As Integer = 0, dConsume As Decimal = 0
             For d As Integer = 1 To 31
                 If Dec(r("Consume" & d)) <> 0 Then
                     iConsumeDays += 1
