@@ -35,6 +35,8 @@ Public Class frmMDIMain
         AddForm("预付费卡余额导入", GetType(frmImportPrepayCardEndAmount))
         AddForm("预付费卡余额导入(200)", GetType(frmImportPrepayCardEndAmount200))
         AddList(GetType(clsPrepayCardSupplyEdit))
+        AddList(GetType(clsPrepayCardToSupplyEdit))
+        AddList(GetType(clsPrepayCardToSupplyEdit2))
     End Sub
 
     ''' <summary>A menu item that opens the list of an entry class the way the framework opens it.</summary>
