@@ -778,7 +778,7 @@ SkipToEnd:
         lblHandler.Text = Supply.HandlerName
     End Sub
 
-    Private Sub txtPrepayCardNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrepayCardNo.Leave
+    Friend Sub txtPrepayCardNo_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrepayCardNo.Leave
         If Supply Is Nothing Or bFillingValue Then Exit Sub
 
         Dim PrepayCard As New Order.clsPrepayCard

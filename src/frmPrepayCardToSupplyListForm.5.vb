@@ -304,6 +304,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
             ' The card number is filled first because the password lookup below reads it back from
             ' this text box.
             frmSupply.txtPrepayCardNo.Text = .GetData(.Row, .Cols("CardID").Index)
+            frmSupply.txtPrepayCardNo_Leave(frmSupply.txtPrepayCardNo, New EventArgs)
 
             Dim CurBusiType As New clsBusiType
             ' The grid holds the business type ID, but the combo is keyed by record number, so the

@@ -219,6 +219,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
             ' nothing.
             If .Row < .Rows.Fixed Or .Row > .Rows.Count - 1 Then Exit Sub
             frmSupply.txtPrepayCardNo.Text = .GetData(.Row, .Cols("CardID").Index)
+            frmSupply.txtPrepayCardNo_Leave(frmSupply.txtPrepayCardNo, New EventArgs)
             Dim o As New clsBusiType
             ' The combo is set by record number, so the grid's BusiID is converted first.
             o.BusiNo = o.GetRecNoFromID(.GetData(.Row, .Cols("BusiID").Index))
