@@ -37,6 +37,7 @@ Public Class frmMDIMain
         AddList(GetType(clsPrepayCardSupplyEdit))
         AddList(GetType(clsPrepayCardToSupplyEdit))
         AddList(GetType(clsPrepayCardToSupplyEdit2))
+        AddList(GetType(clsPrepayCardTransferEdit))
     End Sub
 
     ''' <summary>A menu item that opens the list of an entry class the way the framework opens it.</summary>
