@@ -35,6 +35,8 @@ Public Class frmMDIMain
         AddForm("预付费卡余额导入", GetType(frmImportPrepayCardEndAmount))
         AddForm("预付费卡余额导入(200)", GetType(frmImportPrepayCardEndAmount200))
         AddList(GetType(clsPrepayCardSupplyEdit))
+        AddList(GetType(clsPrepayCardToSupplyEdit))
+        AddList(GetType(clsPrepayCardToSupplyEdit2))
         AddList(GetType(clsPrepayCardTransferEdit))
         AddList(GetType(clsDailySumForOrderReport))
         AddList(GetType(clsPrepayCardDCSReport))
