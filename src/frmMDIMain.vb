@@ -32,6 +32,9 @@ Public Class frmMDIMain
 
         ComFun.ModuleMDIForm.MDIForm = Me
         ComFun.ModuleMDIForm.StatusBar = uStatusBar
+        AddList(GetType(clsMonthlySumForSalesReport))
+        AddList(GetType(clsPrepayCardIllegalConsume))
+        AddList(GetType(clsPrepayCardSCESchedule))
     End Sub
 
     ''' <summary>A menu item that opens the list of an entry class the way the framework opens it.</summary>

@@ -385,7 +385,7 @@ Public Class frmPrepayCardIllegalConsumeForm
             End If
 
             Dim lng_row As Long
-            Dim lng_col As Long
+            Dim lng_col As Integer
             Dim lng_FindRow As Long
 
             lng_FindRow = -1

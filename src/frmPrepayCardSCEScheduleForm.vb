@@ -544,7 +544,7 @@ Public Class frmPrepayCardSCEScheduleForm
 				If Not FunRightApply Is Nothing Then
 					Select Case FunRightApply.UserRightApply
 						Case Enum_UserRightApply.Self
-							fields &= "And crPrepayCard.PreparerNo = " & CurUser.UserNo
+							fields &= " And crPrepayCard.PreparerNo = " & CurUser.UserNo
 						Case Enum_UserRightApply.SameGroup
 							fields &= " And crPrepayCard.PreparerNo In( Select UserNo From pbSysUsers Where UserGroup = " & CurUser.UserGroupNo & ") "
 					End Select
@@ -866,10 +866,6 @@ Public Class frmPrepayCardSCEScheduleForm
 		End Select
 	End Sub
 #End Region
-
-	Private Sub btnRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		DoAction("Refresh")
-	End Sub
 
 	Private Sub txtPrepayCardNo_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtPrepayCardNo.ValueChanged
 		If bFormLoading Or mDisp Is Nothing Then Exit Sub
