@@ -1,0 +1,184 @@
+Imports System.Reflection
+Imports ComFun.ModuleCommonFunction
+Imports C1.Win.C1FlexGrid
+
+''' <summary>
+''' The sales staff daily charges (营销员日话费汇总表), illegal consumption (预付费卡非法消费统计分析表) and
+''' top-up/consumption/balance schedule (预付费卡充值、消费、余额一览表) reports, each opened from its entry
+''' class as the menu opens it and refreshed on a new database: cards C011, C012, C013 of business 1; order 101
+''' (new business, opened), 102 (before the period, opened) and 103 (cancelled) with one phone each; bills in fen
+''' on 2026-12-01..03, one from an unregistered phone, one from a phone on the wrong card, one before the range;
+''' the ledger of December for C011 and C012.
+''' </summary>
+Public Class ReportTests
+    Implements IDisposable
+
+    Private ReadOnly mFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "rp" & Guid.NewGuid().ToString("N") & ".db")
+    Private mMessages As New List(Of String)
+    Private WithEvents mTimer As New Timer With {.Interval = 50}
+
+    Public Sub New()
+        ConnectionString = "Data Source=" & mFile
+        Exec("Insert Into crPrepayCard(CardNo, CardID, IsUsed, BusiNo, SalesNo, PreparerNo) Values(11,'C011',1,1,1,1),(12,'C012',1,1,1,2),(13,'C013',1,1,4,1)")
+        Exec("Insert Into crOrder(OrderNo, OrderID, OrderDate, OrderStatus, BusiNo, SalesNo, DocSalesNo, TelSalesNo) Values" &
+             "(101,'ORD101','2026-12-01 08:00:00',2,1,1,2,3),(102,'ORD102','2026-10-10 09:00:00',2,1,1,2,4),(103,'ORD103','2026-11-01 09:00:00',3,1,1,2,3)")
+        Exec("Insert Into crOrderTelCode(OrderNo, EntryNo, TelCode, CardNo, CardID) Values" &
+             "(101,1,'81000001',11,'C011'),(102,1,'81000002',12,'C012'),(103,1,'81000003',13,'C013')")
+        Exec("Insert Into crBillDetailNew(CardNo, TelCode, BeginTime, EndTime, PaidIn) Values" &
+             "(11,'81000001','2026-12-01 10:00:00','2026-12-01 10:05:00',150),(11,'81000001','2026-12-02 10:00:00','2026-12-02 10:05:00',250)," &
+             "(12,'81000002','2026-12-01 11:00:00','2026-12-01 11:05:00',300),(12,'81000002','2026-12-03 11:00:00','2026-12-03 11:05:00',120)," &
+             "(13,'81000003','2026-12-02 12:00:00','2026-12-02 12:05:00',500),(11,'89999999','2026-12-02 13:00:00','2026-12-02 13:05:00',70)," &
+             "(12,'81000001','2026-12-03 14:00:00','2026-12-03 14:05:00',90),(11,'81000001','2026-11-30 10:00:00','2026-11-30 10:05:00',1000)")
+        Exec("Insert Into crDailyExpenditure([Year], [Month], CardNo, BusiNo, BeginAmount, BeginAvgAmount, Supply1, Consume1, EndAmount1," &
+             " Supply2, Consume2, EndAmount2, Supply3, Consume3, EndAmount3) Values" &
+             "(2026,12,11,1,100,5,50,1.5,148.5,0,2.5,146,0,0,146),(2026,12,12,1,20,3,0,3,17,10,0,27,0,1.2,25.8)")
+        Assert.True(User.ModulePublic.SignIn("admin"))
+        mTimer.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        mTimer.Dispose()
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            f.Dispose()
+        Next
+        IO.File.Delete(mFile)
+    End Sub
+
+    Private Shared Sub Exec(ByVal sql As String)
+        Assert.True(ExecuteCommand(sql), sql)
+    End Sub
+
+    ''' <summary>A message box fails the test instead of blocking it: its text is kept and the box closed.</summary>
+    Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+            If Not f.Modal Then Continue For
+            mMessages.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
+            f.Close()
+        Next
+    End Sub
+
+    ''' <summary>Opens the entry class's list for business 1 as its menu item does and returns it.</summary>
+    Private Function Open(Of T As Form)(ByVal Edit As User.PSNote.clsPSNoteEdit) As T
+        CallByName(Edit, "BusiNo", CallType.Let, 1)
+        Edit.ShowList()
+        Assert.Empty(mMessages)
+        Return Application.OpenForms.OfType(Of T)().Single()
+    End Function
+
+    Private Shared Function Member(ByVal frm As Form, ByVal Name As String, ParamArray Args() As Object) As Object
+        Dim t As Type = frm.GetType()
+        Dim m As MethodInfo = t.GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic)
+        If m IsNot Nothing Then Return m.Invoke(frm, Args)
+        Dim p As PropertyInfo = t.GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic)
+        If p IsNot Nothing Then Return p.GetValue(frm)
+        Return t.GetField(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)
+    End Function
+
+    ''' <summary>The row whose column Key holds Value.</summary>
+    Private Shared Function RowOf(ByVal vs As C1FlexGrid, ByVal Key As String, ByVal Value As String) As Integer
+        Dim r As Integer = Enumerable.Range(vs.Rows.Fixed, vs.Rows.Count - vs.Rows.Fixed).FirstOrDefault(Function(i) Convert.ToString(vs.GetData(i, Key)) = Value)
+        Assert.True(r > 0, Key & " " & Value)
+        Return r
+    End Function
+
+    Private Shared Sub Sum(ByVal Expected As Double, ByVal vs As C1FlexGrid, ByVal Row As Integer, ByVal Col As String)
+        Assert.Equal(Expected, CDbl(vs.GetData(Row, Col)), 2)
+    End Sub
+
+    Private Function MonthlyReport(ByVal PeriodBusiNo As Integer) As clsMonthlySumForSalesReport
+        Dim edit As New clsMonthlySumForSalesReport
+        edit.PeriodNo = CInt(GetDataSet("Select PeriodNo From pbBusiPeriod Where BusiNo = " & PeriodBusiNo & " And BeginDate = '2026-12-01 00:00:00'").Tables(0).Rows(0)(0))
+        edit.BeginDate = #12/1/2026#
+        edit.EndDate = #12/3/2026#
+        Return edit
+    End Function
+
+    <Fact>
+    Public Sub MonthlySumForSales_SplitsEachTelSalesDayIntoNewAndOldBusinessAtThePeriodBegin_WithTotal()
+        Dim frm As frmMonthlySumForSalesForm = Open(Of frmMonthlySumForSalesForm)(MonthlyReport(1))
+        Member(frm, "DoAction", "Refresh")
+        Dim vs As C1FlexGrid = frm.vslst
+        ' 王强 has order 101 of the period and the cancelled 103 from before it; 赵丽 has 102.
+        Dim r As Integer = RowOf(vs, "SalesID", "E003")
+        Sum(4.0, vs, r, "NewTotalSum")
+        Sum(5.0, vs, r, "OldTotalSum")
+        Sum(7.5, vs, r, "Consume20261202")
+        Sum(4.2, vs, RowOf(vs, "SalesID", "E004"), "OldTotalSum")
+        Dim t As Integer = RowOf(vs, "SalesName", "合计：")
+        Assert.Equal(vs.Rows.Count - 1, t)
+        Sum(4.5, vs, t, "Consume20261201")
+        Sum(13.2, vs, t, "TotalSum")
+        Assert.Empty(mMessages)
+    End Sub
+
+    <Fact>
+    Public Sub MonthlySumForSales_RefusesAPeriodOfAnotherBusiness()
+        Dim frm As frmMonthlySumForSalesForm = Open(Of frmMonthlySumForSalesForm)(MonthlyReport(2))
+        Member(frm, "DoAction", "Refresh")
+        Assert.Single(mMessages)
+        Assert.Equal(frm.vslst.Rows.Fixed, frm.vslst.Rows.Count)
+    End Sub
+
+    ''' <summary>The first Refresh, with no type chosen, lists the calls from phones no order of the business registers.</summary>
+    <Fact>
+    Public Sub IllegalConsume_FirstRefresh_ListsCallersNotRegistered()
+        Dim frm As frmPrepayCardIllegalConsumeForm = Open(Of frmPrepayCardIllegalConsumeForm)(New clsPrepayCardIllegalConsume)
+        Member(frm, "DoAction", "Refresh")
+        Dim vs As C1FlexGrid = frm.vslst
+        Assert.Equal(1, vs.Rows.Count - vs.Rows.Fixed)
+        Assert.Equal("C011", vs.GetData(vs.Rows.Fixed, "CardID"))
+        Assert.Equal("89999999", vs.GetData(vs.Rows.Fixed, "TelCode"))
+        Assert.Equal("张明", vs.GetData(vs.Rows.Fixed, "SalesName"))
+        Assert.Empty(mMessages)
+    End Sub
+
+    <Theory>
+    <InlineData(ComFun.ModuleEnum.Enum_IllegalType.CallerBingTheWrongCard, "C012", "81000001", "")>
+    <InlineData(ComFun.ModuleEnum.Enum_IllegalType.OrderHasBeenCanceled, "C013", "81000003", "ORD103")>
+    Public Sub IllegalConsume_ListsTheCallsOfTheChosenType(ByVal IllegalType As ComFun.ModuleEnum.Enum_IllegalType, ByVal CardID As String, ByVal TelCode As String, ByVal OrderID As String)
+        Dim frm As frmPrepayCardIllegalConsumeForm = Open(Of frmPrepayCardIllegalConsumeForm)(New clsPrepayCardIllegalConsume)
+        CType(Member(frm, "optIllegalType"), Infragistics.Win.UltraWinEditors.UltraOptionSet).Value = IllegalType
+        Member(frm, "DoAction", "Refresh")
+        Dim vs As C1FlexGrid = frm.vslst
+        Assert.Equal(1, vs.Rows.Count - vs.Rows.Fixed)
+        Assert.Equal(CardID, vs.GetData(vs.Rows.Fixed, "CardID"))
+        Assert.Equal(TelCode, vs.GetData(vs.Rows.Fixed, "TelCode"))
+        Assert.Equal(OrderID, Convert.ToString(vs.GetData(vs.Rows.Fixed, "OrderID")))
+        Assert.Empty(mMessages)
+    End Sub
+
+    Private Function Schedule() As frmPrepayCardSCEScheduleForm
+        Dim edit As New clsPrepayCardSCESchedule
+        edit.ScheduleDate = #12/15/2026#
+        edit.EndDay = 3
+        Return Open(Of frmPrepayCardSCEScheduleForm)(edit)
+    End Function
+
+    <Fact>
+    Public Sub SCESchedule_ListsEachCardsDaysOfTheMonth_WithTotal()
+        Dim frm As frmPrepayCardSCEScheduleForm = Schedule()
+        Member(frm, "DoAction", "Refresh")
+        Dim vs As C1FlexGrid = frm.vslst
+        Sum(146.0, vs, RowOf(vs, "CardID", "C011"), "EndAmount2")
+        Dim t As Integer = RowOf(vs, "CardID", "合计")
+        Assert.Equal(vs.Rows.Count - 1, t)
+        Sum(120.0, vs, t, "BeginAmount")
+        Sum(171.8, vs, t, "EndAmount3")
+        Assert.Empty(mMessages)
+    End Sub
+
+    ''' <summary>A right that reaches only the user's own records lists only the cards the user prepared.</summary>
+    <Fact>
+    Public Sub SCESchedule_WithASelfRight_ListsOnlyTheCardsTheUserPrepared()
+        Exec("Update pbUserRight Set RightApply = 1 Where FunctionName = 'M_PrepayCardSCESchedule'")
+        Assert.True(User.ModulePublic.SignIn("admin"))
+        Dim frm As frmPrepayCardSCEScheduleForm = Schedule()
+        Member(frm, "DoAction", "Refresh")
+        Dim vs As C1FlexGrid = frm.vslst
+        Assert.Equal(2, vs.Rows.Count - vs.Rows.Fixed)
+        Sum(146.0, vs, RowOf(vs, "CardID", "C011"), "EndAmount3")
+        Sum(146.0, vs, RowOf(vs, "CardID", "合计"), "EndAmount3")
+        Assert.Empty(mMessages)
+    End Sub
+
+End Class
