@@ -32,6 +32,10 @@ Public Class frmMDIMain
 
         ComFun.ModuleMDIForm.MDIForm = Me
         ComFun.ModuleMDIForm.StatusBar = uStatusBar
+        AddForm("预付费卡余额导入", GetType(frmImportPrepayCardEndAmount))
+        AddForm("预付费卡余额导入(200)", GetType(frmImportPrepayCardEndAmount200))
+        AddList(GetType(clsPrepayCardSupplyEdit))
+        AddList(GetType(clsPrepayCardTransferEdit))
         AddList(GetType(clsMonthlySumForSalesReport))
         AddList(GetType(clsPrepayCardIllegalConsume))
         AddList(GetType(clsPrepayCardSCESchedule))
