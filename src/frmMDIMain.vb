@@ -32,14 +32,17 @@ Public Class frmMDIMain
 
         ComFun.ModuleMDIForm.MDIForm = Me
         ComFun.ModuleMDIForm.StatusBar = uStatusBar
-        AddForm("预付费卡余额导入", GetType(frmImportPrepayCardEndAmount))
-        AddForm("预付费卡余额导入(200)", GetType(frmImportPrepayCardEndAmount200))
         AddList(GetType(clsPrepayCardSupplyEdit))
         AddList(GetType(clsPrepayCardToSupplyEdit))
         AddList(GetType(clsPrepayCardToSupplyEdit2))
         AddList(GetType(clsPrepayCardTransferEdit))
+        AddForm("预付费卡余额导入", GetType(frmImportPrepayCardEndAmount))
+        AddForm("预付费卡余额导入(200)", GetType(frmImportPrepayCardEndAmount200))
         AddList(GetType(clsDailySumForOrderReport))
+        AddList(GetType(clsMonthlySumForSalesReport))
         AddList(GetType(clsPrepayCardDCSReport))
+        AddList(GetType(clsPrepayCardIllegalConsume))
+        AddList(GetType(clsPrepayCardSCESchedule))
     End Sub
 
     ''' <summary>A menu item that opens the list of an entry class the way the framework opens it.</summary>
