@@ -75,14 +75,7 @@ Public Class clsBusiPeriod
     Public Overrides Function FillValue(ByVal RecNo As Integer) As Boolean
         Dim cmd As New SqlCommand("Select PeriodNo, BusiNo, PeriodYear, PeriodName, BeginDate, EndDate From pbBusiPeriod Where PeriodNo = @PeriodNo")
         cmd.Parameters.AddWithValue("@PeriodNo", RecNo)
-        Dim dr As DataRow = ReadRow(cmd)
-        If dr Is Nothing Then Return False
-
-        For Each dc As DataColumn In dr.Table.Columns
-            PropertyValue(dc.ColumnName) = vDBNull(dr(dc), dc.DataType)
-        Next
-        Modified = False
-        Return True
+        Return FillFromCommand(cmd)
     End Function
 
     ''' <summary>

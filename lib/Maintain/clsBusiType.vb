@@ -101,14 +101,7 @@ Public Class clsBusiType
         Dim cmd As New SqlCommand("Select BusiNo, BusiID, BusiName, BillDetailTableName, CanImportEndAmount, " _
             & "CanImportSupply, CanImportConsume, IsImport From pbBusiType Where BusiNo = @BusiNo")
         cmd.Parameters.AddWithValue("@BusiNo", BusiNo)
-        Dim dr As DataRow = ReadRow(cmd)
-        If dr Is Nothing Then Return False
-
-        For Each dc As DataColumn In dr.Table.Columns
-            PropertyValue(dc.ColumnName) = vDBNull(dr(dc), dc.DataType)
-        Next
-        Modified = False
-        Return True
+        Return FillFromCommand(cmd)
     End Function
 
     ''' <summary>

@@ -61,14 +61,7 @@ Public Class clsEmployee
     Public Overrides Function FillValue(ByVal RecNo As Integer) As Boolean
         Dim cmd As New SqlCommand("Select EmpNo, EmpID, EmpName, PartType From pbEmployee Where EmpNo = @EmpNo")
         cmd.Parameters.AddWithValue("@EmpNo", RecNo)
-        Dim dr As DataRow = ReadRow(cmd)
-        If dr Is Nothing Then Return False
-
-        For Each dc As DataColumn In dr.Table.Columns
-            PropertyValue(dc.ColumnName) = vDBNull(dr(dc), dc.DataType)
-        Next
-        Modified = False
-        Return True
+        Return FillFromCommand(cmd)
     End Function
 
     ''' <summary>

@@ -81,15 +81,7 @@ Public Class clsPrepayCard
     Private Function Fill(ByVal KeyField As String, ByVal KeyValue As Object) As Boolean
         Dim cmd As New SqlCommand("Select CardNo, CardID, Password From crPrepayCard Where " & KeyField & " = @Key")
         cmd.Parameters.AddWithValue("@Key", KeyValue)
-        Dim ds As DataSet = GetDataSet(cmd)
-        If ds Is Nothing OrElse ds.Tables.Count = 0 OrElse ds.Tables(0).Rows.Count = 0 Then Return False
-
-        Dim dr As DataRow = ds.Tables(0).Rows(0)
-        For Each dc As DataColumn In dr.Table.Columns
-            PropertyValue(dc.ColumnName) = vDBNull(dr(dc), dc.DataType)
-        Next
-        Modified = False
-        Return True
+        Return FillFromCommand(cmd)
     End Function
 
     ''' <summary>

@@ -134,9 +134,30 @@ Namespace PSNote
         Private Function FieldOf(ByVal Field As String, ByVal KeyField As String, ByVal Value As Object) As Object
             Dim cmd As New SqlCommand("Select " & Field & " From " & TableName & " Where " & KeyField & " = @Value")
             cmd.Parameters.AddWithValue("@Value", Value)
+            Dim dr As DataRow = FirstRow(cmd)
+            If dr Is Nothing Then Return Nothing
+            Return dr(0)
+        End Function
+
+        ''' <summary>
+        ''' Loads the first row the command returns into the properties its columns name, and clears
+        ''' Modified. Returns False, leaving the properties as they were, when there is no row.
+        ''' </summary>
+        Protected Function FillFromCommand(ByVal cmd As SqlCommand) As Boolean
+            Dim dr As DataRow = FirstRow(cmd)
+            If dr Is Nothing Then Return False
+            For Each dc As DataColumn In dr.Table.Columns
+                PropertyValue(dc.ColumnName) = vDBNull(dr(dc), dc.DataType)
+            Next
+            Modified = False
+            Return True
+        End Function
+
+        ''' <summary>The first row the command returns, or Nothing when there is none or the query fails.</summary>
+        Private Shared Function FirstRow(ByVal cmd As SqlCommand) As DataRow
             Dim ds As DataSet = GetDataSet(cmd)
             If ds Is Nothing OrElse ds.Tables.Count = 0 OrElse ds.Tables(0).Rows.Count = 0 Then Return Nothing
-            Return ds.Tables(0).Rows(0)(0)
+            Return ds.Tables(0).Rows(0)
         End Function
 
     End Class
