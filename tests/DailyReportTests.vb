@@ -9,14 +9,9 @@ Imports C1.Win.C1FlexGrid
 ''' phone that no order registers, two outside the range; ledger consumption for the same days.
 ''' </summary>
 Public Class DailyReportTests
-    Implements IDisposable
-
-    Private ReadOnly mFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "ds" & Guid.NewGuid().ToString("N") & ".db")
-    Private mMessages As New List(Of String)
-    Private WithEvents mTimer As New Timer With {.Interval = 50}
+    Inherits TestDatabase
 
     Public Sub New()
-        ConnectionString = "Data Source=" & mFile
         Assert.True(User.ModulePublic.SignIn("admin"))
         Exec("Insert Into crPrepayCard(CardNo, CardID, IsUsed, BusiNo) Values(1,'C001',1,1),(2,'C002',1,1),(3,'C003',1,2),(4,'C004',1,1)")
         Exec("Insert Into crOrder(OrderNo, OrderID, OrderDate, CustomerName, BusiNo, SalesNo, DocSalesNo, TelSalesNo) Values" &
@@ -31,28 +26,7 @@ Public Class DailyReportTests
              "(2,'82000001','2026-11-30 23:59:59',800),(4,'83000001','2026-12-02 16:03:00',200),(3,'84000001','2026-12-02 17:03:00',600)")
         Exec("Insert Into crDailyExpenditure([Year], [Month], CardNo, BusiNo, Consume1, Consume2, Consume3) Values" &
              "(2026,12,1,1,11.5,4.25,0.45),(2026,12,2,1,10,Null,9.99),(2026,12,4,1,Null,2,Null),(2026,12,3,2,1,6,1)")
-        mTimer.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        mTimer.Dispose()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            f.Dispose()
-        Next
-        IO.File.Delete(mFile)
-    End Sub
-
-    Private Shared Sub Exec(ByVal sql As String)
-        Assert.True(ExecuteCommand(sql), sql)
-    End Sub
-
-    ''' <summary>A message box fails the test instead of blocking it: its text is kept and the box closed.</summary>
-    Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If Not f.Modal Then Continue For
-            mMessages.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
-            f.Close()
-        Next
+        CollectMessageBoxes()
     End Sub
 
     ''' <summary>Opens the entry class's list as its menu item does, with the criteria set, and returns it.</summary>
@@ -61,7 +35,7 @@ Public Class DailyReportTests
         CallByName(Edit, "BeginDate", CallType.Let, #12/1/2026#)
         CallByName(Edit, "EndDate", CallType.Let, #12/3/2026#)
         Edit.ShowList()
-        Assert.Empty(mMessages)
+        Assert.Empty(Messages)
         Return Application.OpenForms.OfType(Of T)().Single()
     End Function
 
@@ -110,7 +84,7 @@ Public Class DailyReportTests
         Assert.Equal(2, vsTel.Rows.Count - vsTel.Rows.Fixed)
         Sum(1.0, vsTel, RowOf(vsTel, "TelCode", "81000001"), "Consume20261202")
         Sum(3.45, vsTel, RowOf(vsTel, "TelCode", "81000002"), "TotalSum")
-        Assert.Empty(mMessages)
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>
@@ -122,7 +96,7 @@ Public Class DailyReportTests
         Sum(11.5, vs, RowOf(vs, "OrderID", "O001"), "Consume20261201")
         Sum(19.99, vs, RowOf(vs, "OrderID", "O002"), "TotalSum")
         Sum(38.19, vs, RowOf(vs, "OrderID", "合计："), "TotalSum")
-        Assert.Empty(mMessages)
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>
@@ -152,7 +126,7 @@ Public Class DailyReportTests
         Member(frm, "DoAction", "Refresh")
         Sum(6.0, vs, RowOf(vs, "CardID", "C003"), "Consume20261202")
         Sum(43.44, vs, vs.Rows.Count - 1, "TotalSum")
-        Assert.Empty(mMessages)
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>

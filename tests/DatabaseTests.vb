@@ -6,27 +6,14 @@ Imports ComFun.ModuleCommonFunction
 ''' database file made from database/schema.sql.
 ''' </summary>
 Public Class DatabaseTests
-    Implements IDisposable
-
-    Private ReadOnly DbFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "PrepayCardTest" & Guid.NewGuid().ToString("N") & ".db")
+    Inherits TestDatabase
 
     Public Sub New()
-        ConnectionString = "Data Source=" & DbFile
         ' Business 3 (a seed row of the schema); card C001 is in order O1 (phone 1381), C002 is unused and in no order.
-        Seed("Insert Into crPrepayCard(CardNo, CardID, Password, IsUsed, BusiNo) Values(1, 'C001', '1111', 1, 3)",
+        Exec("Insert Into crPrepayCard(CardNo, CardID, Password, IsUsed, BusiNo) Values(1, 'C001', '1111', 1, 3)",
              "Insert Into crPrepayCard(CardNo, CardID, Password, IsUsed, BusiNo) Values(2, 'C002', '2222', 0, 3)",
              "Insert Into crOrder(OrderNo, OrderID, OrderDate, OrderStatus, CustomerName, BusiNo) Values(1, 'O1', '2024-01-02 00:00:00', 2, '客户1', 3)",
              "Insert Into crOrderTelCode(OrderNo, EntryNo, TelCode, CardNo, CardID) Values(1, 1, '1381', 1, 'C001')")
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        IO.File.Delete(DbFile)
-    End Sub
-
-    Private Shared Sub Seed(ByVal ParamArray Sql() As String)
-        For Each s As String In Sql
-            Assert.True(ExecuteCommand(s), s)
-        Next
     End Sub
 
     Private Shared Function Procedure(ByVal Name As String, ByVal ParamArray NameValue() As Object) As SqlCommand
@@ -44,7 +31,7 @@ Public Class DatabaseTests
 
     <Fact>
     Public Sub ReportBatchReturnsItsResultSetsInOrderNamedByAlias()
-        Seed("Insert Into crBillDetailNew Values(1, '1381', '2024-01-05 10:00:00', '2024-01-05 10:05:00', 1250, 3)",
+        Exec("Insert Into crBillDetailNew Values(1, '1381', '2024-01-05 10:00:00', '2024-01-05 10:05:00', 1250, 3)",
              "Insert Into crBillDetailNew Values(1, '1381', '2024-01-06 09:00:00', '2024-01-06 09:01:00', 300, 3)")
         ' As frmPrepayCardDCSForm.3.vb builds it: Select … Into #Temp, the rows, the totals.
         Dim ds As DataSet = GetDataSet("Select crPrepayCard.CardID,TotalSum=Sum(Case When EndTime Between '2024-01-05' And '2024-01-06 23:59:59'  Then IsNull(PaidIn,0) / 100.0 Else 0.0 End)" &
@@ -124,7 +111,7 @@ Public Class DatabaseTests
     <Fact>
     Public Sub ToSupplyListGivesEachCallerItsResultSets()
         ' Average 10 last month; this month 5 and 7 on two days; balance 20 after the 3rd: 3 days need 3 * (10 + 6) / 2 - 20 = 4.
-        Seed("Insert Into crDailyExpenditure([Year], [Month], CardNo, PrepayCardNo, BusiNo, BeginAmount, BeginAvgAmount, Consume1, Consume2, Consume3, EndAmount3)" &
+        Exec("Insert Into crDailyExpenditure([Year], [Month], CardNo, PrepayCardNo, BusiNo, BeginAmount, BeginAvgAmount, Consume1, Consume2, Consume3, EndAmount3)" &
              " Values(2024, 1, 1, 'C001', 3, 30, 10, 5, 0, 7, 20)")
         Dim Args = Function(CardParameter As String) Procedure("spcr_CreateToSupplyCardList", "@BusiNo", 3, "@Year", 2024, "@Month", 1, "@Day", 4, "@SupplyForDays", 3,
             "@OrderID", "", "@TelCode", "138", CardParameter, "", "@CustomerName", "", "@SalesName", "", "@DocSalesName", "", "@TelSalesName", "",

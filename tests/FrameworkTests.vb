@@ -10,17 +10,7 @@ Imports User.PSNote
 ''' made from database/schema.sql.
 ''' </summary>
 Public Class FrameworkTests
-    Implements IDisposable
-
-    Private ReadOnly mFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "fw" & Guid.NewGuid().ToString("N") & ".db")
-
-    Public Sub New()
-        ConnectionString = "Data Source=" & mFile
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        IO.File.Delete(mFile)
-    End Sub
+    Inherits TestDatabase
 
     ''' <summary>A note over pbEmployee, as the Maintain notes are over their tables.</summary>
     Private Class EmpNote
@@ -75,10 +65,6 @@ Public Class FrameworkTests
         Public Overrides Sub InitialColumns()
         End Sub
     End Class
-
-    Private Sub Exec(ByVal sql As String)
-        Assert.True(ExecuteCommand(New SqlCommand(sql)), sql)
-    End Sub
 
     Private Function Scalar(ByVal sql As String) As Object
         Return GetDataSet(New SqlCommand(sql)).Tables(0).Rows(0)(0)

@@ -9,15 +9,13 @@ Imports Infragistics.Win.UltraWinEditors
 ''' so the grid is loaded from the file as DoOpenDataFile loads it once the dialog closes.
 ''' </summary>
 Public Class ImportTests
-    Implements IDisposable
+    Inherits TestDatabase
 
-    Private ReadOnly mFile As String = Path.Combine(Path.GetTempPath(), "im" & Guid.NewGuid().ToString("N") & ".db")
     Private ReadOnly mData As String = Path.Combine(Path.GetTempPath(), "im" & Guid.NewGuid().ToString("N") & ".txt")
     Private ReadOnly mHistory As String = Path.Combine(Application.StartupPath, "ImportHistory")
     Private ReadOnly mHistoryBefore As String() = If(Directory.Exists(mHistory), Directory.GetFiles(mHistory), Nothing)
 
     Public Sub New()
-        ConnectionString = "Data Source=" & mFile
         Exec("Update pbSystemParam Set ParamValue = '2024-03-05 00:00:00' Where ParamName = 'CR_Period'")
         ' Cards C1, C2, C3 in an order of business 1, D1 in an order of business 3 (200), C9 in no order.
         Exec("Insert Into crPrepayCard(CardNo, CardID, IsUsed, BusiNo) Values(1,'C1',1,1),(2,'C2',1,1),(3,'C3',1,1),(4,'D1',1,3),(9,'C9',0,1)")
@@ -25,8 +23,8 @@ Public Class ImportTests
         Exec("Insert Into crOrderTelCode(OrderNo, EntryNo, TelCode, CardNo, CardID) Values(1,1,'81',1,'C1'),(1,2,'82',2,'C2'),(1,3,'83',3,'C3'),(2,1,'84',4,'D1')")
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
-        File.Delete(mFile)
+    Public Overrides Sub Dispose()
+        MyBase.Dispose()
         File.Delete(mData)
         If mHistoryBefore Is Nothing Then
             If Directory.Exists(mHistory) Then Directory.Delete(mHistory, True)
@@ -35,10 +33,6 @@ Public Class ImportTests
                 File.Delete(f)
             Next
         End If
-    End Sub
-
-    Private Shared Sub Exec(ByVal sql As String)
-        Assert.True(ExecuteCommand(sql), sql)
     End Sub
 
     Private Shared Function Scalar(ByVal sql As String) As Object

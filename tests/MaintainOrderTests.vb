@@ -7,17 +7,7 @@ Imports Maintain
 ''' bill-detail table of each type and the employee lookup of the two dialogs.
 ''' </summary>
 Public Class MaintainOrderTests
-    Implements IDisposable
-
-    Private ReadOnly DbFile As String = Path.Combine(Path.GetTempPath(), "mo_" & Guid.NewGuid().ToString("N") & ".db")
-
-    Public Sub New()
-        ComFun.ModuleCommonFunction.ConnectionString = "Data Source=" & DbFile
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        File.Delete(DbFile)
-    End Sub
+    Inherits TestDatabase
 
     Private Shared Function DataValues(ByVal ucmb As UltraComboEditor) As Integer()
         Return Enumerable.Range(0, ucmb.Items.Count).Select(Function(i) CInt(ucmb.Items(i).DataValue)).ToArray()

@@ -11,14 +11,9 @@ Imports C1.Win.C1FlexGrid
 ''' the ledger of December for C011 and C012.
 ''' </summary>
 Public Class ReportTests
-    Implements IDisposable
-
-    Private ReadOnly mFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "rp" & Guid.NewGuid().ToString("N") & ".db")
-    Private mMessages As New List(Of String)
-    Private WithEvents mTimer As New Timer With {.Interval = 50}
+    Inherits TestDatabase
 
     Public Sub New()
-        ConnectionString = "Data Source=" & mFile
         Exec("Insert Into crPrepayCard(CardNo, CardID, IsUsed, BusiNo, SalesNo, PreparerNo) Values(11,'C011',1,1,1,1),(12,'C012',1,1,1,2),(13,'C013',1,1,4,1)")
         Exec("Insert Into crOrder(OrderNo, OrderID, OrderDate, OrderStatus, BusiNo, SalesNo, DocSalesNo, TelSalesNo) Values" &
              "(101,'ORD101','2026-12-01 08:00:00',2,1,1,2,3),(102,'ORD102','2026-10-10 09:00:00',2,1,1,2,4),(103,'ORD103','2026-11-01 09:00:00',3,1,1,2,3)")
@@ -33,35 +28,14 @@ Public Class ReportTests
              " Supply2, Consume2, EndAmount2, Supply3, Consume3, EndAmount3) Values" &
              "(2026,12,11,1,100,5,50,1.5,148.5,0,2.5,146,0,0,146),(2026,12,12,1,20,3,0,3,17,10,0,27,0,1.2,25.8)")
         Assert.True(User.ModulePublic.SignIn("admin"))
-        mTimer.Start()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        mTimer.Dispose()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            f.Dispose()
-        Next
-        IO.File.Delete(mFile)
-    End Sub
-
-    Private Shared Sub Exec(ByVal sql As String)
-        Assert.True(ExecuteCommand(sql), sql)
-    End Sub
-
-    ''' <summary>A message box fails the test instead of blocking it: its text is kept and the box closed.</summary>
-    Private Sub mTimer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles mTimer.Tick
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-            If Not f.Modal Then Continue For
-            mMessages.Add(String.Join(" ", f.Controls.Cast(Of Control)().Select(Function(c) c.Text)))
-            f.Close()
-        Next
+        CollectMessageBoxes()
     End Sub
 
     ''' <summary>Opens the entry class's list for business 1 as its menu item does and returns it.</summary>
     Private Function Open(Of T As Form)(ByVal Edit As User.PSNote.clsPSNoteEdit) As T
         CallByName(Edit, "BusiNo", CallType.Let, 1)
         Edit.ShowList()
-        Assert.Empty(mMessages)
+        Assert.Empty(Messages)
         Return Application.OpenForms.OfType(Of T)().Single()
     End Function
 
@@ -108,14 +82,14 @@ Public Class ReportTests
         Assert.Equal(vs.Rows.Count - 1, t)
         Sum(4.5, vs, t, "Consume20261201")
         Sum(13.2, vs, t, "TotalSum")
-        Assert.Empty(mMessages)
+        Assert.Empty(Messages)
     End Sub
 
     <Fact>
     Public Sub MonthlySumForSales_RefusesAPeriodOfAnotherBusiness()
         Dim frm As frmMonthlySumForSalesForm = Open(Of frmMonthlySumForSalesForm)(MonthlyReport(2))
         Member(frm, "DoAction", "Refresh")
-        Assert.Single(mMessages)
+        Assert.Single(Messages)
         Assert.Equal(frm.vslst.Rows.Fixed, frm.vslst.Rows.Count)
     End Sub
 
@@ -129,7 +103,7 @@ Public Class ReportTests
         Assert.Equal("C011", vs.GetData(vs.Rows.Fixed, "CardID"))
         Assert.Equal("89999999", vs.GetData(vs.Rows.Fixed, "TelCode"))
         Assert.Equal("张明", vs.GetData(vs.Rows.Fixed, "SalesName"))
-        Assert.Empty(mMessages)
+        Assert.Empty(Messages)
     End Sub
 
     <Theory>
@@ -144,7 +118,7 @@ Public Class ReportTests
         Assert.Equal(CardID, vs.GetData(vs.Rows.Fixed, "CardID"))
         Assert.Equal(TelCode, vs.GetData(vs.Rows.Fixed, "TelCode"))
         Assert.Equal(OrderID, Convert.ToString(vs.GetData(vs.Rows.Fixed, "OrderID")))
-        Assert.Empty(mMessages)
+        Assert.Empty(Messages)
     End Sub
 
     Private Function Schedule() As frmPrepayCardSCEScheduleForm
@@ -164,7 +138,7 @@ Public Class ReportTests
         Assert.Equal(vs.Rows.Count - 1, t)
         Sum(120.0, vs, t, "BeginAmount")
         Sum(171.8, vs, t, "EndAmount3")
-        Assert.Empty(mMessages)
+        Assert.Empty(Messages)
     End Sub
 
     ''' <summary>A right that reaches only the user's own records lists only the cards the user prepared.</summary>
@@ -178,7 +152,7 @@ Public Class ReportTests
         Assert.Equal(2, vs.Rows.Count - vs.Rows.Fixed)
         Sum(146.0, vs, RowOf(vs, "CardID", "C011"), "EndAmount3")
         Sum(146.0, vs, RowOf(vs, "CardID", "合计"), "EndAmount3")
-        Assert.Empty(mMessages)
+        Assert.Empty(Messages)
     End Sub
 
 End Class

@@ -10,13 +10,11 @@ Imports PrepayCard
 ''' and C1002 (order OD2, sales 赵丽) in use in business 1 and their ledger of days 1-14 of March.
 ''' </summary>
 Public Class SupplyTests
-    Implements IDisposable
+    Inherits TestDatabase
 
-    Private ReadOnly mFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "sl" & Guid.NewGuid().ToString("N") & ".db")
     Private ReadOnly mDate As Date = #3/15/2024#
 
     Public Sub New()
-        ConnectionString = "Data Source=" & mFile
         User.ModulePublic.SignIn("admin")
         Dim sCols As String = "", s1 As String = "", s2 As String = ""
         Dim d1 As Double = 200, d2 As Double = 100
@@ -41,13 +39,6 @@ Public Class SupplyTests
                 "(2024, 3, 102, 'C1002', 1, 100, 30" & s2 & ")"}
             Assert.True(ExecuteCommand(sSQL, True), sSQL)
         Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.OfType(Of Form)().ToArray()
-            f.Dispose()
-        Next
-        IO.File.Delete(mFile)
     End Sub
 
     ''' <summary>A control of a form (its Friend WithEvents property).</summary>

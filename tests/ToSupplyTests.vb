@@ -8,12 +8,9 @@ Imports PrepayCard
 ''' own FillList on cards made here, and the top-up dialog opened from the list. Each test runs on a new database.
 ''' </summary>
 Public Class ToSupplyTests
-    Implements IDisposable
-
-    Private ReadOnly DbFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "ts" & Guid.NewGuid().ToString("N") & ".db")
+    Inherits TestDatabase
 
     Public Sub New()
-        ConnectionString = "Data Source=" & DbFile
         ' Ledger date 2024-03-15. Both cards of business 1 spent 14 days this month and the balance of the 14th is
         ' known: PC001 30 a day (month start 30) with 40 left, PC002 100 a day (month start 100) with 20 left; for
         ' 3 days that is 3 * (30 + 30) / 2 - 40 = 50 and 3 * (100 + 100) / 2 - 20 = 280.
@@ -28,13 +25,6 @@ Public Class ToSupplyTests
             Assert.True(ExecuteCommand("Update crDailyExpenditure Set Consume" & d & " = BeginAvgAmount"))
         Next
         Assert.True(User.ModulePublic.SignIn("admin"))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
-            f.Dispose()
-        Next
-        IO.File.Delete(DbFile)
     End Sub
 
     ''' <summary>Opens the entry class's list as the menu does and presses its Refresh tool.</summary>

@@ -10,13 +10,11 @@ Imports PrepayCard
 ''' date) and C1003 (80) in use, C1002 unused.
 ''' </summary>
 Public Class TransferTests
-    Implements IDisposable
+    Inherits TestDatabase
 
-    Private ReadOnly mFile As String = IO.Path.Combine(IO.Path.GetTempPath(), "tr" & Guid.NewGuid().ToString("N") & ".db")
     Private ReadOnly mDate As Date
 
     Public Sub New()
-        ConnectionString = "Data Source=" & mFile
         User.ModulePublic.SignIn("admin")
         mDate = CDate(ReadSystemParam(Enum_SystemParam.CR_Period))
         Dim sDay As String = CStr(mDate.Day)
@@ -28,10 +26,6 @@ Public Class TransferTests
                 "(" & mDate.Year & ", " & mDate.Month & ", 103, 'C1003', 1, 80)"}
             Assert.True(ExecuteCommand(sSQL, True))
         Next
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        IO.File.Delete(mFile)
     End Sub
 
     ''' <summary>A control of the dialog (its Friend WithEvents property).</summary>
