@@ -91,9 +91,9 @@ Partial Public Class frmPrepayCardDCSForm
 
 
     ''' <summary>
-    ''' The begin date is copied on every change, the end date only when its editor is validated.
+    ''' Both dates are copied on every change.
     ''' </summary>
-    Private Sub udtDispDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles udtBeginDate.ValueChanged, udtEndDate.Validated
+    Private Sub udtDispDate_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles udtBeginDate.ValueChanged, udtEndDate.ValueChanged
         If bFormLoading Or mDisp Is Nothing Then Exit Sub
         Select Case CStr(sender.Name)
             Case udtBeginDate.Name

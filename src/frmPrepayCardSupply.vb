@@ -648,14 +648,14 @@ SkipToEnd:
         ' The grid holds one month. It is refilled only when the year or month changes.
         If Supply.SupplyDate.Date.Year = udtSupplyDate.DateTime.Year And _
             Supply.SupplyDate.Date.Month = udtSupplyDate.DateTime.Month Then
-
+            Supply.SupplyDate = udtSupplyDate.DateTime
         Else
+            ' The fill reads the month from Supply.SupplyDate, so the date is set before it starts.
+            Supply.SupplyDate = udtSupplyDate.DateTime
             Dim thFillvslst As New System.Threading.Thread(AddressOf Me.Fillvslst)
 
             thFillvslst.Start()
         End If
-
-        Supply.SupplyDate = udtSupplyDate.DateTime
     End Sub
 
     ''' <summary>

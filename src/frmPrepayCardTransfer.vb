@@ -185,8 +185,8 @@ Public Class frmPrepayCardTransfer
         '通知父窗体刷新
         RaiseEvent RefreshClass(Me, New RefreshClassEventArgs(Transfer))
 
-        ' After an add, the form is reset for the next entry. Business type and handler are
-        ' carried over. Card numbers, amounts and remark are cleared.
+        ' After an add, the form is reset for the next entry. Business type, handler and the
+        ' combine/replace choice are carried over. Card numbers, amounts and remark are cleared.
         If Action = Enum_Action.AddNew Then
             Transfer = New clsPrepayCardTransfer
 
@@ -206,6 +206,7 @@ Public Class frmPrepayCardTransfer
             txtNewPrepayCardNo.Text = ""
             ueNewEndAmount.Value = 0
             txtRemark.Text = ""
+            Transfer.IsCombineToNew = chkNewCombineOld.Checked
             Transfer.HandlerID = txtHandler.Text
             Transfer.HandlerName = lblHandler.Text
             Transfer.HandlerNo = (New Maintain.clsEmployee).GetRecNoFromID(Transfer.HandlerID)

@@ -126,6 +126,11 @@ Public Class DailyReportTests
         Member(frm, "DoAction", "Refresh")
         Sum(6.0, vs, RowOf(vs, "CardID", "C003"), "Consume20261202")
         Sum(43.44, vs, vs.Rows.Count - 1, "TotalSum")
+
+        ' A typed end date counts without the editor being left, as a toolbar click leaves it.
+        CType(Member(frm, "udtEndDate"), Infragistics.Win.UltraWinEditors.UltraDateTimeEditor).DateTime = #12/2/2026#
+        Member(frm, "DoAction", "Refresh")
+        Sum(33.0, vs, vs.Rows.Count - 1, "TotalSum")
         Assert.Empty(Messages)
     End Sub
 

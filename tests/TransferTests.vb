@@ -112,6 +112,25 @@ Public Class TransferTests
     End Sub
 
     <Fact>
+    Public Sub NextTransferInTheDialogKeepsTheCombineChoiceShown()
+        Dim dlg As New frmPrepayCardTransfer
+        dlg.Action = Enum_Action.AddNew
+        CType(Ctl(dlg, "ucmbBusiType"), Infragistics.Win.UltraWinEditors.UltraComboEditor).SelectedIndex = 0
+        CType(Ctl(dlg, "chkNewCombineOld"), CheckBox).Checked = True
+        For Each sCards As String() In {New String() {"C1001", "C1003"}, New String() {"C1003", "C1001"}}
+            Handler(dlg, "btnNewID_Click")
+            CType(Ctl(dlg, "txtPrepayCardNo"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text = sCards(0)
+            Handler(dlg, "btnCalcEndAmount_Click")
+            CType(Ctl(dlg, "txtNewPrepayCardNo"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text = sCards(1)
+            Dim bSaved As Boolean
+            Assert.Null(Alerted(Sub() bSaved = dlg.Save(False)))
+            Assert.True(bSaved)
+        Next
+        Assert.Equal({True, True}, GetDataSet("Select IsCombineToNew From crPrepayCardTransfer Order By TransferNo").Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CBool(r(0))))
+        dlg.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub ValidBeforeSaveRefusesWhatMayNotBeSaved()
         Assert.True(NewTransfer("PT0001").Save(True))
         Assert.Null(Alerted(Sub() Assert.True(NewTransfer("PT0002").ValidBeforeSave())))
