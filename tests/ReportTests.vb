@@ -138,6 +138,8 @@ Public Class ReportTests
         Assert.Equal(vs.Rows.Count - 1, t)
         Sum(120.0, vs, t, "BeginAmount")
         Sum(171.8, vs, t, "EndAmount3")
+        ' A day's three captions: the day over each, 充值 / 消费 / 余额 under it.
+        Assert.Equal({"2日", "2日", "2日", "充值", "消费", "余额"}, {0, 1}.SelectMany(Function(r) {"Supply2", "Consume2", "EndAmount2"}.Select(Function(c) vs.GetData(r, c))).ToArray())
         Assert.Empty(Messages)
     End Sub
 

@@ -208,7 +208,7 @@ Public Class clsReportFormat
 
     ''' <summary>
     ''' Lays the format onto a grid: one named column per displayed column with its caption in the
-    ''' fixed rows, width, format, alignment and visibility; fixed, frozen and merged parts. Cells
+    ''' fixed rows (a line to a row where there are several), width, format, alignment and visibility; fixed, frozen and merged parts. Cells
     ''' already in the grid move with their column (by name), so the rows stay as they are.
     ''' </summary>
     Public Sub SetupFlex(ByVal vs As C1FlexGrid)
@@ -248,8 +248,10 @@ Public Class clsReportFormat
             For i = 1 To cols.Count
                 Dim col As clsColumn = cols.ItemByEntry(i)
                 c = ff.FixedCols + i - 1
+                ' With two or more header rows, a caption's lines go one to a row, the last line repeating.
+                Dim lines As String() = col.Caption.Split(New String() {vbCrLf, vbCr, vbLf}, StringSplitOptions.None)
                 For r = 0 To vs.Rows.Fixed - 1
-                    vs.SetData(r, c, col.Caption)
+                    vs.SetData(r, c, If(vs.Rows.Fixed > 1, lines(Math.Min(r, lines.Length - 1)), col.Caption))
                 Next
                 With vs.Cols(c)
                     .Name = col.ColName
