@@ -2,7 +2,8 @@ Imports ComFun
 Imports ComFun.ModuleCommonFunction
 
 ''' <summary>
-''' 结转台帐日期: shows the current ledger date (system parameter CR_Period) and carries it forward to the next day.
+''' 结转台帐日期: shows the current ledger date (system parameter CR_Period), recalculates that day's consumption from
+''' the ledger's balances and carries the date forward to the next day.
 ''' </summary>
 Public Class frmPrepayCardEndToNextDay
     Inherits System.Windows.Forms.Form
@@ -50,17 +51,29 @@ Public Class frmPrepayCardEndToNextDay
     End Sub
 
     Private Sub btnEndToNextDay_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEndToNextDay.Click
-        Dim dtPeriod As Date = CDate(ReadSystemParam(Enum_SystemParam.CR_Period)).AddDays(1)
+        Dim dtClose As Date = CDate(ReadSystemParam(Enum_SystemParam.CR_Period)).Date
+        Dim dtPeriod As Date = dtClose.AddDays(1)
 
         If Not Confirm("是否将台帐日期结转到" & Format(dtPeriod, "yyyy-MM-dd") & "？") Then Exit Sub
+
+        ' The day's consumption = the balance of the day before (BeginAmount on the 1st) + the day's top-up - the day's
+        ' balance, where both balances are known.
+        Dim sDay As String = CStr(dtClose.Day)
+        Dim sBefore As String = If(dtClose.Day = 1, "BeginAmount", "EndAmount" & (dtClose.Day - 1))
+        Dim cmdConsume As New System.Data.SqlClient.SqlCommand("Update crDailyExpenditure Set Consume" & sDay & " = " & sBefore & _
+            " + IsNull(Supply" & sDay & ", 0) - EndAmount" & sDay & " Where [Year] = @Year And [Month] = @Month And " & _
+            sBefore & " Is Not Null And " & sBefore & " <> @NullAmount And EndAmount" & sDay & " Is Not Null And EndAmount" & sDay & " <> @NullAmount")
+        cmdConsume.Parameters.AddWithValue("@Year", dtClose.Year)
+        cmdConsume.Parameters.AddWithValue("@Month", dtClose.Month)
+        cmdConsume.Parameters.AddWithValue("@NullAmount", clsPrepayCardSupply.NullAmount)
 
         Dim cmd As New System.Data.SqlClient.SqlCommand("Update pbSystemParam Set ParamValue = @ParamValue Where ParamName = @ParamName")
         cmd.Parameters.AddWithValue("@ParamValue", dtPeriod)
         cmd.Parameters.AddWithValue("@ParamName", Enum_SystemParam.CR_Period.ToString())
-        If ExecuteCommand(cmd, True) Then
+        If ExecuteCommand(cmdConsume, True) AndAlso ExecuteCommand(cmd, True) Then
             lblPeriod.Text = Format(dtPeriod, "yyyy-MM-dd")
             Call User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, _
-                "M_PrepayCardSupply", "结转台帐日期", "成功 台帐日期：" & lblPeriod.Text)
+                "M_PrepayCardSupply", "结转台帐日期", "成功 重新计算" & Format(dtClose, "yyyy-MM-dd") & "的消费金额 台帐日期：" & lblPeriod.Text)
         End If
     End Sub
 

@@ -270,8 +270,12 @@ Public Class SupplyTests
         Assert.Equal("2024-03-15", lbl.Text)
         Assert.Contains("2024-03-16", Answered(Sub() Run(frm, "btnEndToNextDay_Click"), DialogResult.No))
         Assert.Equal(mDate, ReadSystemParam(Enum_SystemParam.CR_Period))
+        ' The day closed gets its consumption from the balances: C1001 120 + 20 - 125; C1002's balance is unknown.
+        Exec("Update crDailyExpenditure Set Supply15 = 20, EndAmount15 = 125 Where CardNo = 101",
+             "Update crDailyExpenditure Set Consume15 = 7, EndAmount15 = -100 Where CardNo = 102")
         Answered(Sub() Run(frm, "btnEndToNextDay_Click"), DialogResult.Yes)
         Assert.Equal(mDate.AddDays(1), ReadSystemParam(Enum_SystemParam.CR_Period))
+        Assert.Equal({15D, 7D}, GetDataSet("Select Consume15 From crDailyExpenditure Order By CardNo").Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CDec(r(0))).ToArray())
         Assert.Equal("2024-03-16", lbl.Text)
         frm.Close()
     End Sub
