@@ -103,9 +103,9 @@ Friend Class GridPrintDocument
         Dim y As Single = b.Top
         Dim center As New StringFormat
         center.Alignment = StringAlignment.Center
-        g.DrawString(mFormat.Translate(ps.Title, mPage, mPages), mTitleFont, Brushes.Black, New RectangleF(b.Left, y, b.Width, titleH), center)
+        DrawText(g, mFormat.Translate(ps.Title, mPage, mPages), mTitleFont, New RectangleF(b.Left, y, b.Width, titleH), center)
         y += titleH
-        g.DrawString(mFormat.Translate(ps.Header, mPage, mPages), mTextFont, Brushes.Black, New RectangleF(b.Left, y, b.Width, textH))
+        DrawText(g, mFormat.Translate(ps.Header, mPage, mPages), mTextFont, New RectangleF(b.Left, y, b.Width, textH), New StringFormat)
         y += textH
         For r = 0 To mGrid.Rows.Fixed - 1
             Dim h As Single = HeadRowHeight(r)
@@ -119,8 +119,7 @@ Friend Class GridPrintDocument
             mNextRow += 1
             n += 1
         Loop
-        g.DrawString(mFormat.Translate(ps.Footer, mPage, mPages), mTextFont, Brushes.Black, _
-                     New RectangleF(b.Left, b.Bottom - textH, b.Width, textH), center)
+        DrawText(g, mFormat.Translate(ps.Footer, mPage, mPages), mTextFont, New RectangleF(b.Left, b.Bottom - textH, b.Width, textH), center)
         e.HasMorePages = mNextRow < mRows.Count
     End Sub
 
@@ -138,6 +137,8 @@ Friend Class GridPrintDocument
         Dim m As Margins = ps.Margins
         Dim bounds As New Rectangle(m.Left, m.Top, w - m.Left - m.Right, h - m.Top - m.Bottom)
         Dim pages As New List(Of Bitmap)
+        ' Drawn as a preview draws them (DrawText).
+        PrintController = New PreviewPrintController
         OnBeginPrint(New PrintEventArgs)
         Try
             Do
@@ -179,9 +180,28 @@ Friend Class GridPrintDocument
                 End Select
             End If
             cell.Inflate(-2, -1)
-            g.DrawString(clsReportFormat.CellText(mGrid, r, c), If(head, mHeadFont, mBodyFont), Brushes.Black, cell, sf)
+            DrawText(g, clsReportFormat.CellText(mGrid, r, c), If(head, mHeadFont, mBodyFont), cell, sf)
             x += mWidths(i)
         Next
+    End Sub
+
+    ''' <summary>
+    ''' Draws text into a rectangle of the page, in hundredths of an inch. A printer's graphics under Mono place text in
+    ''' points whatever the page unit, while lines keep hundredths of an inch, clip the text to the rectangle where it
+    ''' doesn't land, and draw a font's screen pixels (96 an inch) as points. So outside a preview the text is drawn in
+    ''' points, where placing and clipping agree, with the font made smaller by 72/96, so that it prints at its size.
+    ''' </summary>
+    Private Sub DrawText(ByVal g As Graphics, ByVal s As String, ByVal f As Font, ByVal rect As RectangleF, ByVal sf As StringFormat)
+        If PrintController.IsPreview Then
+            g.DrawString(s, f, Brushes.Black, rect, sf)
+            Exit Sub
+        End If
+        Dim unit As GraphicsUnit = g.PageUnit
+        g.PageUnit = GraphicsUnit.Point
+        Using pf As New Font(f.FontFamily, f.SizeInPoints * 0.75F, f.Style)
+            g.DrawString(s, pf, Brushes.Black, New RectangleF(rect.X * 0.72F, rect.Y * 0.72F, rect.Width * 0.72F, rect.Height * 0.72F), sf)
+        End Using
+        g.PageUnit = unit
     End Sub
 End Class
 
