@@ -645,13 +645,14 @@ SkipToEnd:
             Exit Sub
         End If
 
-        ' The grid holds one month. It is refilled only when the year or month changes.
-        If Supply.SupplyDate.Date.Year = udtSupplyDate.DateTime.Year And _
-            Supply.SupplyDate.Date.Month = udtSupplyDate.DateTime.Month Then
-            Supply.SupplyDate = udtSupplyDate.DateTime
+        ' The grid holds one month. It is refilled only when the year or month changes. The fill reads the
+        ' month from Supply.SupplyDate, so the date is set before it starts.
+        Dim dtOld As Date = Supply.SupplyDate
+        Supply.SupplyDate = udtSupplyDate.DateTime
+        If dtOld.Date.Year = udtSupplyDate.DateTime.Year And _
+            dtOld.Date.Month = udtSupplyDate.DateTime.Month Then
+
         Else
-            ' The fill reads the month from Supply.SupplyDate, so the date is set before it starts.
-            Supply.SupplyDate = udtSupplyDate.DateTime
             Dim thFillvslst As New System.Threading.Thread(AddressOf Me.Fillvslst)
 
             thFillvslst.Start()

@@ -208,8 +208,9 @@ Public Class clsReportFormat
 
     ''' <summary>
     ''' Lays the format onto a grid: one named column per displayed column with its caption in the
-    ''' fixed rows (a line to a row where there are several), width, format, alignment and visibility; fixed, frozen and merged parts. Cells
-    ''' already in the grid move with their column (by name), so the rows stay as they are.
+    ''' fixed rows (a line to a row where there are several), width, format, alignment and
+    ''' visibility; fixed, frozen and merged parts. Cells already in the grid move with their column
+    ''' (by name), so the rows stay as they are.
     ''' </summary>
     Public Sub SetupFlex(ByVal vs As C1FlexGrid)
         Dim ff As clsFlexFormat = mReport.FlexFormat
