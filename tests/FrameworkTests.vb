@@ -66,10 +66,6 @@ Public Class FrameworkTests
         End Sub
     End Class
 
-    Private Function Scalar(ByVal sql As String) As Object
-        Return GetDataSet(New SqlCommand(sql)).Tables(0).Rows(0)(0)
-    End Function
-
     <Fact>
     Public Sub PropertyBag_ModifiedOnlyOnRealChange()
         Dim n As New EmpNote

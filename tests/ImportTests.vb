@@ -35,10 +35,6 @@ Public Class ImportTests
         End If
     End Sub
 
-    Private Shared Function Scalar(ByVal sql As String) As Object
-        Return GetDataSet(sql).Tables(0).Rows(0)(0)
-    End Function
-
     Private Shared Function Ctl(Of T)(ByVal frm As Form, ByVal Name As String) As T
         Return CType(frm.GetType().GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), T)
     End Function
@@ -124,7 +120,7 @@ Public Class ImportTests
         Using frm As Form = Open(New frmImportPrepayCardEndAmount, 1, "余额")
             Ctl(Of CheckBox)(frm, "chkIsSameAsLastDay").Checked = True
             Click(frm, "btnUpdate", "Yes")
-            Assert.Equal("70,10,7,", String.Join(",", GetDataSet("Select EndAmount5 From crDailyExpenditure Order By CardNo").Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString())))
+            Assert.Equal("70,10,7,", String.Join(",", Column("Select EndAmount5 From crDailyExpenditure Order By CardNo")))
 
             Ctl(Of CheckBox)(frm, "chkIsBlankSamesAsLastDay").Checked = False
             Click(frm, "btnUpdate", "Yes")

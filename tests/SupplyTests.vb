@@ -275,7 +275,7 @@ Public Class SupplyTests
              "Update crDailyExpenditure Set Consume15 = 7, EndAmount15 = -100 Where CardNo = 102")
         Answered(Sub() Run(frm, "btnEndToNextDay_Click"), DialogResult.Yes)
         Assert.Equal(mDate.AddDays(1), ReadSystemParam(Enum_SystemParam.CR_Period))
-        Assert.Equal({15D, 7D}, GetDataSet("Select Consume15 From crDailyExpenditure Order By CardNo").Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CDec(r(0))).ToArray())
+        Assert.Equal({15D, 7D}, Column("Select Consume15 From crDailyExpenditure Order By CardNo").Select(Function(v) CDec(v)).ToArray())
         Assert.Equal("2024-03-16", lbl.Text)
         frm.Close()
     End Sub

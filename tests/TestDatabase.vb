@@ -28,6 +28,16 @@ Public MustInherit Class TestDatabase
         Next
     End Sub
 
+    ''' <summary>The first column of a query's rows.</summary>
+    Protected Shared Function Column(ByVal Sql As String) As Object()
+        Return ComFun.ModuleCommonFunction.GetDataSet(Sql).Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) r(0)).ToArray()
+    End Function
+
+    ''' <summary>The first value of a query.</summary>
+    Protected Shared Function Scalar(ByVal Sql As String) As Object
+        Return Column(Sql)(0)
+    End Function
+
     Protected Sub CollectMessageBoxes()
         mTimer.Start()
     End Sub

@@ -126,7 +126,7 @@ Public Class TransferTests
             Assert.Null(Alerted(Sub() bSaved = dlg.Save(False)))
             Assert.True(bSaved)
         Next
-        Assert.Equal({True, True}, GetDataSet("Select IsCombineToNew From crPrepayCardTransfer Order By TransferNo").Tables(0).Rows.Cast(Of DataRow)().Select(Function(r) CBool(r(0))))
+        Assert.Equal({True, True}, Column("Select IsCombineToNew From crPrepayCardTransfer Order By TransferNo").Select(Function(v) CBool(v)))
         dlg.Dispose()
     End Sub
 
