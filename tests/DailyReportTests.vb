@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports ComFun.ModuleCommonFunction
 Imports C1.Win.C1FlexGrid
 
@@ -39,30 +38,10 @@ Public Class DailyReportTests
         Return Application.OpenForms.OfType(Of T)().Single()
     End Function
 
-    Private Shared Function Member(ByVal frm As Form, ByVal Name As String, ParamArray Args() As Object) As Object
-        Dim t As Type = frm.GetType()
-        Dim m As MethodInfo = t.GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        If m IsNot Nothing Then Return m.Invoke(frm, Args)
-        Dim p As PropertyInfo = t.GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        If p IsNot Nothing Then Return p.GetValue(frm)
-        Return t.GetField(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)
-    End Function
-
-    ''' <summary>The row whose column Key holds Value.</summary>
-    Private Shared Function RowOf(ByVal vs As C1FlexGrid, ByVal Key As String, ByVal Value As String) As Integer
-        Dim r As Integer = Enumerable.Range(vs.Rows.Fixed, vs.Rows.Count - vs.Rows.Fixed).FirstOrDefault(Function(i) Convert.ToString(vs.GetData(i, Key)) = Value)
-        Assert.True(r > 0, Key & " " & Value)
-        Return r
-    End Function
-
-    Private Shared Sub Sum(ByVal Expected As Double, ByVal vs As C1FlexGrid, ByVal Row As Integer, ByVal Col As String)
-        Assert.Equal(Expected, CDbl(vs.GetData(Row, Col)), 2)
-    End Sub
-
     <Fact>
     Public Sub DailySumForOrder_SumsBillsPerOrderAndDay_WithSubtotalPerRoleAndTotal_AndPhoneDrillDown()
         Dim frm As frmDailySumForOrderForm = Open(Of frmDailySumForOrderForm)(New clsDailySumForOrderReport, 1)
-        Member(frm, "DoAction", "Refresh")
+        Run(frm, "DoAction", "Refresh")
         Dim vs As C1FlexGrid = frm.vslst
         ' Two bills of O001 end on 12-01 (one at 23:30); the unregistered phone and business 2 stay out.
         Dim r As Integer = RowOf(vs, "OrderID", "O001")
@@ -78,8 +57,8 @@ Public Class DailyReportTests
         Sum(30.44, vs, t, "TotalSum")
 
         vs.Row = r
-        Member(frm, "vslst_DoubleClick", vs, EventArgs.Empty)
-        Assert.Equal(1, CType(Member(frm, "TabControl1"), TabControl).SelectedIndex)
+        Run(frm, "vslst_DoubleClick", vs, EventArgs.Empty)
+        Assert.Equal(1, CType(Ctl(frm, "TabControl1"), TabControl).SelectedIndex)
         Dim vsTel As C1FlexGrid = frm.vsTelCode
         Assert.Equal(2, vsTel.Rows.Count - vsTel.Rows.Fixed)
         Sum(1.0, vsTel, RowOf(vsTel, "TelCode", "81000001"), "Consume20261202")
@@ -90,8 +69,8 @@ Public Class DailyReportTests
     <Fact>
     Public Sub DailySumForOrder_FromSCE_SumsTheLedgerPerOrderAndDay()
         Dim frm As frmDailySumForOrderForm = Open(Of frmDailySumForOrderForm)(New clsDailySumForOrderReport, 1)
-        CType(Member(frm, "chkIsFromSCE"), CheckBox).Checked = True
-        Member(frm, "DoAction", "Refresh")
+        CType(Ctl(frm, "chkIsFromSCE"), CheckBox).Checked = True
+        Run(frm, "DoAction", "Refresh")
         Dim vs As C1FlexGrid = frm.vslst
         Sum(11.5, vs, RowOf(vs, "OrderID", "O001"), "Consume20261201")
         Sum(19.99, vs, RowOf(vs, "OrderID", "O002"), "TotalSum")
@@ -102,7 +81,7 @@ Public Class DailyReportTests
     <Fact>
     Public Sub PrepayCardDCS_SumsBillsPerCardAndDay_AndDrillsDownToOrdersAndPhones()
         Dim frm As frmPrepayCardDCSForm = Open(Of frmPrepayCardDCSForm)(New clsPrepayCardDCSReport, 1)
-        Member(frm, "DoAction", "Refresh")
+        Run(frm, "DoAction", "Refresh")
         Dim vs As C1FlexGrid = frm.vslst
         ' Per card every bill counts, the unregistered phone too.
         Dim r As Integer = RowOf(vs, "CardID", "C001")
@@ -112,24 +91,24 @@ Public Class DailyReportTests
         Sum(37.44, vs, vs.Rows.Count - 1, "TotalSum")
 
         vs.Row = r
-        Member(frm, "vslst_DoubleClick", vs, EventArgs.Empty)
+        Run(frm, "vslst_DoubleClick", vs, EventArgs.Empty)
         Dim vsOrder As C1FlexGrid = frm.vsOrder
         Assert.Equal(1, vsOrder.Rows.Count - vsOrder.Rows.Fixed)
         Sum(8.45, vsOrder, RowOf(vsOrder, "OrderID", "O001"), "TotalSum")
         vsOrder.Row = vsOrder.Rows.Fixed
-        Member(frm, "vsOrder_DoubleClick", vsOrder, EventArgs.Empty)
-        Assert.Equal(2, CType(Member(frm, "TabControl1"), TabControl).SelectedIndex)
+        Run(frm, "vsOrder_DoubleClick", vsOrder, EventArgs.Empty)
+        Assert.Equal(2, CType(Ctl(frm, "TabControl1"), TabControl).SelectedIndex)
         Sum(0.45, frm.vsTelCode, RowOf(frm.vsTelCode, "TelCode", "81000002"), "Consume20261203")
 
         ' (全部) takes every business type: C003 of business 2 comes in.
-        CType(Member(frm, "ucmbBusiType"), Infragistics.Win.UltraWinEditors.UltraComboEditor).SelectedIndex = 0
-        Member(frm, "DoAction", "Refresh")
+        CType(Ctl(frm, "ucmbBusiType"), Infragistics.Win.UltraWinEditors.UltraComboEditor).SelectedIndex = 0
+        Run(frm, "DoAction", "Refresh")
         Sum(6.0, vs, RowOf(vs, "CardID", "C003"), "Consume20261202")
         Sum(43.44, vs, vs.Rows.Count - 1, "TotalSum")
 
         ' A typed end date counts without the editor being left, as a toolbar click leaves it.
-        CType(Member(frm, "udtEndDate"), Infragistics.Win.UltraWinEditors.UltraDateTimeEditor).DateTime = #12/2/2026#
-        Member(frm, "DoAction", "Refresh")
+        CType(Ctl(frm, "udtEndDate"), Infragistics.Win.UltraWinEditors.UltraDateTimeEditor).DateTime = #12/2/2026#
+        Run(frm, "DoAction", "Refresh")
         Sum(33.0, vs, vs.Rows.Count - 1, "TotalSum")
         Assert.Empty(Messages)
     End Sub
@@ -137,15 +116,15 @@ Public Class DailyReportTests
     <Fact>
     Public Sub PrepayCardDCS_FindAfterTheLastCell_StartsAgainAtTheFirstColumn()
         Dim frm As frmPrepayCardDCSForm = Open(Of frmPrepayCardDCSForm)(New clsPrepayCardDCSReport, 1)
-        Member(frm, "DoAction", "Refresh")
-        Dim find As ReportSetup.clsFindString = CType(Member(frm, "ReportFormat"), ReportSetup.clsReportFormat).FindString
+        Run(frm, "DoAction", "Refresh")
+        Dim find As ReportSetup.clsFindString = CType(Ctl(frm, "ReportFormat"), ReportSetup.clsReportFormat).FindString
         find.FindFrom = ReportSetup.Enum_FindFrom.FromCurrent
         find.FindString = "10.44"
-        Member(frm, "DoFind")
+        Run(frm, "DoFind")
         Assert.Equal(frm.vslst.Rows.Count - 1, frm.vslst.Row)
         Assert.Equal(frm.vslst.Cols.Count - 1, frm.vslst.Col)
         find.FindString = "C00"
-        Member(frm, "DoFind")
+        Run(frm, "DoFind")
         Assert.Equal(New Integer() {1, 0}, New Integer() {frm.vslst.Row, frm.vslst.Col})
     End Sub
 

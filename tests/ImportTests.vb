@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Reflection
 Imports ComFun.ModuleCommonFunction
 Imports Infragistics.Win.UltraWinEditors
 
@@ -35,8 +34,8 @@ Public Class ImportTests
         End If
     End Sub
 
-    Private Shared Function Ctl(Of T)(ByVal frm As Form, ByVal Name As String) As T
-        Return CType(frm.GetType().GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), T)
+    Private Shared Overloads Function Ctl(Of T)(ByVal frm As Form, ByVal Name As String) As T
+        Return CType(Ctl(frm, Name), T)
     End Function
 
     ''' <summary>Clicks the form's button while answering each message box it raises with the given buttons.</summary>

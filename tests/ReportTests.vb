@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports ComFun.ModuleCommonFunction
 Imports C1.Win.C1FlexGrid
 
@@ -39,26 +38,6 @@ Public Class ReportTests
         Return Application.OpenForms.OfType(Of T)().Single()
     End Function
 
-    Private Shared Function Member(ByVal frm As Form, ByVal Name As String, ParamArray Args() As Object) As Object
-        Dim t As Type = frm.GetType()
-        Dim m As MethodInfo = t.GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic)
-        If m IsNot Nothing Then Return m.Invoke(frm, Args)
-        Dim p As PropertyInfo = t.GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic)
-        If p IsNot Nothing Then Return p.GetValue(frm)
-        Return t.GetField(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)
-    End Function
-
-    ''' <summary>The row whose column Key holds Value.</summary>
-    Private Shared Function RowOf(ByVal vs As C1FlexGrid, ByVal Key As String, ByVal Value As String) As Integer
-        Dim r As Integer = Enumerable.Range(vs.Rows.Fixed, vs.Rows.Count - vs.Rows.Fixed).FirstOrDefault(Function(i) Convert.ToString(vs.GetData(i, Key)) = Value)
-        Assert.True(r > 0, Key & " " & Value)
-        Return r
-    End Function
-
-    Private Shared Sub Sum(ByVal Expected As Double, ByVal vs As C1FlexGrid, ByVal Row As Integer, ByVal Col As String)
-        Assert.Equal(Expected, CDbl(vs.GetData(Row, Col)), 2)
-    End Sub
-
     Private Function MonthlyReport(ByVal PeriodBusiNo As Integer) As clsMonthlySumForSalesReport
         Dim edit As New clsMonthlySumForSalesReport
         edit.PeriodNo = CInt(GetDataSet("Select PeriodNo From pbBusiPeriod Where BusiNo = " & PeriodBusiNo & " And BeginDate = '2026-12-01 00:00:00'").Tables(0).Rows(0)(0))
@@ -70,7 +49,7 @@ Public Class ReportTests
     <Fact>
     Public Sub MonthlySumForSales_SplitsEachTelSalesDayIntoNewAndOldBusinessAtThePeriodBegin_WithTotal()
         Dim frm As frmMonthlySumForSalesForm = Open(Of frmMonthlySumForSalesForm)(MonthlyReport(1))
-        Member(frm, "DoAction", "Refresh")
+        Run(frm, "DoAction", "Refresh")
         Dim vs As C1FlexGrid = frm.vslst
         ' 王强 has order 101 of the period and the cancelled 103 from before it; 赵丽 has 102.
         Dim r As Integer = RowOf(vs, "SalesID", "E003")
@@ -88,7 +67,7 @@ Public Class ReportTests
     <Fact>
     Public Sub MonthlySumForSales_RefusesAPeriodOfAnotherBusiness()
         Dim frm As frmMonthlySumForSalesForm = Open(Of frmMonthlySumForSalesForm)(MonthlyReport(2))
-        Member(frm, "DoAction", "Refresh")
+        Run(frm, "DoAction", "Refresh")
         Assert.Single(Messages)
         Assert.Equal(frm.vslst.Rows.Fixed, frm.vslst.Rows.Count)
     End Sub
@@ -97,7 +76,7 @@ Public Class ReportTests
     <Fact>
     Public Sub IllegalConsume_FirstRefresh_ListsCallersNotRegistered()
         Dim frm As frmPrepayCardIllegalConsumeForm = Open(Of frmPrepayCardIllegalConsumeForm)(New clsPrepayCardIllegalConsume)
-        Member(frm, "DoAction", "Refresh")
+        Run(frm, "DoAction", "Refresh")
         Dim vs As C1FlexGrid = frm.vslst
         Assert.Equal(1, vs.Rows.Count - vs.Rows.Fixed)
         Assert.Equal("C011", vs.GetData(vs.Rows.Fixed, "CardID"))
@@ -111,8 +90,8 @@ Public Class ReportTests
     <InlineData(ComFun.ModuleEnum.Enum_IllegalType.OrderHasBeenCanceled, "C013", "81000003", "ORD103")>
     Public Sub IllegalConsume_ListsTheCallsOfTheChosenType(ByVal IllegalType As ComFun.ModuleEnum.Enum_IllegalType, ByVal CardID As String, ByVal TelCode As String, ByVal OrderID As String)
         Dim frm As frmPrepayCardIllegalConsumeForm = Open(Of frmPrepayCardIllegalConsumeForm)(New clsPrepayCardIllegalConsume)
-        CType(Member(frm, "optIllegalType"), Infragistics.Win.UltraWinEditors.UltraOptionSet).Value = IllegalType
-        Member(frm, "DoAction", "Refresh")
+        CType(Ctl(frm, "optIllegalType"), Infragistics.Win.UltraWinEditors.UltraOptionSet).Value = IllegalType
+        Run(frm, "DoAction", "Refresh")
         Dim vs As C1FlexGrid = frm.vslst
         Assert.Equal(1, vs.Rows.Count - vs.Rows.Fixed)
         Assert.Equal(CardID, vs.GetData(vs.Rows.Fixed, "CardID"))
@@ -131,7 +110,7 @@ Public Class ReportTests
     <Fact>
     Public Sub SCESchedule_ListsEachCardsDaysOfTheMonth_WithTotal()
         Dim frm As frmPrepayCardSCEScheduleForm = Schedule()
-        Member(frm, "DoAction", "Refresh")
+        Run(frm, "DoAction", "Refresh")
         Dim vs As C1FlexGrid = frm.vslst
         Sum(146.0, vs, RowOf(vs, "CardID", "C011"), "EndAmount2")
         Dim t As Integer = RowOf(vs, "CardID", "合计")
@@ -149,7 +128,7 @@ Public Class ReportTests
         Exec("Update pbUserRight Set RightApply = 1 Where FunctionName = 'M_PrepayCardSCESchedule'")
         Assert.True(User.ModulePublic.SignIn("admin"))
         Dim frm As frmPrepayCardSCEScheduleForm = Schedule()
-        Member(frm, "DoAction", "Refresh")
+        Run(frm, "DoAction", "Refresh")
         Dim vs As C1FlexGrid = frm.vslst
         Assert.Equal(2, vs.Rows.Count - vs.Rows.Fixed)
         Sum(146.0, vs, RowOf(vs, "CardID", "C011"), "EndAmount3")

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports ComFun
 Imports ComFun.ModuleCommonFunction
 Imports PrepayCard
@@ -40,34 +39,6 @@ Public Class SupplyTests
             Assert.True(ExecuteCommand(sSQL, True), sSQL)
         Next
     End Sub
-
-    ''' <summary>A control of a form (its Friend WithEvents property).</summary>
-    Private Shared Function Ctl(ByVal frm As Object, ByVal Name As String) As Object
-        Return frm.GetType().GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(frm, Nothing)
-    End Function
-
-    ''' <summary>Runs a private member of a form, e.g. a Handles handler as the click on its control does.</summary>
-    Private Shared Function Run(ByVal frm As Object, ByVal Name As String, ByVal ParamArray Args() As Object) As Object
-        If Args.Length = 0 Then Args = New Object() {Nothing, EventArgs.Empty}
-        Return frm.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, Args)
-    End Function
-
-    ''' <summary>Runs Act, answering the message box it shows; returns the message, Nothing when it shows none.</summary>
-    Private Shared Function Answered(ByVal Act As Action, Optional ByVal Answer As DialogResult = DialogResult.OK) As String
-        Dim sText As String = Nothing
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               ' Mono's message box is a form that keeps its message in msgbox_text.
-                               Dim f As Form = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm")
-                               If f Is Nothing Then Exit Sub
-                               sText = CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
-                               f.DialogResult = Answer
-                           End Sub
-        t.Start()
-        Act()
-        t.Dispose()
-        Return sText
-    End Function
 
     ''' <summary>Runs Act on the dialog and waits for the month grid it fills on a worker thread to be done.</summary>
     Private Shared Sub Filled(ByVal dlg As frmPrepayCardSupply, ByVal Act As Action)

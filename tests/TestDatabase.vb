@@ -1,7 +1,11 @@
+Imports System.Reflection
+Imports C1.Win.C1FlexGrid
+
 ''' <summary>
 ''' What every test class stands on: a new database file made from database/schema.sql for each test, deleted with
 ''' the forms the test left open; and, where a class asks for it, message boxes closed and their texts kept, so that
-''' one fails a test instead of blocking it.
+''' one fails a test instead of blocking it. And the reach into a form that tests share: its controls and handlers, a
+''' grid's rows, a message box answered.
 ''' </summary>
 Public MustInherit Class TestDatabase
     Implements IDisposable
@@ -36,6 +40,49 @@ Public MustInherit Class TestDatabase
     ''' <summary>The first value of a query.</summary>
     Protected Shared Function Scalar(ByVal Sql As String) As Object
         Return Column(Sql)(0)
+    End Function
+
+    ''' <summary>A control of a form, public or not: a property (the Designer's Friend WithEvents), else a field.</summary>
+    Protected Shared Function Ctl(ByVal frm As Object, ByVal Name As String) As Object
+        Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+        Dim p As PropertyInfo = frm.GetType().GetProperty(Name, Flags)
+        If p IsNot Nothing Then Return p.GetValue(frm, Nothing)
+        Return frm.GetType().GetField(Name, Flags).GetValue(frm)
+    End Function
+
+    ''' <summary>Runs a method of a form, public or not; a Handles handler given no arguments runs as the click on its control does.</summary>
+    Protected Shared Function Run(ByVal frm As Object, ByVal Name As String, ByVal ParamArray Args() As Object) As Object
+        Dim m As MethodInfo = frm.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        If Args.Length = 0 AndAlso m.GetParameters().Length = 2 Then Args = New Object() {Nothing, EventArgs.Empty}
+        Return m.Invoke(frm, Args)
+    End Function
+
+    ''' <summary>The row of a grid whose column Key holds Value.</summary>
+    Protected Shared Function RowOf(ByVal vs As C1FlexGrid, ByVal Key As String, ByVal Value As String) As Integer
+        Dim r As Integer = Enumerable.Range(vs.Rows.Fixed, vs.Rows.Count - vs.Rows.Fixed).FirstOrDefault(Function(i) Convert.ToString(vs.GetData(i, Key)) = Value)
+        Assert.True(r > 0, Key & " " & Value)
+        Return r
+    End Function
+
+    Protected Shared Sub Sum(ByVal Expected As Double, ByVal vs As C1FlexGrid, ByVal Row As Integer, ByVal Col As String)
+        Assert.Equal(Expected, CDbl(vs.GetData(Row, Col)), 2)
+    End Sub
+
+    ''' <summary>Runs Act, answering the message box it shows; returns the message, Nothing when it shows none.</summary>
+    Protected Shared Function Answered(ByVal Act As Action, Optional ByVal Answer As DialogResult = DialogResult.OK) As String
+        Dim sText As String = Nothing
+        Dim t As New Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               ' Mono's message box is a form that keeps its message in msgbox_text.
+                               Dim f As Form = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm")
+                               If f Is Nothing Then Exit Sub
+                               sText = CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
+                               f.DialogResult = Answer
+                           End Sub
+        t.Start()
+        Act()
+        t.Dispose()
+        Return sText
     End Function
 
     Protected Sub CollectMessageBoxes()

@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports ComFun
 Imports ComFun.ModuleCommonFunction
 Imports PrepayCard
@@ -32,17 +31,8 @@ Public Class ToSupplyTests
         Edit.ShowList()
         Dim frm As T = Application.OpenForms.OfType(Of T).Single()
         If SetCriteria IsNot Nothing Then SetCriteria(frm)
-        DoAction(frm, "Refresh")
+        Run(frm, "DoAction", "Refresh")
         Return CType(frm, User.PSNote.IPSRecordListForm).ListControl
-    End Function
-
-    Private Shared Sub DoAction(ByVal frm As Object, ByVal Action As String)
-        frm.GetType().GetMethod("DoAction", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {Action})
-    End Sub
-
-    ''' <summary>A control of a form (the Designer's Friend WithEvents fields).</summary>
-    Private Shared Function Ctl(ByVal frm As Object, ByVal Name As String) As Object
-        Return frm.GetType().GetProperty(Name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(frm)
     End Function
 
     ''' <summary>Card ID, amount to supply and the named card columns of every row, the totals row last.</summary>
@@ -92,15 +82,15 @@ Public Class ToSupplyTests
                                t.Stop()
                                Dim Look = Sub() seen.Add(Ctl(dlg, "txtPrepayCardNo").Text & " " & Format(Ctl(dlg, "ueToSupplyAmount").Value, "0.00"))
                                Look()
-                               CType(GetType(frmPrepayCardSupply).GetField("MoveToRecordEvent", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), MoveToRecordEventHandler).Invoke(dlg, New MoveToRecordEventArgs(Enum_MoveButton.Next, 0, ""))
+                               CType(Ctl(dlg, "MoveToRecordEvent"), MoveToRecordEventHandler).Invoke(dlg, New MoveToRecordEventArgs(Enum_MoveButton.Next, 0, ""))
                                Look()
                                ' Close without the save question.
-                               CType(GetType(frmPrepayCardSupply).GetField("Supply", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(dlg), User.PSNote.clsPSNote).WholeModified = False
+                               CType(Ctl(dlg, "Supply"), User.PSNote.clsPSNote).WholeModified = False
                                dlg.Close()
                            End Sub
         vs.Row = vs.Rows.Fixed
         t.Start()
-        DoAction(Application.OpenForms.OfType(Of frmPrepayCardToSupplyListForm2).Single(), "AddNew")
+        Run(Application.OpenForms.OfType(Of frmPrepayCardToSupplyListForm2).Single(), "DoAction", "AddNew")
         t.Dispose()
         Assert.Equal({"PC001 50.00", "PC002 280.00"}, seen)
     End Sub

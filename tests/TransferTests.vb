@@ -1,4 +1,3 @@
-Imports System.Reflection
 Imports ComFun
 Imports ComFun.ModuleCommonFunction
 Imports PrepayCard
@@ -28,38 +27,11 @@ Public Class TransferTests
         Next
     End Sub
 
-    ''' <summary>A control of the dialog (its Friend WithEvents property).</summary>
-    Private Shared Function Ctl(ByVal frm As Object, ByVal Name As String) As Object
-        Return frm.GetType().GetProperty(Name, BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm, Nothing)
-    End Function
-
-    ''' <summary>Runs a Handles handler of the dialog, as the click on its control does.</summary>
-    Private Shared Sub Handler(ByVal frm As Object, ByVal Name As String)
-        frm.GetType().GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, New Object() {Nothing, EventArgs.Empty})
-    End Sub
-
     ''' <summary>The balance of a card on the ledger date, as the dialog reads it.</summary>
     Private Function Balance(ByVal CardNo As Integer) As Double
         Dim oSupply As New clsPrepayCardSupply
         oSupply.CardNo = CardNo
         Return oSupply.GetEndAmount(mDate)
-    End Function
-
-    ''' <summary>Runs Act and closes the message box it shows; returns the message, Nothing when it shows none.</summary>
-    Private Shared Function Alerted(ByVal Act As Action) As String
-        Dim sText As String = Nothing
-        Dim t As New Timer With {.Interval = 50}
-        AddHandler t.Tick, Sub()
-                               ' Mono's message box is a form that keeps its message in msgbox_text.
-                               Dim f As Form = Application.OpenForms.OfType(Of Form)().FirstOrDefault(Function(x) x.GetType().Name = "MessageBoxForm")
-                               If f Is Nothing Then Exit Sub
-                               sText = CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f))
-                               f.Close()
-                           End Sub
-        t.Start()
-        Act()
-        t.Dispose()
-        Return sText
     End Function
 
     ''' <summary>A transfer of C1001 to the unused card C1002 on the ledger date, which may be saved.</summary>
@@ -88,7 +60,7 @@ Public Class TransferTests
         dlg.Action = Enum_Action.AddNew
         CType(Ctl(dlg, "ucmbBusiType"), Infragistics.Win.UltraWinEditors.UltraComboEditor).SelectedIndex = 0
         CType(Ctl(dlg, "txtPrepayCardNo"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text = "C1001"
-        Handler(dlg, "btnCalcEndAmount_Click")
+        Run(dlg, "btnCalcEndAmount_Click")
         CType(Ctl(dlg, "txtNewPrepayCardNo"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text = "C1002"
         Assert.True(dlg.Save(False))
 
@@ -101,7 +73,7 @@ Public Class TransferTests
         ' 执行转卡 on the saved transfer moves the balance to the new card.
         dlg.Action = Enum_Action.Modify
         dlg.Display(oSaved.RecNo)
-        Handler(dlg, "btnTransfer_Click")
+        Run(dlg, "btnTransfer_Click")
         Assert.Equal("成功", CType(Ctl(dlg, "lblTransferStatus"), Label).Text)
         Assert.Equal(0, Balance(101))
         Assert.Equal(150.5, Balance(102))
@@ -118,12 +90,12 @@ Public Class TransferTests
         CType(Ctl(dlg, "ucmbBusiType"), Infragistics.Win.UltraWinEditors.UltraComboEditor).SelectedIndex = 0
         CType(Ctl(dlg, "chkNewCombineOld"), CheckBox).Checked = True
         For Each sCards As String() In {New String() {"C1001", "C1003"}, New String() {"C1003", "C1001"}}
-            Handler(dlg, "btnNewID_Click")
+            Run(dlg, "btnNewID_Click")
             CType(Ctl(dlg, "txtPrepayCardNo"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text = sCards(0)
-            Handler(dlg, "btnCalcEndAmount_Click")
+            Run(dlg, "btnCalcEndAmount_Click")
             CType(Ctl(dlg, "txtNewPrepayCardNo"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text = sCards(1)
             Dim bSaved As Boolean
-            Assert.Null(Alerted(Sub() bSaved = dlg.Save(False)))
+            Assert.Null(Answered(Sub() bSaved = dlg.Save(False)))
             Assert.True(bSaved)
         Next
         Assert.Equal({True, True}, Column("Select IsCombineToNew From crPrepayCardTransfer Order By TransferNo").Select(Function(v) CBool(v)))
@@ -133,7 +105,7 @@ Public Class TransferTests
     <Fact>
     Public Sub ValidBeforeSaveRefusesWhatMayNotBeSaved()
         Assert.True(NewTransfer("PT0001").Save(True))
-        Assert.Null(Alerted(Sub() Assert.True(NewTransfer("PT0002").ValidBeforeSave())))
+        Assert.Null(Answered(Sub() Assert.True(NewTransfer("PT0002").ValidBeforeSave())))
 
         Dim cases As New Dictionary(Of String, Action(Of clsPrepayCardTransfer)) From {
             {"请输入记录单代码。", Sub(o) o.TransferID = ""},
@@ -147,13 +119,13 @@ Public Class TransferTests
             Dim oTransfer As clsPrepayCardTransfer = NewTransfer("PT0002")
             c.Value.Invoke(oTransfer)
             Dim bSaved As Boolean = True
-            Assert.StartsWith(c.Key, Alerted(Sub() bSaved = oTransfer.Save(True)))
+            Assert.StartsWith(c.Key, Answered(Sub() bSaved = oTransfer.Save(True)))
             Assert.False(bSaved)
         Next
 
         ' A replacing card may have no row in the ledger yet, not even of another business.
         Assert.True(ExecuteCommand("Insert Into crDailyExpenditure([Year], [Month], CardNo, PrepayCardNo, BusiNo) Values(2024, 1, 102, 'C1002', 2)"))
-        Assert.StartsWith("在预付费卡充值、消费、余额一览表中存在编号为：C1002", Alerted(Sub() Assert.False(NewTransfer("PT0002").ValidBeforeSave())))
+        Assert.StartsWith("在预付费卡充值、消费、余额一览表中存在编号为：C1002", Answered(Sub() Assert.False(NewTransfer("PT0002").ValidBeforeSave())))
         Assert.Equal(1, GetDataSet("Select TransferNo From crPrepayCardTransfer").Tables(0).Rows.Count)
     End Sub
 
@@ -170,10 +142,10 @@ Public Class TransferTests
 
         Dim edit As New clsPrepayCardTransferEdit
         Dim bDeleted As Boolean = True
-        Assert.Equal("该记录已经被成功转卡不能被删除。", Alerted(Sub() bDeleted = edit.Delete(oDone.TransferNo)))
+        Assert.Equal("该记录已经被成功转卡不能被删除。", Answered(Sub() bDeleted = edit.Delete(oDone.TransferNo)))
         Assert.False(bDeleted)
         Assert.Equal("PT0001", oDone.GetRecIDFromNo(oDone.TransferNo))
-        Assert.Null(Alerted(Sub() Assert.True(edit.Delete(oOpen.TransferNo))))
+        Assert.Null(Answered(Sub() Assert.True(edit.Delete(oOpen.TransferNo))))
         Assert.Equal("", oOpen.GetRecIDFromNo(oOpen.TransferNo))
     End Sub
 
