@@ -101,7 +101,16 @@ Partial Public Class frmDailySumForOrderForm
             SQLstring = SQLstring & " And (" & ReportFormat.FilterString & ")"
         End If
         If Not IsEmptyStr(ReportFormat.SortString) Then
-            SQLstring = SQLstring & " Order By " & ReportFormat.SortString
+            SQLstring = SQLstring & " Order By "
+            Select Case mDisp.SalesType
+                Case Enum_SalesType.TelSales
+                    SQLstring = SQLstring & "IsNull(TelSalesName,''),"
+                Case Enum_SalesType.DocSales
+                    SQLstring = SQLstring & "IsNull(DocSalesName,''),"
+                Case Enum_SalesType.Sales
+                    SQLstring = SQLstring & "IsNull(SalesName,''),"
+            End Select
+            SQLstring = SQLstring & ReportFormat.SortString
         Else
             Select Case mDisp.SalesType
                 Case Enum_SalesType.TelSales
@@ -200,7 +209,7 @@ Partial Public Class frmDailySumForOrderForm
                         Dim hPos As Integer = IIf(hDRCount = ds.Tables(0).Rows.Count - 1, hDRCount, hDRCount + 1)
                         firstStr = vDBNull(ds.Tables(0).Rows(hPos)(secondStr), hDTList(secondStr).DataType)
                         If firstStr <> .GetData(vRow, secondStr) Or hDRCount = ds.Tables(0).Rows.Count - 1 Then
-                            hDRList = ds.Tables(1).Select(secondStr & "= '" & .GetData(vRow, secondStr) & "'")
+                            hDRList = ds.Tables(1).Select(secondStr & "= '" & Replace(Convert.ToString(.GetData(vRow, secondStr)), "'", "''") & "'")
 
                             .Rows.Count = .Rows.Count + 1
                             vRow = .Rows.Count - 1

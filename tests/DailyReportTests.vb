@@ -63,6 +63,13 @@ Public Class DailyReportTests
         Assert.Equal(2, vsTel.Rows.Count - vsTel.Rows.Fixed)
         Sum(1.0, vsTel, RowOf(vsTel, "TelCode", "81000001"), "Consume20261202")
         Sum(3.45, vsTel, RowOf(vsTel, "TelCode", "81000002"), "TotalSum")
+
+        ' A name with an apostrophe still gets its subtotal.
+        Exec("Update pbEmployee Set EmpName = 'Tom''s' Where EmpNo = 1")
+        Run(frm, "DoAction", "Refresh")
+        r = RowOf(vs, "OrderID", "O001")
+        Assert.Equal("Tom's", vs.GetData(r + 2, "TelSalesName"))
+        Sum(28.44, vs, r + 2, "TotalSum")
         Assert.Empty(Messages)
     End Sub
 
