@@ -232,6 +232,7 @@ Public Class frmImportPrepayCardEndAmount200
 		fs.Write(bytes, 0, bytes.Length)
 		fs.Close()
 		vsEnd.LoadGrid(tempFile, FileFormatEnum.TextTab, FileFlags.None)
+		vsEnd.Cols.Count = 5
 		FillvsEndEntryNo()
 	End Sub
 
