@@ -582,6 +582,7 @@ Public Class frmPrepayCardSCEScheduleForm
 		SetStatusText("填写数据...")
 
 		Dim bRet As Boolean
+		Dim nTotalRows As Integer = 0
 		Try
 			vslst = Me.vslst
 			vslst.Redraw = False
@@ -603,6 +604,7 @@ Public Class frmPrepayCardSCEScheduleForm
 
 			vslst.Rows.Count += 1
 			idx = vslst.Rows.Count - 1
+			nTotalRows = 1
 			vslst.SetData(idx, "CardID", "合计")
 			row = ds.Tables(1).Rows(0)
 			dataColumns = ds.Tables(1).Columns
@@ -612,7 +614,7 @@ Public Class frmPrepayCardSCEScheduleForm
 
 			EndProgress()
 
-			Me.Text = Me.CaptionString & IIf(vslst.Rows.Count = vslst.Rows.Fixed, "", "(共" & vslst.Rows.Count - vslst.Rows.Fixed & "条记录)")
+			Me.Text = Me.CaptionString & IIf(vslst.Rows.Count - nTotalRows = vslst.Rows.Fixed, "", "(共" & vslst.Rows.Count - vslst.Rows.Fixed - nTotalRows & "条记录)")
 
 
 			bRet = True
@@ -636,7 +638,7 @@ Public Class frmPrepayCardSCEScheduleForm
 		Else
 			fields = "失败"
 		End If
-		fields &= "。记录条数为：" & Me.vslst.Rows.Count - Me.vslst.Rows.Fixed
+		fields &= "。记录条数为：" & Me.vslst.Rows.Count - Me.vslst.Rows.Fixed - nTotalRows
 		fields &= " 其他条件为：" & mDisp.PropertiesListString()
 		WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "刷新列表", fields)
 		Return bRet
