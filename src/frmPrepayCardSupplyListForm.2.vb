@@ -361,6 +361,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             lFindFrom = ReportFormat.FindString.FindFrom
             If lFindFrom = 0 Then       '从第一行第一列进行查找
                 lFindRow = .Rows.Fixed
+                LastFindCol = .Cols.Fixed
             Else    '从第几行的下一列开始查找
                 ' When the last hit was in the last cell, the search starts again from the first
                 ' data row and the first scrollable column.
