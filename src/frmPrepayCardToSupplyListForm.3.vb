@@ -64,13 +64,13 @@ Partial Public Class frmPrepayCardToSupplyListForm
 #End Region
 
     ''' <summary>
-    ''' Moves the selection in vsStatus and returns the selected row's UserData through lNo. lNo is
+    ''' Moves the selection in vslst and returns the selected row's UserData through lNo. lNo is
     ''' 0 when the selection is already at the requested end or the button is not handled.
     ''' </summary>
     Public Sub GetNoFromMainList(ByVal MoveButton As ComFun.Enum_MoveButton, ByRef lNo As Integer, ByVal strID As String) Implements User.PSNote.IPSRecordListForm.GetNoFromMainList
         Try
             Dim i As Integer
-            With vsStatus
+            With vslst
                 Select Case MoveButton
                     Case ComFun.Enum_MoveButton.First
                         If .Row = .Rows.Fixed Then
@@ -345,6 +345,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                     FindRow = -1
                     If ReportFormat.FindString.FindFrom = ReportSetup.Enum_FindFrom.FromFirst Then
                         LastFind = .Rows.Fixed
+                        LastFindCol = .Cols.Fixed
                     ElseIf LastFindRow >= .Rows.Count - 1 And LastFindCol >= .Cols.Count - 1 Then
                         LastFind = .Rows.Fixed
                         LastFindCol = .Cols.Fixed
