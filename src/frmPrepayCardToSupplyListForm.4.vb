@@ -227,7 +227,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                 strColName = "CardID"
                 .SetData(mintTotalRow, .Cols(strColName).Index, "合计")
 
-                Me.Text = CaptionString & IIf(.Rows.Count = .Rows.Fixed, "", "(共" & (.Rows.Count - .Rows.Fixed) & "条记录)")
+                Me.Text = CaptionString & IIf(.Rows.Count - 1 = .Rows.Fixed, "", "(共" & (.Rows.Count - .Rows.Fixed - 1) & "条记录)")
 
                 bSuccess = True
             End With
@@ -254,7 +254,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
         Else
             tmpResultString = "失败"
         End If
-        tmpResultString &= "。记录条数为：" & vslst.Rows.Count - vslst.Rows.Fixed
+        tmpResultString &= "。记录条数为：" & vslst.Rows.Count - vslst.Rows.Fixed - CInt(IIf(bSuccess, 1, 0))
         ' The diary entry records the outcome, the row count and the criteria used.
         tmpResultString &= " 其他条件为：" & mDisp.PropertiesListString
 
@@ -435,8 +435,8 @@ Partial Public Class frmPrepayCardToSupplyListForm
             EnableActionTools()
 
             '定义价格范围的掩码
-            ueToSupplyLower.MaskInput = "-n,nnn,nnn.nn"
-            ueToSupplyUpper.MaskInput = "-n,nnn,nnn.nn"
+            ueToSupplyLower.MaskInput = "-nn,nnn.nn"
+            ueToSupplyUpper.MaskInput = "-nn,nnn.nn"
 
             '设置业务类型下拉菜单
             Dim bt As New Maintain.clsBusiType
