@@ -201,10 +201,10 @@ Partial Public Class frmPrepayCardToSupplyListForm2
                 strField = "CardID"
                 .SetData(iRow, .Cols(strField).Index, "合计")
 
-                ' The count is taken after the totals row is added, so it includes that row. For
-                ' example, 5 cards give Rows.Count - Fixed = 6.
-                Me.Text = CaptionString & IIf(.Rows.Count = .Rows.Fixed, "", _
-                                        "(共" & CStr(.Rows.Count - .Rows.Fixed) & "条记录)")
+                ' The count is taken after the totals row is added, so that row is left out. For
+                ' example, 5 cards give Rows.Count - Fixed - 1 = 5.
+                Me.Text = CaptionString & IIf(.Rows.Count - 1 = .Rows.Fixed, "", _
+                                        "(共" & CStr(.Rows.Count - .Rows.Fixed - 1) & "条记录)")
 
                 bRtn = True
             End With
@@ -235,7 +235,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
         Else
             strLog = "失败"
         End If
-        strLog &= "。记录条数为：" & CStr(Me.vslst.Rows.Count - Me.vslst.Rows.Fixed)
+        strLog &= "。记录条数为：" & CStr(Me.vslst.Rows.Count - Me.vslst.Rows.Fixed - IIf(bRtn, 1, 0))
         strLog = strLog & " 其他条件为：" & Me.mDisp.PropertiesListString()
         ' A log entry is written whether the fill succeeded or failed, along with the count and
         ' all filter criteria.
