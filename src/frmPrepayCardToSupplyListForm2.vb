@@ -338,6 +338,7 @@ Partial Public Class frmPrepayCardToSupplyListForm2
             iRow = -1
             If ReportFormat.FindString.FindFrom = ReportSetup.Enum_FindFrom.FromFirst Then
                 FromRow = .Rows.Fixed
+                LastFindCol = .Cols.Fixed
             Else
                 ' Resumes after the previous hit. Past the last cell it wraps to the first data
                 ' row and column, past the last row it moves one column right, and otherwise it
