@@ -292,7 +292,7 @@ Partial Public Class frmPrepayCardTransfer
         ViewHistory3.SharedProps.AppearancesSmall.Appearance = Appearance13
         ViewHistory3.SharedProps.Caption = "查看历史记录"
         ViewHistory3.SharedProps.Category = "mnuView"
-        ViewHistory3.SharedProps.Shortcut = System.Windows.Forms.Shortcut.CtrlV
+        ViewHistory3.SharedProps.Shortcut = System.Windows.Forms.Shortcut.None
         ViewHistory3.SharedProps.ToolTipText = "查看历史记录"
         Me.uMenu.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {Print5, Preview5, PageSetup5, Close5, Content, Index, About, mnuMainFile2, mnuMainView2, mnuMainHelp2, Spring3, First3, Previous3, Next3, Last3, RecID3, Save3, ViewHistory3})
         '
@@ -380,7 +380,7 @@ Partial Public Class frmPrepayCardTransfer
         Appearance18.TextHAlign = Infragistics.Win.HAlign.Center
         TimePanel.Appearance = Appearance18
         TimePanel.BorderStyle = Infragistics.Win.UIElementBorderStyle.InsetSoft
-        TimePanel.DateTimeFormat = "hh:mm:ss"
+        TimePanel.DateTimeFormat = "HH:mm:ss"
         TimePanel.Key = "Time"
         TimePanel.Style = Infragistics.Win.UltraWinStatusBar.PanelStyle.Time
         TimePanel.Width = 60
@@ -427,6 +427,7 @@ Partial Public Class frmPrepayCardTransfer
         Me.pnlAll.Controls.Add(Me.Label7)
         Me.pnlAll.Controls.Add(Me.lblTransferStatus)
         Me.pnlAll.Controls.Add(Me.chkNewCombineOld)
+        Me.pnlAll.AutoScroll = True
         Me.pnlAll.Dock = System.Windows.Forms.DockStyle.Fill
         Me.pnlAll.DockPadding.All = 4
         Me.pnlAll.Location = New System.Drawing.Point(0, 99)
