@@ -105,6 +105,7 @@ Public Class frmPrepayCardTransfer
         Transfer = New clsPrepayCardTransfer()
         With Transfer
             If Not .FillValue(RecNo) Then    '填充值有错误
+                bFillingValue = False
                 Exit Sub
             End If
 
@@ -195,6 +196,8 @@ Public Class frmPrepayCardTransfer
             bFillingValue = True
 
             udtTransferDate.Value = Transfer.TransferDate.Date
+            Transfer.TransferID = clsPrepayCardTransfer.GetNewTransferID("PT")
+            txtTransferID.Text = Transfer.TransferID
 
             If ucmbBusiType.SelectedIndex >= 0 Then
                 Transfer.BusiNo = CType(ucmbBusiType.SelectedItem.DataValue, Integer)

@@ -99,6 +99,9 @@ Public Class TransferTests
             Assert.True(bSaved)
         Next
         Assert.Equal({True, True}, Column("Select IsCombineToNew From crPrepayCardTransfer Order By TransferNo").Select(Function(v) CBool(v)))
+        ' The next transfer shows a new number of its own.
+        Dim sNextID As String = CType(Ctl(dlg, "txtTransferID"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text
+        Assert.DoesNotContain(sNextID, Column("Select TransferID From crPrepayCardTransfer").Select(Function(v) CStr(v)))
         dlg.Dispose()
     End Sub
 
