@@ -31,6 +31,7 @@ Partial Public Class frmDailySumForOrderForm
             Dim startRow As Integer
             If (ReportFormat.FindString.FindFrom = ReportSetup.Enum_FindFrom.FromFirst) Then
                 startRow = .Rows.Fixed
+                LastFindCol = .Cols.Fixed
             Else
                 If LastFindRow >= .Rows.Count - 1 And LastFindCol >= .Cols.Count - 1 Then
                     startRow = .Rows.Fixed

@@ -401,6 +401,7 @@ Public Class frmMonthlySumForSalesForm
 
             If ReportFormat.FindString.FindFrom = ReportSetup.Enum_FindFrom.FromFirst Then
                 lStartRow = .Rows.Fixed
+                Me.LastFindCol = .Cols.Fixed
             Else
                 'lastfind over the range
                 If Me.LastFindRow >= .Rows.Count - 1 And Me.LastFindCol >= .Cols.Count - 1 Then

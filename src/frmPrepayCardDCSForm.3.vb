@@ -25,6 +25,7 @@ Partial Public Class frmPrepayCardDCSForm
                 RowNo = -1
                 If ReportFormat.FindString().FindFrom = 0 Then
                     iStartRow = .Rows.Fixed
+                    LastFindCol = .Cols.Fixed
                 Else
                     If LastFindRow >= .Rows.Count - 1 And LastFindCol >= .Cols.Count - 1 Then
                         iStartRow = .Rows.Fixed

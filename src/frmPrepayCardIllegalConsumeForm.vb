@@ -391,6 +391,7 @@ Public Class frmPrepayCardIllegalConsumeForm
             lng_FindRow = -1
             If ReportFormat.FindString().FindFrom = ReportSetup.Enum_FindFrom.FromFirst Then
                 lng_row = .Rows.Fixed
+                mLastFindCol = .Cols.Fixed
             Else
                 If mLastFindRow >= .Rows.Count - 1 And _
                     mLastFindCol >= .Cols.Count - 1 Then

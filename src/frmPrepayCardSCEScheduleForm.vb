@@ -388,6 +388,7 @@ Public Class frmPrepayCardSCEScheduleForm
 		Dim startrow As Integer
 		If ReportFormat.FindString().FindFrom = Enum_FindFrom.FromFirst Then
 			startrow = vslst.Rows.Fixed
+			LastFindCol = vslst.Cols.Fixed
 		Else
 			If LastFindRow >= vslst.Rows.Count - 1 And LastFindCol >= vslst.Cols.Count - 1 Then
 				startrow = vslst.Rows.Fixed

@@ -133,6 +133,13 @@ Public Class DailyReportTests
         find.FindString = "C00"
         Run(frm, "DoFind")
         Assert.Equal(New Integer() {1, 0}, New Integer() {frm.vslst.Row, frm.vslst.Col})
+        ' From the first row, the search starts again in the first column, not in the column of the last hit.
+        find.FindString = "10.44"
+        Run(frm, "DoFind")
+        find.FindFrom = ReportSetup.Enum_FindFrom.FromFirst
+        find.FindString = "C00"
+        Run(frm, "DoFind")
+        Assert.Equal(New Integer() {1, 0}, New Integer() {frm.vslst.Row, frm.vslst.Col})
     End Sub
 
 End Class
