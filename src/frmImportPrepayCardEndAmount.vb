@@ -173,6 +173,7 @@ Public Class frmImportPrepayCardEndAmount
         fs.Close()
 
         vsEnd.LoadGrid(strFile, C1.Win.C1FlexGrid.FileFormatEnum.TextTab, C1.Win.C1FlexGrid.FileFlags.None)
+        vsEnd.Cols.Count = 5
         ' The fixed column 0 gets sequence numbers.
         FillvsEndEntryNo()
     End Sub
