@@ -247,7 +247,16 @@ Partial Public Class frmDailySumForOrderForm
             sSql &= " And (" & ReportFormat.FilterString & ")"
         End If
         If Not IsEmptyStr(ReportFormat.SortString) Then
-            sSql &= " Order By " & ReportFormat.SortString
+            sSql &= " Order By "
+            Select Case mDisp.SalesType
+                Case Enum_SalesType.TelSales
+                    sSql &= "IsNull(TelSalesName,''),"
+                Case Enum_SalesType.DocSales
+                    sSql &= "IsNull(DocSalesName,''),"
+                Case Enum_SalesType.Sales
+                    sSql &= "IsNull(SalesName,''),"
+            End Select
+            sSql &= ReportFormat.SortString
         Else
             Select Case mDisp.SalesType
                 Case Enum_SalesType.TelSales
@@ -348,7 +357,7 @@ Partial Public Class frmDailySumForOrderForm
                         retv = CStr(vDBNull(dsGroup.Tables(0).Rows(j).Item(GroupColumn), daCol(GroupColumn).DataType))
 
                         If (retv <> .GetData(rowCur, GroupColumn)) Or i = dsGroup.Tables(0).Rows.Count - 1 Then
-                            Dim drNewar() As DataRow = dsGroup.Tables(1).Select(GroupColumn & "= '" & .GetData(rowCur, GroupColumn) & "'")
+                            Dim drNewar() As DataRow = dsGroup.Tables(1).Select(GroupColumn & "= '" & SqlText(.GetData(rowCur, GroupColumn)) & "'")
 
                             .Rows.Count += 1
                             rowCur = .Rows.Count - 1
