@@ -994,7 +994,7 @@ Partial Public Class frmPrepayCardSupplyListForm
         Me.ueToSupplyLower2.FormatString = ""
         Me.ueToSupplyLower2.Location = New System.Drawing.Point(656, 56)
         Me.ueToSupplyLower2.MaskClipMode = Infragistics.Win.UltraWinMaskedEdit.MaskMode.IncludeBoth
-        Me.ueToSupplyLower2.MaskInput = "-n,nnn,nnn.nn"
+        Me.ueToSupplyLower2.MaskInput = "-nn,nnn.nn"
         Me.ueToSupplyLower2.MaxValue = 9999999.99R
         Me.ueToSupplyLower2.MinValue = -9999999.99R
         Me.ueToSupplyLower2.Name = "ueToSupplyLower2"
@@ -1015,7 +1015,7 @@ Partial Public Class frmPrepayCardSupplyListForm
         Me.ueToSupplyUpper2.FormatString = ""
         Me.ueToSupplyUpper2.Location = New System.Drawing.Point(656, 80)
         Me.ueToSupplyUpper2.MaskClipMode = Infragistics.Win.UltraWinMaskedEdit.MaskMode.IncludeBoth
-        Me.ueToSupplyUpper2.MaskInput = "-n,nnn,nnn.nn"
+        Me.ueToSupplyUpper2.MaskInput = "-nn,nnn.nn"
         Me.ueToSupplyUpper2.MaxValue = 9999999.99R
         Me.ueToSupplyUpper2.MinValue = -9999999.99R
         Me.ueToSupplyUpper2.Name = "ueToSupplyUpper2"

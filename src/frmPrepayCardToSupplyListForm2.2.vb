@@ -442,8 +442,8 @@ Partial Public Class frmPrepayCardToSupplyListForm2
             EnableActionTools()
 
             '设置代金券面值范围
-            Me.ueToSupplyLower.MaskInput = "-n,nnn,nnn.nn"
-            Me.ueToSupplyUpper.MaskInput = "-n,nnn,nnn.nn"
+            Me.ueToSupplyLower.MaskInput = "-nn,nnn.nn"
+            Me.ueToSupplyUpper.MaskInput = "-nn,nnn.nn"
 
             '初始化业务类型
             Dim clsBusi As New Maintain.clsBusiType
