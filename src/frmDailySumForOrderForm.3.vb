@@ -381,7 +381,7 @@ Partial Public Class frmDailySumForOrderForm
                     .SetData(rowCur, daCol(c).ColumnName, vDBNull(dr(c), daCol(c).DataType))
                 Next
 
-                Me.Text = CaptionString & IIf(vslst.Rows.Count = vslst.Rows.Fixed, "", "(共" & CStr(vslst.Rows.Count - vslst.Rows.Fixed) & "条记录)")
+                Me.Text = CaptionString & IIf(dsGroup.Tables(0).Rows.Count = 0, "", "(共" & CStr(dsGroup.Tables(0).Rows.Count) & "条记录)")
 
                 .Redraw = True
             End With

@@ -233,7 +233,7 @@ Partial Public Class frmDailySumForOrderForm
                 For hDCCount = 0 To ds.Tables(2).Columns.Count - 1
                     .SetData(vRow, hDTList(hDCCount).ColumnName, vDBNull(vDR(hDCCount), hDTList(hDCCount).DataType))
                 Next
-                Me.Text = CaptionString & IIf(vslst.Rows.Count = vslst.Rows.Fixed, "", "(共" & vslst.Rows.Count - vslst.Rows.Fixed & "条记录)")
+                Me.Text = CaptionString & IIf(ds.Tables(0).Rows.Count = 0, "", "(共" & ds.Tables(0).Rows.Count & "条记录)")
                 FillListFromDCList = True
                 .Redraw = True
             End With
@@ -254,7 +254,7 @@ Partial Public Class frmDailySumForOrderForm
         Else
             SQLstring = "失败"
         End If
-        SQLstring = SQLstring & "。记录条数为：" & vslst.Rows.Count - vslst.Rows.Fixed
+        SQLstring = SQLstring & "。记录条数为：" & If(FillListFromDCList, ds.Tables(0).Rows.Count, vslst.Rows.Count - vslst.Rows.Fixed)
         SQLstring = SQLstring & " 其他条件为：" & mDisp.PropertiesListString
         WriteDiary(Enum_SystemList.PrepayCard, Title, "刷新列表", SQLstring)
     End Function

@@ -870,7 +870,7 @@ Public Class frmMonthlySumForSalesForm
                     .SetData(newRow, col(j).ColumnName, vDBNull(dr.Item(j), col(j).DataType))
                 Next
 
-                Me.Text = Me.CaptionString & IIf(.Rows.Count = .Rows.Fixed, "", "(共" & CStr(.Rows.Count - .Rows.Fixed) & "条记录)")
+                Me.Text = Me.CaptionString & IIf(.Rows.Count - 1 = .Rows.Fixed, "", "(共" & CStr(.Rows.Count - .Rows.Fixed - 1) & "条记录)")
 
                 .Redraw = True
 
@@ -892,7 +892,7 @@ Public Class frmMonthlySumForSalesForm
         End Try
 
         desc = IIf(FillList, "成功", "失败")
-        desc = desc + "。记录条数为：" + CStr(vslst.Rows.Count - vslst.Rows.Fixed)
+        desc = desc + "。记录条数为：" + CStr(vslst.Rows.Count - vslst.Rows.Fixed - IIf(FillList, 1, 0))
         desc = desc + " 其他条件为：" & mDisp.PropertiesListString
         WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "刷新列表", desc)
 

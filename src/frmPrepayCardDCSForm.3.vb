@@ -273,8 +273,8 @@ Partial Public Class frmPrepayCardDCSForm
                 For iCol = 0 To ds.Tables(1).Columns.Count - 1
                     .SetData((LastRow), Cols(iCol).ColumnName, vDBNull(DR(iCol), Cols(iCol).DataType))
                 Next
-                Me.Text = CaptionString & IIf(.Rows.Count = .Rows.Fixed, "", _
-                                "(共" & .Rows.Count - .Rows.Fixed & "条记录)")
+                Me.Text = CaptionString & IIf(.Rows.Count - 1 = .Rows.Fixed, "", _
+                                "(共" & .Rows.Count - .Rows.Fixed - 1 & "条记录)")
 
                 FillList = True
             Catch Ex As Exception
@@ -292,7 +292,7 @@ Partial Public Class frmPrepayCardDCSForm
         End With
         Dim S As String
         If FillList Then S = "成功" Else S = "失败"
-        S = S & "。记录条数为：" & CStr(vslst.Rows.Count - vslst.Rows.Fixed)
+        S = S & "。记录条数为：" & CStr(vslst.Rows.Count - vslst.Rows.Fixed - IIf(FillList, 1, 0))
         S = S & " 其他条件为：" & mDisp.PropertiesListString()
         User.UserDiary.UserDiary.WriteDiary(User.UserDiary.UserDiary.Enum_SystemList.PrepayCard, Title, "刷新列表", S)
     End Function
