@@ -250,7 +250,7 @@ Partial Public Class frmDailySumForOrderForm
         btnView1.SharedProps.AppearancesSmall.Appearance = Appearance9
         btnView1.SharedProps.Caption = "查看(&V)"
         btnView1.SharedProps.Category = "mnuEdit"
-        btnView1.SharedProps.Shortcut = System.Windows.Forms.Shortcut.CtrlV
+        btnView1.SharedProps.Shortcut = System.Windows.Forms.Shortcut.None
         btnView1.SharedProps.ToolTipText = "查看"
         btnSelectAll.SharedProps.Caption = "全选(&A)"
         btnSelectAll.SharedProps.Category = "mnuEdit"

@@ -282,7 +282,7 @@ Partial Class frmMonthlySumForSalesForm
         ButtonTool18.SharedProps.AppearancesSmall.Appearance = Appearance9
         ButtonTool18.SharedProps.Caption = "查看(&V)"
         ButtonTool18.SharedProps.Category = "mnuEdit"
-        ButtonTool18.SharedProps.Shortcut = System.Windows.Forms.Shortcut.CtrlV
+        ButtonTool18.SharedProps.Shortcut = System.Windows.Forms.Shortcut.None
         ButtonTool18.SharedProps.ToolTipText = "查看"
         ButtonTool19.SharedProps.Caption = "全选(&A)"
         ButtonTool19.SharedProps.Category = "mnuEdit"

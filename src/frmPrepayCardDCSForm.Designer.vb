@@ -342,7 +342,7 @@ Partial Class frmPrepayCardDCSForm
         ButtonTool10.SharedProps.AppearancesSmall.Appearance = Appearance18
         ButtonTool10.SharedProps.Caption = "查看(&V)"
         ButtonTool10.SharedProps.Category = "mnuEdit"
-        ButtonTool10.SharedProps.Shortcut = System.Windows.Forms.Shortcut.CtrlV
+        ButtonTool10.SharedProps.Shortcut = System.Windows.Forms.Shortcut.None
         ButtonTool10.SharedProps.ToolTipText = "查看"
         ButtonTool11.SharedProps.Caption = "全选(&A)"
         ButtonTool11.SharedProps.Category = "mnuEdit"

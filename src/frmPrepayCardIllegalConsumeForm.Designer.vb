@@ -272,7 +272,7 @@ Partial Class frmPrepayCardIllegalConsumeForm
         ButtonTool20.SharedPropsInternal.AppearancesSmall.Appearance = Appearance9
         ButtonTool20.SharedPropsInternal.Caption = "查看(&V)"
         ButtonTool20.SharedPropsInternal.Category = "mnuEdit"
-        ButtonTool20.SharedPropsInternal.Shortcut = System.Windows.Forms.Shortcut.CtrlV
+        ButtonTool20.SharedPropsInternal.Shortcut = System.Windows.Forms.Shortcut.None
         ButtonTool20.SharedPropsInternal.ToolTipText = "查看"
         ButtonTool19.SharedPropsInternal.Caption = "全选(&A)"
         ButtonTool19.SharedPropsInternal.Category = "mnuEdit"

@@ -327,7 +327,7 @@
         ButtonTool35.SharedProps.AppearancesSmall.Appearance = Appearance13
         ButtonTool35.SharedProps.Caption = "查看历史记录"
         ButtonTool35.SharedProps.Category = "mnuView"
-        ButtonTool35.SharedProps.Shortcut = System.Windows.Forms.Shortcut.CtrlV
+        ButtonTool35.SharedProps.Shortcut = System.Windows.Forms.Shortcut.None
         ButtonTool35.SharedProps.ToolTipText = "查看历史记录"
         Me.uMenu.Tools.AddRange(New Infragistics.Win.UltraWinToolbars.ToolBase() {ButtonTool10, ButtonTool11, ButtonTool12, ButtonTool13, ButtonTool14, ButtonTool15, ButtonTool16, PopupMenuTool4, PopupMenuTool5, PopupMenuTool6, LabelTool2, ButtonTool30, ButtonTool31, ButtonTool32, ButtonTool33, TextBoxTool2, ButtonTool34, ButtonTool35})
         '

@@ -311,7 +311,7 @@ Partial Public Class frmPrepayCardSupplyListForm
         MainEditMenu_ViewTool.SharedProps.AppearancesSmall.Appearance = Appearance14
         MainEditMenu_ViewTool.SharedProps.Caption = "查看(&V)"
         MainEditMenu_ViewTool.SharedProps.Category = "mnuEdit"
-        MainEditMenu_ViewTool.SharedProps.Shortcut = System.Windows.Forms.Shortcut.CtrlV
+        MainEditMenu_ViewTool.SharedProps.Shortcut = System.Windows.Forms.Shortcut.None
         MainEditMenu_ViewTool.SharedProps.ToolTipText = "查看"
         MainEditMenu_SelectAllTool.SharedProps.Caption = "全选(&A)"
         MainEditMenu_SelectAllTool.SharedProps.Category = "mnuEdit"

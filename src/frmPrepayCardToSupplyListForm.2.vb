@@ -357,7 +357,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
         ButtonTool13.SharedProps.AppearancesSmall.Appearance = Appearance9
         ButtonTool13.SharedProps.Caption = "查看(&V)"
         ButtonTool13.SharedProps.Category = "mnuEdit"
-        ButtonTool13.SharedProps.Shortcut = System.Windows.Forms.Shortcut.CtrlV
+        ButtonTool13.SharedProps.Shortcut = System.Windows.Forms.Shortcut.None
         ButtonTool13.SharedProps.ToolTipText = "查看"
         ButtonTool14.SharedProps.Caption = "全选(&A)"
         ButtonTool14.SharedProps.Category = "mnuEdit"

@@ -259,7 +259,7 @@ Partial Class frmPrepayCardToSupplyListForm2
     tcbView.SharedProps.AppearancesSmall.Appearance = tcbView_Appearances_Small
     tcbView.SharedProps.Caption = "查看(&V)"
     tcbView.SharedProps.Category = "mnuEdit"
-    tcbView.SharedProps.Shortcut = System.Windows.Forms.Shortcut.CtrlV
+    tcbView.SharedProps.Shortcut = System.Windows.Forms.Shortcut.None
     tcbView.SharedProps.ToolTipText = "查看"
     tcbSelectAll.SharedProps.Caption = "全选(&A)"
     tcbSelectAll.SharedProps.Category = "mnuEdit"
