@@ -437,7 +437,7 @@
         Appearance18.TextHAlign = Infragistics.Win.HAlign.Center
         UltraStatusPanel4.Appearance = Appearance18
         UltraStatusPanel4.BorderStyle = CType(7, Infragistics.Win.UIElementBorderStyle)
-        UltraStatusPanel4.DateTimeFormat = "hh:mm:ss"
+        UltraStatusPanel4.DateTimeFormat = "HH:mm:ss"
         UltraStatusPanel4.Key = "Time"
         UltraStatusPanel4.Style = CType(12, Infragistics.Win.UltraWinStatusBar.PanelStyle)
         UltraStatusPanel4.Width = 60
