@@ -221,7 +221,7 @@ SkipToEnd:
         End Get
 
         Set(ByVal Value As ComFun.Enum_Action)
-            Dim thClearSupplys As System.Threading.Thread
+            Dim thFillvslst As System.Threading.Thread
 
             mAction = Value
             Dim bBrowseStatus As Boolean = (mAction <> ComFun.Enum_Action.AddNew) Or IsFromToSupplyList
@@ -264,8 +264,8 @@ SkipToEnd:
             End If
 
             ' The grid is filled on a separate thread started here.
-            thClearSupplys = New System.Threading.Thread(AddressOf Fillvslst)
-            thClearSupplys.Start()
+            thFillvslst = New System.Threading.Thread(AddressOf Fillvslst)
+            thFillvslst.Start()
         End Set
     End Property
 
@@ -304,8 +304,8 @@ SkipToEnd:
         lblPreparer.Text = Supply.PreparerID
 
         bFillingValue = False
-        Dim thClearSupplys As New System.Threading.Thread(AddressOf Fillvslst)
-        thClearSupplys.Start()
+        Dim thFillvslst As New System.Threading.Thread(AddressOf Fillvslst)
+        thFillvslst.Start()
 
         ' Display is logged only outside AddNew mode. In AddNew mode the Action setter already
         ' logged "新增".
