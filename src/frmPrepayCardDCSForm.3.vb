@@ -23,7 +23,7 @@ Partial Public Class frmPrepayCardDCSForm
             Dim iStartRow As Integer
             With vslst
                 RowNo = -1
-                If ReportFormat.FindString().FindFrom = 0 Then
+                If ReportFormat.FindString().FindFrom = ReportSetup.Enum_FindFrom.FromFirst Then
                     iStartRow = .Rows.Fixed
                     LastFindCol = .Cols.Fixed
                 Else

@@ -359,7 +359,7 @@ Partial Public Class frmPrepayCardSupplyListForm
             Dim lCurRow, lFindRow, lFindCol, lFindFrom As Integer
             lCurRow = -1
             lFindFrom = ReportFormat.FindString.FindFrom
-            If lFindFrom = 0 Then       '从第一行第一列进行查找
+            If lFindFrom = ReportSetup.Enum_FindFrom.FromFirst Then       '从第一行第一列进行查找
                 lFindRow = .Rows.Fixed
                 LastFindCol = .Cols.Fixed
             Else    '从第几行的下一列开始查找
