@@ -101,19 +101,19 @@ Public Class frmMonthlySumForSalesForm
                             lNo = 0
                         Else
                             .Row = .Rows.Fixed
-                            lNo = CInt(CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).UserData)
+                            lNo = CInt(.Rows(.Row).UserData)
                         End If
                     Case Enum_MoveButton.Previous
                         If .Row > .Rows.Fixed Then
                             .Row = .Row - 1
-                            lNo = CInt(CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).UserData)
+                            lNo = CInt(.Rows(.Row).UserData)
                         Else
                             lNo = 0
                         End If
                     Case Enum_MoveButton.Next
                         If .Row < .Rows.Count - 1 Then
                             .Row = .Row + 1
-                            lNo = CInt(CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).UserData)
+                            lNo = CInt(.Rows(.Row).UserData)
                         Else
                             lNo = 0
                         End If
@@ -122,13 +122,13 @@ Public Class frmMonthlySumForSalesForm
                             lNo = 0
                         Else
                             .Row = .Rows.Count - 1
-                            lNo = CInt(CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).UserData)
+                            lNo = CInt(.Rows(.Row).UserData)
                         End If
                     Case Enum_MoveButton.Specified
                         For i = 1 To .Rows.Count - 1
                             If StrComp(CStr(.Item(i, 0)), strID, CompareMethod.Text) = 0 Then
                                 .Row = i
-                                lNo = CInt(CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).UserData)
+                                lNo = CInt(.Rows(.Row).UserData)
                                 Exit For
                             End If
                         Next i
@@ -136,7 +136,7 @@ Public Class frmMonthlySumForSalesForm
                         lNo = 0
                 End Select
 
-                If Not CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).Visible Then
+                If Not .Rows(.Row).Visible Then
                     .TopRow = .Row
                 End If
 
@@ -196,12 +196,12 @@ Public Class frmMonthlySumForSalesForm
 
         With vslstTemp
             If .Row < .Rows.Fixed Or .Row > .Rows.Count - 1 Then .Row = .Rows.Fixed - 1
-            If Not c.RecNo.Equals(CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).UserData) Then
+            If Not c.RecNo.Equals(.Rows(.Row).UserData) Then
                 'Insert New Record
                 .Rows.Count += 1
                 .Row = .Rows.Count - 1
-                CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).UserData = c.RecNo
-                If Not CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).Visible Then
+                .Rows(.Row).UserData = c.RecNo
+                If Not .Rows(.Row).Visible Then
                     .TopRow = .Row
                 End If
             End If
@@ -326,11 +326,11 @@ Public Class frmMonthlySumForSalesForm
                 RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(ComFun.Enum_Action.AddNew))
             Case "Modify"
                 If vslst.Row < vslst.Rows.Fixed Or vslst.Row > vslst.Rows.Count - 1 Then Exit Sub
-                RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(ComFun.Enum_Action.Modify, CInt(CType(vslst.Rows(vslst.Row), C1.Win.C1FlexGrid.RowCol).UserData)))
+                RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(ComFun.Enum_Action.Modify, CInt(vslst.Rows(vslst.Row).UserData)))
             Case "Delete"
                 If Not Confirm("是否删除指定的记录？") Then Exit Sub
                 If vslst.Row < vslst.Rows.Fixed Or vslst.Row > vslst.Rows.Count - 1 Then Exit Sub
-                RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(ComFun.Enum_Action.Delete, CInt(CType(vslst.Rows(vslst.Row), C1.Win.C1FlexGrid.RowCol).UserData)))
+                RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(ComFun.Enum_Action.Delete, CInt(vslst.Rows(vslst.Row).UserData)))
             Case "CopyVS"
                 WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "复制")
                 CopyVSToClipBoard(vslst)
@@ -342,14 +342,14 @@ Public Class frmMonthlySumForSalesForm
                 If ReportFormat.DoPageSetup Then ReportFormat.SetupFlex(vslst)
             Case "View"
                 If vslst.Row < vslst.Rows.Fixed Or vslst.Row > vslst.Rows.Count - 1 Then Exit Sub
-                RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(ComFun.Enum_Action.View, CInt(CType(vslst.Rows(vslst.Row), C1.Win.C1FlexGrid.RowCol).UserData)))
+                RaiseEvent RecordDoAction(Me, New ComFun.NoteActionEventArgs(ComFun.Enum_Action.View, CInt(vslst.Rows(vslst.Row).UserData)))
             Case "Find"
                 DoFind()
             Case "Refresh"
                 FillList()
             Case "OK"
                 If vslst.Row >= vslst.Rows.Fixed And vslst.Row <= vslst.Rows.Count - 1 Then
-                    Me.LookupNo = CInt(CType(vslst.Rows(vslst.Row), C1.Win.C1FlexGrid.RowCol).UserData)
+                    Me.LookupNo = CInt(vslst.Rows(vslst.Row).UserData)
                     Me.LookupID = CStr(vslst.Item(vslst.Row, 0))
                 Else
                     Me.LookupID = ""
@@ -442,9 +442,9 @@ Public Class frmMonthlySumForSalesForm
                     SetStatusText("内容已经找到，在第" & CStr(lRow - .Rows.Fixed + 1) & "行第" & CStr(c + 1) & "列。")
                     'if with,but the cell is hided,should display the cell
                     'check the row
-                    If Not CType(.Rows(lRow), C1.Win.C1FlexGrid.RowCol).Visible Then .TopRow = .Row
+                    If Not .Rows(lRow).Visible Then .TopRow = .Row
                     'check the col
-                    If Not CType(.Cols(c), C1.Win.C1FlexGrid.RowCol).Visible Then .LeftCol = .Col
+                    If Not .Cols(c).Visible Then .LeftCol = .Col
                     Exit Sub
                 End If
             Next c

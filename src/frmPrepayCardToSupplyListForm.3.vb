@@ -113,7 +113,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                     Case Else
                         lNo = 0
                 End Select
-                If Not CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).Visible Then .TopRow = .Row
+                If Not .Rows(.Row).Visible Then .TopRow = .Row
             End With
         Catch ex As Exception
             ComFun.AlertError(ex)
@@ -132,7 +132,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                 .Rows.Count = .Rows.Count + 1
                 .Row = .Rows.Count - 1
                 .Rows(.Row).UserData = c.RecNo
-                If Not CType(.Rows(.Row), C1.Win.C1FlexGrid.RowCol).Visible Then .TopRow = .Row
+                If Not .Rows(.Row).Visible Then .TopRow = .Row
             End If
             For i = 0 To Columns.Count - 1
                 ' Grid column i is filled from Columns entry i + 1, since the collection is
@@ -381,10 +381,10 @@ Partial Public Class frmPrepayCardToSupplyListForm
                             ' 1 is reported as row 1.
                             ModuleMDIForm.SetStatusText("内容已经找到，在第" & _
                             FindRow - .Rows.Fixed + 1 & "行第" & FindCol + 1 & "列。")
-                            If Not CType(.Rows(FindRow), C1.Win.C1FlexGrid.RowCol).Visible Then
+                            If Not .Rows(FindRow).Visible Then
                                 .TopRow = .Row
                             End If
-                            If Not CType(.Cols(FindCol), C1.Win.C1FlexGrid.RowCol).Visible Then
+                            If Not .Cols(FindCol).Visible Then
                                 .LeftCol = .Col
                             End If
                             Exit Sub

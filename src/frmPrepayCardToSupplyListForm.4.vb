@@ -204,7 +204,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                         End If
                     Next
                     ' 保存订单编号到No
-                    CType(.Rows(lngRow), Global.C1.Win.C1FlexGrid.RowCol).UserData = vDBNull(myOrderRow("OrderNo"), myColumns("OrderNo").DataType)
+                    .Rows(lngRow).UserData = vDBNull(myOrderRow("OrderNo"), myColumns("OrderNo").DataType)
 
                     ' Progress is updated only on rows 1, 11, 21 and so on, to cut repaint cost on
                     ' large lists.
@@ -313,7 +313,7 @@ Partial Public Class frmPrepayCardToSupplyListForm
                     rOrder = dtOrder.Rows(i)
                     .Rows.Count += 1
                     Dim lngRow = .Rows.Count - 1
-                    CType(.Rows(lngRow), Global.C1.Win.C1FlexGrid.RowCol).UserData = vDBNull(rOrder("OrderNo"), cOrder("OrderNo").DataType)
+                    .Rows(lngRow).UserData = vDBNull(rOrder("OrderNo"), cOrder("OrderNo").DataType)
                     ' Cells are filled by position, so vsStatus columns 0 to 8 must stay in this
                     ' order.
                     .SetData(lngRow, 0, vDBNull(rOrder("OrderID"), cOrder("OrderID").DataType))
