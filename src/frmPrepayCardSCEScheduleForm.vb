@@ -78,9 +78,7 @@ Public Class frmPrepayCardSCEScheduleForm
 
 	Public Sub GetNoFromMainList(ByVal MoveButton As Enum_MoveButton, ByRef lNo As Integer, ByVal strID As String) Implements PSNote.IPSRecordListForm.GetNoFromMainList
 		Dim i As Integer
-		Dim vslst As C1.Win.C1FlexGrid.C1FlexGrid
 		Try
-			vslst = Me.vslst
 			Select Case MoveButton
 				Case Enum_MoveButton.First
 					If vslst.Row = vslst.Rows.Fixed Then
@@ -174,8 +172,6 @@ Public Class frmPrepayCardSCEScheduleForm
 
 	Public Sub RefreshList(ByVal c As PSNote.IPSNote, ByVal Columns As clsColumns) Implements PSNote.IPSRecordListForm.RefreshList
 		Dim i As Integer
-		Dim vslst As C1.Win.C1FlexGrid.C1FlexGrid
-		vslst = Me.vslst
 		If vslst.Row < vslst.Rows.Fixed Or vslst.Row > vslst.Rows.Count - 1 Then
 			vslst.Row = vslst.Rows.Fixed - 1
 		End If
@@ -364,7 +360,6 @@ Public Class frmPrepayCardSCEScheduleForm
 
 	Private Sub DoFind()
 		Dim rs As Integer
-		Dim vslst As C1.Win.C1FlexGrid.C1FlexGrid
 		Dim i As Integer
 
 		If ReportFormat Is Nothing Then Exit Sub
@@ -377,7 +372,6 @@ Public Class frmPrepayCardSCEScheduleForm
 			Exit Sub
 		End If
 
-		vslst = Me.vslst
 		If vslst.Rows.Count = vslst.Rows.Fixed Then
 			ModuleMDIForm.SetStatusText("列表内容为空，不能进行查找。")
 			Exit Sub
@@ -484,7 +478,6 @@ Public Class frmPrepayCardSCEScheduleForm
 	Private Function FillList() As Boolean
 
         Dim i As Integer
-		Dim vslst As C1.Win.C1FlexGrid.C1FlexGrid
 		Dim row As System.Data.DataRow
 		Dim dataColumns As System.Data.DataColumnCollection
 		Dim j As Integer
@@ -498,7 +491,6 @@ Public Class frmPrepayCardSCEScheduleForm
 
 		ReportFormat.InitialColumns(Columns, True, True)
 
-		vslst = Me.vslst
 
 		vslst.Rows.Count = vslst.Rows.Fixed
 
@@ -585,7 +577,6 @@ Public Class frmPrepayCardSCEScheduleForm
 		Dim bRet As Boolean
 		Dim nTotalRows As Integer = 0
 		Try
-			vslst = Me.vslst
 			vslst.Redraw = False
 
 			BeginProgress(ds.Tables(0).Rows.Count)
@@ -620,7 +611,6 @@ Public Class frmPrepayCardSCEScheduleForm
 
 			bRet = True
 			vslst.Redraw = True
-			vslst = Nothing
 
 		Catch ex As Exception
 			AlertError(ex)
