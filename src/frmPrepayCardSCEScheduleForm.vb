@@ -496,29 +496,29 @@ Public Class frmPrepayCardSCEScheduleForm
 
 		ReportFormat.SetupFlex(vslst)
 
-		Dim fields As String = "Select crPrepayCard.CardID,"
+		Dim SQLstring As String = "Select crPrepayCard.CardID,"
 
-		fields &= "Sales.EmpName As SalesName,"
+		SQLstring &= "Sales.EmpName As SalesName,"
 
-		fields &= "BeginAvgAmount,"
-		fields &= "BeginAmount"
+		SQLstring &= "BeginAvgAmount,"
+		SQLstring &= "BeginAmount"
 		For i = mDisp.BeginDay To mDisp.EndDay
-			fields &= ",Supply" & i
-			fields &= ",Consume" & i
-			fields &= ",EndAmount" & i
+			SQLstring &= ",Supply" & i
+			SQLstring &= ",Consume" & i
+			SQLstring &= ",EndAmount" & i
 		Next
 
-		fields &= " From crDailyExpenditure Left Join crPrepayCard On crDailyExpenditure.CardNo = crPrepayCard.CardNo "
-		fields &= " Left Join pbEmployee As Sales On Sales.EmpNo = crPrepayCard.SalesNo "
-		fields &= "Where [Year] = " & mDisp.ScheduleDate.Year & " And [Month] = " & mDisp.ScheduleDate.Month
+		SQLstring &= " From crDailyExpenditure Left Join crPrepayCard On crDailyExpenditure.CardNo = crPrepayCard.CardNo "
+		SQLstring &= " Left Join pbEmployee As Sales On Sales.EmpNo = crPrepayCard.SalesNo "
+		SQLstring &= "Where [Year] = " & mDisp.ScheduleDate.Year & " And [Month] = " & mDisp.ScheduleDate.Month
 		If mDisp.BusiNo > 0 Then
-			fields &= " And crDailyExpenditure.BusiNo = " & mDisp.BusiNo
+			SQLstring &= " And crDailyExpenditure.BusiNo = " & mDisp.BusiNo
 		End If
 		If Not IsEmptyStr(mDisp.CardID) Then
-			fields &= " And crPrepayCard.CardID Like '%" & Replace(mDisp.CardID, "'", "''") & "%' "
+			SQLstring &= " And crPrepayCard.CardID Like '%" & Replace(mDisp.CardID, "'", "''") & "%' "
 		End If
 		If Not IsEmptyStr(mDisp.SalesName) Then
-			fields &= " And Sales.EmpName Like '%" & Replace(mDisp.SalesName, "'", "''") & "%' "
+			SQLstring &= " And Sales.EmpName Like '%" & Replace(mDisp.SalesName, "'", "''") & "%' "
 		End If
 
 
@@ -527,7 +527,7 @@ Public Class frmPrepayCardSCEScheduleForm
 
 		If CurUser.UserRight.IsRelativeToEmp And Not IsEmptyStr(CurUser.UserRight.EmpID) Then
 			If (CurUser.UserRight.PartType And Enum_UserRightEmpRange.SalesRelative) = Enum_UserRightEmpRange.SalesRelative Or (CurUser.UserRight.PartType And Enum_UserRightEmpRange.Guest) = Enum_UserRightEmpRange.Guest Then
-				fields &= " And crPrepayCard.SalesNo In " & CurUser.UserRight.GetRelativeEmpsRecNoList() & " "
+				SQLstring &= " And crPrepayCard.SalesNo In " & CurUser.UserRight.GetRelativeEmpsRecNoList() & " "
 			End If
 		Else
 			FunRight = CurUser.UserRight.FunRights.Item(Me.Title & vbTab & -1)
@@ -537,41 +537,41 @@ Public Class frmPrepayCardSCEScheduleForm
 				If Not FunRightApply Is Nothing Then
 					Select Case FunRightApply.UserRightApply
 						Case Enum_UserRightApply.Self
-							fields &= " And crPrepayCard.PreparerNo = " & CurUser.UserNo
+							SQLstring &= " And crPrepayCard.PreparerNo = " & CurUser.UserNo
 						Case Enum_UserRightApply.SameGroup
-							fields &= " And crPrepayCard.PreparerNo In( Select UserNo From pbSysUsers Where UserGroup = " & CurUser.UserGroupNo & ") "
+							SQLstring &= " And crPrepayCard.PreparerNo In( Select UserNo From pbSysUsers Where UserGroup = " & CurUser.UserGroupNo & ") "
 					End Select
 				Else
-					fields &= " And crPrepayCard.PreparerNo = " & CurUser.UserNo
+					SQLstring &= " And crPrepayCard.PreparerNo = " & CurUser.UserNo
 				End If
 			End If
 
 		End If
 
-		fields = "Select * Into #Temp From (" & fields & ")  As T Where 1 = 1 "
+		SQLstring = "Select * Into #Temp From (" & SQLstring & ")  As T Where 1 = 1 "
 
 		If Not IsEmptyStr(ReportFormat.FilterString) Then
-			fields &= " And (" & ReportFormat.FilterString & ")"
+			SQLstring &= " And (" & ReportFormat.FilterString & ")"
 		End If
 
 		If Not IsEmptyStr(ReportFormat.SortString) Then
-			fields &= " Order By " & ReportFormat.SortString()
+			SQLstring &= " Order By " & ReportFormat.SortString()
 		Else
-			fields &= " Order By CardID "
+			SQLstring &= " Order By CardID "
 		End If
 
-		fields &= " Select * From #Temp "
-		fields &= " Select Sum(BeginAmount) As BeginAmount"
+		SQLstring &= " Select * From #Temp "
+		SQLstring &= " Select Sum(BeginAmount) As BeginAmount"
 		For i = mDisp.BeginDay To mDisp.EndDay
-			fields &= ",Sum(Supply" & i & ") As Supply" & i
-			fields &= ",Sum(Consume" & i & ") As Consume" & i
-			fields &= ",Sum(EndAmount" & i & ") As EndAmount" & i
+			SQLstring &= ",Sum(Supply" & i & ") As Supply" & i
+			SQLstring &= ",Sum(Consume" & i & ") As Consume" & i
+			SQLstring &= ",Sum(EndAmount" & i & ") As EndAmount" & i
 		Next
-		fields &= " From #Temp "
+		SQLstring &= " From #Temp "
 
 
 		Dim ds As DataSet
-		ds = GetDataSet(fields)
+		ds = GetDataSet(SQLstring)
 		SetStatusText("填写数据...")
 
 		Dim bRet As Boolean
@@ -625,13 +625,13 @@ Public Class frmPrepayCardSCEScheduleForm
 			EndProgress()
 		End Try
 		If bRet Then
-			fields = "成功"
+			SQLstring = "成功"
 		Else
-			fields = "失败"
+			SQLstring = "失败"
 		End If
-		fields &= "。记录条数为：" & Me.vslst.Rows.Count - Me.vslst.Rows.Fixed - nTotalRows
-		fields &= " 其他条件为：" & mDisp.PropertiesListString()
-		WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "刷新列表", fields)
+		SQLstring &= "。记录条数为：" & Me.vslst.Rows.Count - Me.vslst.Rows.Fixed - nTotalRows
+		SQLstring &= " 其他条件为：" & mDisp.PropertiesListString()
+		WriteDiary(Enum_SystemList.PrepayCard, Me.Title, "刷新列表", SQLstring)
 		Return bRet
 	End Function
 
