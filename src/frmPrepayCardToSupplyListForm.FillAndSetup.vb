@@ -192,15 +192,15 @@ Partial Public Class frmPrepayCardToSupplyListForm
                         Else
                             ' 电话号码
                             myDetailRows = myDetailTable.Select("OrderNo = " & myOrderRow("OrderNo"), "EntryNo")
-                            Dim cjssx = ""
-                            Dim cj As Integer
-                            For cj = 0 To myDetailRows.Length - 1
-                                If Not IsEmptyStr(cjssx) Then
-                                    cjssx &= ","
+                            Dim strTelCodes = ""
+                            Dim j As Integer
+                            For j = 0 To myDetailRows.Length - 1
+                                If Not IsEmptyStr(strTelCodes) Then
+                                    strTelCodes &= ","
                                 End If
-                                cjssx &= vDBNull(myDetailRows(cj)("TelCode"), myDetailTable.Columns("TelCode").DataType)
+                                strTelCodes &= vDBNull(myDetailRows(j)("TelCode"), myDetailTable.Columns("TelCode").DataType)
                             Next
-                            .SetData(lngRow, .Cols("TelCodes").Index, cjssx)
+                            .SetData(lngRow, .Cols("TelCodes").Index, strTelCodes)
                         End If
                     Next
                     ' 保存订单编号到No
