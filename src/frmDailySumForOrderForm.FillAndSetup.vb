@@ -209,7 +209,7 @@ Partial Public Class frmDailySumForOrderForm
                         Dim hPos As Integer = IIf(hDRCount = ds.Tables(0).Rows.Count - 1, hDRCount, hDRCount + 1)
                         firstStr = vDBNull(ds.Tables(0).Rows(hPos)(secondStr), hDTList(secondStr).DataType)
                         If firstStr <> .GetData(vRow, secondStr) Or hDRCount = ds.Tables(0).Rows.Count - 1 Then
-                            hDRList = ds.Tables(1).Select(secondStr & "= '" & Replace(Convert.ToString(.GetData(vRow, secondStr)), "'", "''") & "'")
+                            hDRList = ds.Tables(1).Select(secondStr & "= '" & SqlText(.GetData(vRow, secondStr)) & "'")
 
                             .Rows.Count = .Rows.Count + 1
                             vRow = .Rows.Count - 1
