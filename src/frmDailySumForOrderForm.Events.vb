@@ -63,9 +63,10 @@ Partial Public Class frmDailySumForOrderForm
                         mDisp.SalesType = Enum_SalesType.TelSales
                         SetUComboListIndex(ucmbSalesType, Enum_SalesType.TelSales)
                     ElseIf ((CurUser.UserRight.PartType And PartType.Part_DocSales) = PartType.Part_DocSales) Or ((CurUser.UserRight.PartType And PartType.Part_Sales) = PartType.Part_Sales) Then
-                        .Add(Enum_SalesType.CustomerService, "跟单员/业务员")
-                        mDisp.SalesType = Enum_SalesType.CustomerService
-                        SetUComboListIndex(ucmbSalesType, Enum_SalesType.CustomerService)
+                        ' The report groups by one role: the user's own, Sales where the user has both.
+                        mDisp.SalesType = IIf((CurUser.UserRight.PartType And PartType.Part_Sales) = PartType.Part_Sales, Enum_SalesType.Sales, Enum_SalesType.DocSales)
+                        .Add(mDisp.SalesType, "跟单员/业务员")
+                        SetUComboListIndex(ucmbSalesType, mDisp.SalesType)
                     End If
                     ucmbSalesType.Enabled = False
                 Else

@@ -1,4 +1,4 @@
-Option Explicit On 
+﻿Option Explicit On 
 
 Imports System.Data.SqlClient
 
@@ -1011,9 +1011,10 @@ Public Class frmMonthlySumForSalesForm
                     SetUComboListIndex(ucmbSalesType, CInt(Enum_SalesType.TelSales))
                     'then the user can't change the sales flag
                 ElseIf CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.Sales) Or CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.DocSales) Then
-                    od.Add(CInt(Enum_SalesType.CustomerService), "跟单员/业务员")
-                    mDisp.SalesType = Enum_SalesType.CustomerService
-                    SetUComboListIndex(ucmbSalesType, CInt(Enum_SalesType.CustomerService))
+                    ' The report groups by one role: the user's own, Sales where the user has both.
+                    mDisp.SalesType = IIf(CInt(CurUser.UserRight.PartType) And CInt(Enum_SalesType.Sales), Enum_SalesType.Sales, Enum_SalesType.DocSales)
+                    od.Add(CInt(mDisp.SalesType), "跟单员/业务员")
+                    SetUComboListIndex(ucmbSalesType, CInt(mDisp.SalesType))
                 End If
                 ucmbSalesType.Enabled = False
             Else

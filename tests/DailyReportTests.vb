@@ -70,6 +70,17 @@ Public Class DailyReportTests
         r = RowOf(vs, "OrderID", "O001")
         Assert.Equal("Tom's", vs.GetData(r + 2, "TelSalesName"))
         Sum(28.44, vs, r + 2, "TotalSum")
+
+        ' A user tied to 李芳, a 跟单员, gets the subtotal of the orders she follows under her own role.
+        Exec("Update pbSysUsers Set EmpNo = 2, PartType = 2, IsRelativeToEmp = 1 Where UserNo = 1")
+        Assert.True(User.ModulePublic.SignIn("admin"))
+        frm.Close()
+        frm = Open(Of frmDailySumForOrderForm)(New clsDailySumForOrderReport, 1)
+        Run(frm, "DoAction", "Refresh")
+        vs = frm.vslst
+        r = RowOf(vs, "OrderID", "小计：")
+        Assert.Equal("李芳", vs.GetData(r, "DocSalesName"))
+        Sum(30.44, vs, r, "TotalSum")
         Assert.Empty(Messages)
     End Sub
 

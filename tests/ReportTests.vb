@@ -61,6 +61,16 @@ Public Class ReportTests
         Assert.Equal(vs.Rows.Count - 1, t)
         Sum(4.5, vs, t, "Consume20261201")
         Sum(13.2, vs, t, "TotalSum")
+
+        ' A user tied to 张明, a 业务员, sees the orders he sold, under his own role.
+        Exec("Update pbSysUsers Set EmpNo = 1, PartType = 1, IsRelativeToEmp = 1 Where UserNo = 1")
+        Assert.True(User.ModulePublic.SignIn("admin"))
+        frm.Close()
+        frm = Open(Of frmMonthlySumForSalesForm)(MonthlyReport(1))
+        Run(frm, "DoAction", "Refresh")
+        vs = frm.vslst
+        Assert.Equal("业务员", vs.GetData(RowOf(vs, "SalesID", "E001"), "SalesType"))
+        Sum(13.2, vs, RowOf(vs, "SalesID", "E001"), "TotalSum")
         Assert.Empty(Messages)
     End Sub
 
