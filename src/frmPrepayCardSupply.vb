@@ -221,8 +221,6 @@ SkipToEnd:
         End Get
 
         Set(ByVal Value As ComFun.Enum_Action)
-            Dim thFillvslst As System.Threading.Thread
-
             mAction = Value
             Dim bBrowseStatus As Boolean = (mAction <> ComFun.Enum_Action.AddNew) Or IsFromToSupplyList
             Dim toolMain As Infragistics.Win.UltraWinToolbars.PopupMenuTool
@@ -263,9 +261,8 @@ SkipToEnd:
                     "M_PrepayCardSupply", "新增", "成功")
             End If
 
-            ' The grid is filled on a separate thread started here.
-            thFillvslst = New System.Threading.Thread(AddressOf Fillvslst)
-            thFillvslst.Start()
+            ' The grid is filled here, on the form's own thread, as it fills its controls.
+            Call Fillvslst()
         End Set
     End Property
 
@@ -304,8 +301,7 @@ SkipToEnd:
         lblPreparer.Text = Supply.PreparerID
 
         bFillingValue = False
-        Dim thFillvslst As New System.Threading.Thread(AddressOf Fillvslst)
-        thFillvslst.Start()
+        Call Fillvslst()
 
         ' Display is logged only outside AddNew mode. In AddNew mode the Action setter already
         ' logged "新增".
@@ -653,9 +649,7 @@ SkipToEnd:
             dtOld.Date.Month = udtSupplyDate.DateTime.Month Then
 
         Else
-            Dim thFillvslst As New System.Threading.Thread(AddressOf Me.Fillvslst)
-
-            thFillvslst.Start()
+            Call Me.Fillvslst()
         End If
     End Sub
 

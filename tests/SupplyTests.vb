@@ -40,21 +40,15 @@ Public Class SupplyTests
         Next
     End Sub
 
-    ''' <summary>Runs Act on the dialog and waits for the month grid it fills on a worker thread to be done.</summary>
+    ''' <summary>Runs Act on the dialog, which fills the month grid on the dialog's own thread before it returns.</summary>
     Private Shared Sub Filled(ByVal dlg As frmPrepayCardSupply, ByVal Act As Action)
         Dim pnl As Infragistics.Win.UltraWinStatusBar.UltraStatusPanel = CType(Ctl(dlg, "uStatusBar"), Infragistics.Win.UltraWinStatusBar.UltraStatusBar).Panels("Status")
         Dim vs As C1.Win.C1FlexGrid.C1FlexGrid = CType(Ctl(dlg, "vslst"), C1.Win.C1FlexGrid.C1FlexGrid)
         pnl.Text = ""
         vs.Rows.Count = vs.Rows.Fixed
         Act()
-        Dim t As Date = Now.AddSeconds(10)
         ' With no card the fill only says so in the status bar; otherwise it ends by redrawing the grid.
-        Do Until pnl.Text <> "" OrElse (vs.Rows.Count > vs.Rows.Fixed AndAlso vs.Redraw) OrElse Now > t
-            Threading.Thread.Sleep(20)
-            Application.DoEvents()
-        Loop
-        Assert.True(Now <= t, "the month grid was not filled")
-        Threading.Thread.Sleep(100)
+        Assert.True(pnl.Text <> "" OrElse (vs.Rows.Count > vs.Rows.Fixed AndAlso vs.Redraw), "the month grid was not filled")
     End Sub
 
     ''' <summary>The top-up list as its menu item opens it.</summary>
