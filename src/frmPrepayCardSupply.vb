@@ -276,6 +276,7 @@ SkipToEnd:
         Supply = New clsPrepayCardSupply
 
         If (Supply.FillValue(RecNo) = False) Then
+            bFillingValue = False
             Exit Sub
         End If
 

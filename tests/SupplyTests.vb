@@ -125,6 +125,11 @@ Public Class SupplyTests
         Assert.Equal("13", CType(Ctl(dlg, "lblValidUseDays"), Label).Text)
         Filled(dlg, Sub() Run(dlg, "DoMoveToRecord", Enum_MoveButton.Previous))
         Assert.Equal("SP24030001", CType(Ctl(dlg, "txtSupplyID"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text)
+        ' After a record that is no longer there, the dialog still takes what is typed.
+        dlg.Display(999)
+        CType(Ctl(dlg, "txtPrepayCardNo"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text = "C1002"
+        Run(dlg, "txtPrepayCardNo_Leave")
+        Assert.Equal("5678", CType(Ctl(dlg, "txtPrepayCardPwd"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text)
         dlg.Dispose()
 
         ' A user whose right reaches only the top-ups he prepared lists only those.
