@@ -486,12 +486,11 @@ SkipToEnd:
             ueMonthAvgAmount.Value = CDbl(lblTotalConsumeAmount.Text) / CDbl(lblValidUseDays.Text)
         End If
         If Supply.MonthAvgAmount = 0 Then
-            Amount = Supply.BeginAvgAmount
+            Amount = Supply.SupplyForDays * Supply.BeginAvgAmount - Supply.EndAmount
         Else
             ' Uses the mean of the month-start average and this month's average, times the days,
             ' minus the balance. Example: 10 days, averages 20 and 30, balance 50 gives 10 * 25 -
-            ' 50 = 200. With no month average, the result is only BeginAvgAmount, with no day
-            ' factor and no balance subtracted.
+            ' 50 = 200. With no month average, the month-start average alone stands for each day.
             Amount = Supply.SupplyForDays * (Supply.BeginAvgAmount + Supply.MonthAvgAmount) / 2 - Supply.EndAmount
         End If
         ueToSupplyAmount.Value = Amount

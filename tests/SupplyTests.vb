@@ -94,6 +94,11 @@ Public Class SupplyTests
         Run(dlg, "btnRefresh_Click")
         ' Balance of day 14, month average 130 / 13 days, and 3 days of (20 + 10) / 2 less the balance.
         Assert.Equal({120.0, 10.0, -75.0}, {"ueEndAmount", "ueMonthAvgAmount", "ueToSupplyAmount"}.Select(Function(n) CDbl(CType(Ctl(dlg, n), Infragistics.Win.UltraWinEditors.UltraNumericEditor).Value)).ToArray())
+        ' With no day of spending yet, the month-start average stands for each day: 3 * 20 less the balance.
+        CType(Ctl(dlg, "lblValidUseDays"), Label).Text = "0"
+        Run(dlg, "btnCalc_Click")
+        Assert.Equal(-60.0, CDbl(CType(Ctl(dlg, "ueToSupplyAmount"), Infragistics.Win.UltraWinEditors.UltraNumericEditor).Value))
+        Run(dlg, "btnRefresh_Click")
         CType(Ctl(dlg, "ueSupplyAmount"), Infragistics.Win.UltraWinEditors.UltraNumericEditor).Value = 60
         CType(Ctl(dlg, "txtHandler"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text = "E002"
         Run(dlg, "txtHandler_Leave")

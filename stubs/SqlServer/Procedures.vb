@@ -200,7 +200,8 @@ Friend Module Procedures
     ''' business, one row per card and order, matching the text filters (empty: any; otherwise a part of the text).
     ''' The amounts follow the top-up dialog: MonthAvgAmount is the month's consumption over the days with some, the
     ''' balance is that of the day before @Day, and ToSupplyAmount = @SupplyForDays * (BeginAvgAmount +
-    ''' MonthAvgAmount) / 2 - balance, or BeginAvgAmount when the month has no consumption yet. With
+    ''' MonthAvgAmount) / 2 - balance, or @SupplyForDays * BeginAvgAmount - balance when the month has no
+    ''' consumption yet. With
     ''' @IsLimitToSupplyAmount only amounts from @ToSupplyLower to @ToSupplyUpper are kept. Card250, Card200 and
     ''' Card50 count the cards of that value the amount takes.
     ''' </summary>
@@ -252,10 +253,8 @@ Friend Module Procedures
             Dim oEnd As Object = If(iDay = 1, r("BeginAmount"), r("EndAmount" & (iDay - 1)))
             If oEnd IsNot DBNull.Value AndAlso Dec(oEnd) = -100 Then oEnd = DBNull.Value
             Dim oToSupply As Object = DBNull.Value
-            If dMonthAvg = 0 Then
-                oToSupply = dBeginAvg
-            ElseIf oEnd IsNot DBNull.Value Then
-                oToSupply = iForDays * (dBeginAvg + dMonthAvg) / 2 - Dec(oEnd)
+            If oEnd IsNot DBNull.Value Then
+                oToSupply = iForDays * If(dMonthAvg = 0, dBeginAvg, (dBeginAvg + dMonthAvg) / 2) - Dec(oEnd)
             End If
             If CBool(s.P("@IsLimitToSupplyAmount")) AndAlso (oToSupply Is DBNull.Value OrElse
                 Dec(oToSupply) < Dec(s.P("@ToSupplyLower")) OrElse Dec(oToSupply) > Dec(s.P("@ToSupplyUpper"))) Then Continue For
