@@ -92,6 +92,12 @@ Public Class ReportTests
         Assert.Equal("C011", vs.GetData(vs.Rows.Fixed, "CardID"))
         Assert.Equal("89999999", vs.GetData(vs.Rows.Fixed, "TelCode"))
         Assert.Equal("张明", vs.GetData(vs.Rows.Fixed, "SalesName"))
+
+        ' A 业务员 tied to his own employees sees only the cards they sold: 赵丽 sold none of these.
+        Exec("Update pbSysUsers Set EmpNo = 4, PartType = 1, IsRelativeToEmp = 1 Where UserNo = 1")
+        Assert.True(User.ModulePublic.SignIn("admin"))
+        Run(frm, "DoAction", "Refresh")
+        Assert.Equal(vs.Rows.Fixed, vs.Rows.Count)
         Assert.Empty(Messages)
     End Sub
 
