@@ -143,7 +143,7 @@ Public Class clsPrepayCardSupply
             cmd.Parameters.AddWithValue("@HandlerNo", HandlerNo)
             cmd.Parameters.AddWithValue("@PreparerNo", PreparerNo)
 
-            ExecuteCommand(cmd, True)
+            If ExecuteCommand(cmd, True) = False Then Exit Try
 
             ' Assigning through the property sets Modified, so Modified must be cleared after this
             ' line, not before.

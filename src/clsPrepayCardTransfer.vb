@@ -552,7 +552,7 @@ hError:
             cmd.Parameters.AddWithValue("@Remark", Remark)
             cmd.Parameters.AddWithValue("@HandlerNo", HandlerNo)
             cmd.Parameters.AddWithValue("@PreparerNo", PreparerNo)
-            ExecuteCommand(cmd, True)
+            If ExecuteCommand(cmd, True) = False Then Exit Try
             Me.TransferNo = cmd.Parameters("@TransferNo").Value
             Modified = False
             Return True

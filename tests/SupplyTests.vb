@@ -180,6 +180,12 @@ Public Class SupplyTests
             Assert.False(bSaved, c.Key)
         Next
         Assert.Equal(1, CInt(GetDataSet("Select Count(*) From crPrepayCardSupply").Tables(0).Rows(0)(0)))
+
+        ' A save that the database refuses is not taken for done.
+        Exec("Create Unique Index Refused On crPrepayCardSupply(CardNo)")
+        Dim bRefused As Boolean = True
+        Assert.Contains("UNIQUE", Answered(Sub() bRefused = NewSupply("SP24030002").Save(True)))
+        Assert.False(bRefused)
     End Sub
 
     <Fact>

@@ -126,6 +126,12 @@ Public Class TransferTests
             Assert.False(bSaved)
         Next
 
+        ' A save that the database refuses is not taken for done.
+        Assert.True(ExecuteCommand("Create Unique Index Refused On crPrepayCardTransfer(PrepayCardNo)"))
+        Dim bRefused As Boolean = True
+        Assert.Contains("UNIQUE", Answered(Sub() bRefused = NewTransfer("PT0002").Save(True)))
+        Assert.False(bRefused)
+
         ' A replacing card may have no row in the ledger yet, not even of another business.
         Assert.True(ExecuteCommand("Insert Into crDailyExpenditure([Year], [Month], CardNo, PrepayCardNo, BusiNo) Values(2024, 1, 102, 'C1002', 2)"))
         Assert.StartsWith("在预付费卡充值、消费、余额一览表中存在编号为：C1002", Answered(Sub() Assert.False(NewTransfer("PT0002").ValidBeforeSave())))
