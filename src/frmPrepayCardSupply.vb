@@ -561,15 +561,16 @@ SkipToEnd:
     End Sub
 
     ''' <summary>
-    ''' Runs before the focused control because KeyPreview is True. Enter acts as Tab. In browse
+    ''' Runs before the focused control because KeyPreview is True. Enter acts as Tab. PageUp and
+    ''' PageDown move only where the Previous and Next tools are enabled, as the tools do. In browse
     ''' mode, other keys are marked handled.
     ''' </summary>
     Private Sub frmPrepayCardSupply_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.F3 Then
             Exit Sub
-        ElseIf e.KeyCode = Keys.PageUp Then
+        ElseIf e.KeyCode = Keys.PageUp And uMenu.Toolbars("Toolbar").Tools("Previous").SharedProps.Enabled Then
             Me.DoMoveToRecord(ComFun.Enum_MoveButton.Previous)
-        ElseIf e.KeyCode = Keys.PageDown Then
+        ElseIf e.KeyCode = Keys.PageDown And uMenu.Toolbars("Toolbar").Tools("Next").SharedProps.Enabled Then
             Me.DoMoveToRecord(ComFun.Enum_MoveButton.Next)
         ElseIf e.KeyCode = Keys.Enter Then
             e.Handled = True

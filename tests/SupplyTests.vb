@@ -122,6 +122,11 @@ Public Class SupplyTests
         CType(Ctl(lf, "txtCustomerName"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text = "华东"
         Run(lf, "DoAction", "Refresh")
         Assert.Equal({"SP24030001", sID}, {Cell(vs, 1, "SupplyID"), Cell(vs, 2, "SupplyID")})
+        ' In a new top-up, PageDown doesn't open a saved one, as the disabled 下一条记录 can't.
+        Dim sNewID As String = CType(Ctl(dlg, "txtSupplyID"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text
+        vs.Row = 1
+        Run(dlg, "frmPrepayCardSupply_KeyDown", dlg, New KeyEventArgs(Keys.PageDown))
+        Assert.Equal(sNewID, CType(Ctl(dlg, "txtSupplyID"), Infragistics.Win.UltraWinEditors.UltraTextEditor).Text)
 
         ' The dialog shows a top-up with its month and moves through the list's rows.
         dlg.Action = Enum_Action.Modify
