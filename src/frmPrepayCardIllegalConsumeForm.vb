@@ -616,9 +616,8 @@ Public Class frmPrepayCardIllegalConsumeForm
                 strSql = "Select A.* From (" & strSql & ") As A Where 1 = 1 "
         End Select
         If CurUser.UserRight.IsRelativeToEmp And Not IsEmptyStr(CurUser.UserRight.EmpID) Then
-            If (CurUser.UserRight.PartType And Enum_UserRightPartType.PartTypeSales) = Enum_UserRightPartType.PartTypeSales Then
-                strSql &= " And SalesName In " & CurUser.UserRight.GetRelativeEmpsRecNameList & " "
-            ElseIf ((CurUser.UserRight.PartType And Enum_UserRightPartType.PartTypeDocSales) = Enum_UserRightPartType.PartTypeDocSales) Or _
+            If ((CurUser.UserRight.PartType And Enum_UserRightPartType.PartTypeSales) = Enum_UserRightPartType.PartTypeSales) Or _
+                ((CurUser.UserRight.PartType And Enum_UserRightPartType.PartTypeDocSales) = Enum_UserRightPartType.PartTypeDocSales) Or _
                 ((CurUser.UserRight.PartType And Enum_UserRightPartType.PartTypeTelSales) = Enum_UserRightPartType.PartTypeTelSales) Then
                 strSql &= " And SalesName In " & CurUser.UserRight.GetRelativeEmpsRecNameList & " "
             End If
